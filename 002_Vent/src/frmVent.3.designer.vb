@@ -1,0 +1,57 @@
+Partial Class frmVent
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents rbFlap As System.Windows.Forms.RadioButton
+    Friend WithEvents rbBurstDisk As System.Windows.Forms.RadioButton
+    Friend WithEvents grpHomInhom As System.Windows.Forms.GroupBox
+    Friend WithEvents ptbFillPipeSpeed As dortaRa.PhysTextBox
+    Friend WithEvents lblAirFlow As System.Windows.Forms.Label
+    Friend WithEvents ptbFillPipeDiam As dortaRa.PhysTextBox
+    Friend WithEvents Label27 As System.Windows.Forms.Label
+    Friend WithEvents rbHomogen As System.Windows.Forms.RadioButton
+    Friend WithEvents rbFreeFalling As System.Windows.Forms.RadioButton
+    Friend WithEvents rbTangentialRelease As System.Windows.Forms.RadioButton
+    Friend WithEvents rbAxialRelease As System.Windows.Forms.RadioButton
+    Friend WithEvents lblImpulse As System.Windows.Forms.Label
+    Friend WithEvents lblResImp As System.Windows.Forms.Label
+    Friend WithEvents lblTd As System.Windows.Forms.Label
+    Friend WithEvents lblResTd As System.Windows.Forms.Label
+    Friend WithEvents lblFw As System.Windows.Forms.Label
+    Friend WithEvents lblResFW As System.Windows.Forms.Label
+    Friend WithEvents lblRs As System.Windows.Forms.Label
+    Friend WithEvents lblResRs As System.Windows.Forms.Label
+    Friend WithEvents lblPextMax As System.Windows.Forms.Label
+    Friend WithEvents lblResPextMax As System.Windows.Forms.Label
+    Friend WithEvents lblFR As System.Windows.Forms.Label
+    Friend WithEvents lblResFR As System.Windows.Forms.Label
+    Friend WithEvents lblFL As System.Windows.Forms.Label
+    Friend WithEvents lblResFl As System.Windows.Forms.Label
+    Friend WithEvents lblAe As System.Windows.Forms.Label
+    Friend WithEvents lblAeLabel As System.Windows.Forms.Label
+    Friend WithEvents lblPredmax As System.Windows.Forms.Label
+    Friend WithEvents lblPredMaxLabel As System.Windows.Forms.Label
+    Friend WithEvents AePlot As dortaRa.melnedorPlotBoxNet
+    Friend WithEvents tabReport As System.Windows.Forms.TabPage
+    Friend WithEvents tabOptions As System.Windows.Forms.TabPage
+    Friend WithEvents tabErrList As System.Windows.Forms.TabPage
+    Friend WithEvents lvErrorMessages As System.Windows.Forms.ListView
+    Friend WithEvents ptbProductDischarge As dortaRa.PhysTextBox
+    Friend WithEvents PPPlot As dortaRa.melnedorPlotBoxNet
+    Friend WithEvents ReportBrowser As System.Windows.Forms.WebBrowser
+    Friend WithEvents btnProtokollOptions As System.Windows.Forms.Button
+    Friend WithEvents txtTemplateReportFile As System.Windows.Forms.TextBox
+    Friend WithEvents Label2 As System.Windows.Forms.Label
+    Friend WithEvents Label1 As System.Windows.Forms.Label
+    Friend WithEvents txtUserAddress As System.Windows.Forms.TextBox
+    Friend WithEvents lblVersion As System.Windows.Forms.Label
+    Friend WithEvents cbShowOldCalculations As System.Windows.Forms.CheckBox
+    Friend WithEvents btnTemplateReportFileSearch As System.Windows.Forms.Button
+    Friend WithEvents cbNoErrMessageBox As System.Windows.Forms.CheckBox
+    Friend WithEvents ptbPStartVessel As dortaRa.PhysTextBox
+    Friend WithEvents ptbPEndVessel As dortaRa.PhysTextBox
+    Friend WithEvents ptbPEndRoom As dortaRa.PhysTextBox
+    Friend WithEvents ptbPStartRoom As dortaRa.PhysTextBox
+    Friend WithEvents ptbPlotPointCount As dortaRa.PhysTextBox
+    Friend WithEvents btnSaveReport As System.Windows.Forms.Button
+    Friend WithEvents chkGas As CheckBox
+End Class

@@ -1,0 +1,60 @@
+Partial Class frmSellafen
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents grpDoorNec As System.Windows.Forms.GroupBox
+    Friend WithEvents ptxLip As dortaRa.PhysTextBox
+    Friend WithEvents ptxDiameter As dortaRa.PhysTextBox
+    Friend WithEvents ptxLength As dortaRa.PhysTextBox
+    Friend WithEvents ptxMass As dortaRa.PhysTextBox
+    Friend WithEvents ptxOutlet As dortaRa.PhysTextBox
+    Friend WithEvents ptxSideB As dortaRa.PhysTextBox
+    Friend WithEvents ptxSideA As dortaRa.PhysTextBox
+    Friend WithEvents PictureBox2 As System.Windows.Forms.PictureBox
+    Friend WithEvents tabHinge As System.Windows.Forms.TabPage
+    Friend WithEvents PictureBox3 As System.Windows.Forms.PictureBox
+    Friend WithEvents lblP As System.Windows.Forms.Label
+    Friend WithEvents lblTauMax As System.Windows.Forms.Label
+    Friend WithEvents lblSigmaBA As System.Windows.Forms.Label
+    Friend WithEvents btnStandardHinge As System.Windows.Forms.Button
+    Friend WithEvents btnStandardHingeBolt As System.Windows.Forms.Button
+    Friend WithEvents txtOperationModeFactor As System.Windows.Forms.TextBox
+    Friend WithEvents txtHingeCount As System.Windows.Forms.TextBox
+    Friend WithEvents Label46 As System.Windows.Forms.Label
+    Friend WithEvents Label45 As System.Windows.Forms.Label
+    Friend WithEvents Label44 As System.Windows.Forms.Label
+    Friend WithEvents Label41 As System.Windows.Forms.Label
+    Friend WithEvents Label43 As System.Windows.Forms.Label
+    Friend WithEvents Label42 As System.Windows.Forms.Label
+    Friend WithEvents Label40 As System.Windows.Forms.Label
+    Friend WithEvents Label39 As System.Windows.Forms.Label
+    Friend WithEvents Label38 As System.Windows.Forms.Label
+    Friend WithEvents Label37 As System.Windows.Forms.Label
+    Friend WithEvents Label36 As System.Windows.Forms.Label
+    Friend WithEvents cmbBoltMaterial As System.Windows.Forms.ComboBox
+    Friend WithEvents Label29 As System.Windows.Forms.Label
+    Friend WithEvents Label28 As System.Windows.Forms.Label
+    Friend WithEvents Label16 As System.Windows.Forms.Label
+    Friend WithEvents tabRope As System.Windows.Forms.TabPage
+    Friend WithEvents ptbRopeCount As dortaRa.PhysTextBox
+    Friend WithEvents ptbRopeLenght As dortaRa.PhysTextBox
+    Friend WithEvents ptbRopeDiameter As dortaRa.PhysTextBox
+    Friend WithEvents cmbRopes As System.Windows.Forms.ComboBox
+    Friend WithEvents lblVersion As System.Windows.Forms.Label
+    Friend WithEvents tabOptions As System.Windows.Forms.TabPage
+    Friend WithEvents ptxStandardThickness As dortaRa.PhysTextBox
+    Friend WithEvents ptxStandardDensity As dortaRa.PhysTextBox
+    Friend WithEvents lblPred As System.Windows.Forms.Label
+    Friend WithEvents lblDpDt As System.Windows.Forms.Label
+    Friend WithEvents lblEf As System.Windows.Forms.Label
+    Friend WithEvents Label1 As System.Windows.Forms.Label
+    Friend WithEvents Label3 As System.Windows.Forms.Label
+    Friend WithEvents Label2 As System.Windows.Forms.Label
+    Friend WithEvents ptbAirDensity As dortaRa.PhysTextBox
+    Friend WithEvents btnSaveSettings As System.Windows.Forms.Button
+    Friend WithEvents ReportBrowser As System.Windows.Forms.WebBrowser
+    Friend WithEvents lblHingeInfo As System.Windows.Forms.Label
+    Friend WithEvents btnHinge1 As System.Windows.Forms.Button
+    Friend WithEvents rbBoltFixInYoke As System.Windows.Forms.RadioButton
+    Friend WithEvents rbBoltLoose As System.Windows.Forms.RadioButton
+
+End Class

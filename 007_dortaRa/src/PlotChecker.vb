@@ -1,0 +1,5 @@
+Imports System.Windows.Forms
+
+Friend Class PlotChecker : Inherits CheckBox
+
+End Class

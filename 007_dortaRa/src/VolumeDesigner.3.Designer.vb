@@ -1,0 +1,4 @@
+Partial Class VolumeDesigner
+    Inherits System.Windows.Forms.UserControl
+
+End Class
