@@ -77,3 +77,7 @@ Friend Enum enPrefix
     Piko
     Femto
 End Enum
+
+Public Enum enAddType
+    [Default]
+End Enum

@@ -302,7 +302,7 @@ Partial Class VolumeDesigner
             ' Volume 10 and H 4 give area 2.5 and diameter ≈ 1.784.
             ptbSegmentAeDiam.Value = Math.Round((1.2732395447351628 * Volume / VSeg.H) ^ 0.5, 3)
             With VSeg
-                ptbSegmentSurface.Value = .Surf
+                ptbSegmentSurface.Value = .Surface
             End With
         Catch
             'Nothing
@@ -328,7 +328,7 @@ Partial Class VolumeDesigner
             ptbSegmentVol.Value = Math.Round(Volume, 3)
             ptbSegmentAeDiam.Value = Math.Round((1.2732395447351628 * Volume / VSeg.H) ^ 0.5, 3)
             With VSeg
-                ptbSegmentSurface.Value = .Surf
+                ptbSegmentSurface.Value = .Surface
             End With
         Catch
             'Nothing

@@ -44,7 +44,7 @@ Public Class VolumeSegment
         Get
             Dim tmp As Double = 0.0
 
-            If SegmentType = enVolSegType.Cyclone Then
+            If SegmentType = enVolSegType.Cube Then
                 ' This is a frustum of a rectangular pyramid with A0×B0 at one end and A1×B1 at
                 ' the other. For A0=B0=2, A1=B1=1 and H=3 it gives 1*(4+1+2)=7.
                 tmp = H / 3.0 * (A0 * B0 + A1 * B1 + Math.Sqrt(A0 * B0 * A1 * B1))
@@ -58,7 +58,7 @@ Public Class VolumeSegment
     End Property
 
     ''' <summary>
-    ''' faceflag selects faces bit by bit, and the default &amp;H3F takes all of them. A cyclone
+    ''' faceflag selects faces bit by bit, and the default &amp;H3F takes all of them. A cube
     ''' uses bits &amp;H20 to 1, while a cylinder reads only 4, 2 and 1.
     ''' </summary>
     Public ReadOnly Property Surface(Optional ByVal faceflag As Byte = &H3F) As Double
@@ -73,7 +73,7 @@ Public Class VolumeSegment
             Dim Ao4 As Decimal
             Dim Ao5 As Decimal
 
-            If SegmentType = enVolSegType.Cyclone Then
+            If SegmentType = enVolSegType.Cube Then
                 Ao1 = A1 * B1
                 Ao2 = A0 * B0
                 ' Each lateral face is a trapezoid: mean width times slant height, with slant

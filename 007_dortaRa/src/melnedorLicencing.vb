@@ -43,7 +43,7 @@ Public Class melnedorLicencing
                 Dim iYear As Integer
                 Dim iCount As Integer
 
-                TargetDate = New Date(Year(Now), Month(Now), Day(Now))
+                TargetDate = New Date(Year(Now), Month(Now), DateAndTime.Day(Now))
                 iDay = (Split(sExpiryDate, ".")(0))
                 iMonth = (Split(sExpiryDate, ".")(1))
                 iYear = (Split(sExpiryDate, ".")(2))
@@ -75,7 +75,7 @@ Public Class melnedorLicencing
                 Dim iYear As Integer
                 Dim iCount As Integer
 
-                TargetDate = New Date(Year(Now), Month(Now), Day(Now))
+                TargetDate = New Date(Year(Now), Month(Now), DateAndTime.Day(Now))
                 iDay = (Split(sExpiryDate, ".")(0))
                 iMonth = (Split(sExpiryDate, ".")(1))
                 iYear = (Split(sExpiryDate, ".")(2))
