@@ -12,4 +12,5 @@ Public Enum enUpdateType
     File
     InfoFile
     Setup
+    NoUpdate
 End Enum

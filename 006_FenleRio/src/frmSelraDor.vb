@@ -14,7 +14,7 @@ Imports dortaRa
 Partial Public Class frmSelraDor
     Inherits Form
 
-    Public sMELNEDORServerURL As String = "https://www.vendor.example"
+    Public sMELNEDORServerURL As String = My.Settings.MELNEDORServerURL
     Public sUpdateServerURL As String = "/fileadmin/user_upload/selrador/"
     Public sInfoServerDE As String = "/selrador/updates/"
     Public sInfoServerEN As String = "/en/selrador/updates/"
@@ -158,6 +158,8 @@ Partial Public Class frmSelraDor
             If Not .DirectoryExists(sDefaultDestDir) Then .CreateDirectory(sDefaultDestDir)
         End With
 
+        ' Under Mono a form shown from its own Load gets on the screen only by Hide and Show.
+        Me.Hide()
         Me.Show()
 
         If Not chkHideUserInfo.Checked Or My.Settings.ProgStartCount Mod 10 = 0 Then
@@ -212,7 +214,7 @@ Partial Public Class frmSelraDor
         If chkUseLocalHost.Checked Then
             sMELNEDORServerURL = chkUseLocalHost.Text
         Else
-            sMELNEDORServerURL = "https://www.vendor.example"
+            sMELNEDORServerURL = My.Settings.MELNEDORServerURL
         End If
     End Sub
 #End Region
@@ -344,6 +346,7 @@ Partial Public Class frmSelraDor
 
             FStream.Flush()
             FStream.Close()
+            Response.Close()
 
         Catch expt As System.Net.WebException
 
