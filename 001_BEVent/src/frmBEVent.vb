@@ -212,6 +212,8 @@ Public Class frmBEVent
     ''' <remarks></remarks>
     Private Sub ShowDocument(ByVal doc As BeVentDocument)
         With doc
+            grpProject.Text = .Name
+            txtProjectInfo.Text = .Info
             ptbKSt.Value = .KSt
             ptbPmax.Value = .Pmax
             ptbPberst.Value = .Pm
@@ -313,6 +315,7 @@ Public Class frmBEVent
         Dim Ae As Decimal
         ' Double-sided venting is available only when front venting is off.
         chkSideDBL.Enabled = Not chkFront.Checked
+        chkFront.Enabled = True
         ' Head-only venting is offered only for legs up to 12 m. Above that, head-boot-leg is
         ' selected instead.
         If aLH > 12 Then
@@ -417,7 +420,7 @@ Public Class frmBEVent
         lblAe.Text = Math.Round(aAB * aAH, 2).ToString
 
         '==========================================================================================
-        Dim MinimumCalc = System.Convert.ToInt32(aBS * aKSt * aPmax * aLA * aLB * aLH * aPm * aBA * aBB)
+        Dim MinimumCalc = aBS * aKSt * aPmax * aLA * aLB * aLH * aPm * aBA * aBB
         ' Any zero among the required inputs disables the calculation.
         If MinimumCalc <> 0 Then btnCalc.Enabled = True Else btnCalc.Enabled = False
         doing = False
@@ -553,7 +556,7 @@ Public Class frmBEVent
         ' Stays 1 until a check fails, then becomes 0. The multiplication below also makes it 0
         ' when any required input is zero. In both cases the condition before the calculation is
         ' false, so no result, plot or report is produced.
-        Dim bDataError As Integer = 1
+        Dim bDataError As Decimal = 1
         ' Bucket spacing must be below 0.28 m.
         If System.Convert.ToDouble(aBS) >= 0.28 Then
             MsgBox(My.Resources.s_BS_RangErr)
@@ -719,6 +722,7 @@ Public Class frmBEVent
                 aAB = ptbAB.Value
                 aAH = ptbAH.Value
                 AeH = Math.Round(aAB * aAH, 2)
+                lblAe.Text = AeH.ToString
 
 
             Catch ex As Exception
