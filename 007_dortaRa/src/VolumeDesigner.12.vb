@@ -13,7 +13,7 @@ Partial Public Class VolumeDesigner
 #Region " EventHandling and EventRising"
 
     ' Variablen zum Speichern der Teilbereiche des Volumens
-    Private VSeg As VolumeSegment
+    Private VSeg As New VolumeSegment
 
 #End Region
 

@@ -29,9 +29,9 @@ Partial Public Class VolumeDesigner
     Friend WithEvents ptbRoomAeff As PhysTextBox
     Friend WithEvents ptbRoomAs As PhysTextBox
 
-    Private Warnings As List(Of VDMessage)
+    Private Warnings As New List(Of VDMessage)
     Public Event ValuesChanged As ValuesChangedEventHandler
-    Private mVolumeSegments As List(Of VolumeSegment)
+    Private mVolumeSegments As New List(Of VolumeSegment)
     Private _IsRoom As Boolean
     Private _NFPA_Type As Boolean
     Private mDhe As Double

@@ -1,6 +1,6 @@
 Imports dortaRa.melnedorEnums
 ''' <summary>
-''' One vessel, filter or cyclone section. Only Cyclone and Zylinder produce a volume or surface;
+''' One vessel, filter or cyclone section. Only Cube and Zylinder produce a volume or surface;
 ''' every other SegmentType gives 0 for both.
 ''' </summary>
 Public Class VolumeSegment
