@@ -133,6 +133,24 @@ Public Class VolumeDesignerTests
     End Sub
 
     <Fact>
+    Public Sub SavedVesselIsShownAgain()
+        Dim vd As VolumeDesigner = Hosted()
+        Find(Of RadioButton)(vd, "rbVesselCube").Checked = True
+        Find(Of RadioButton)(vd, "rbVesselSideVenting").Checked = True
+        Enter(vd, "ptbVesselTopA", 2, "ptbVesselTopB", 3, "ptbVesselBodyHeight", 4, "ptbVesselHopperA", 1,
+              "ptbVesselHopperB", 1, "ptbVesselHopperHeight", 1, "ptbVesselVentToTop", 0.5, "ptbVesselVentHeight", 1,
+              "ptbVesselSideFl", 1.5)
+        Dim opened As VolumeDesigner = Hosted()
+        opened.SetVolumeSegments(New List(Of VolumeSegment)(vd.GetVolumeSegments()))
+        Assert.True(Find(Of RadioButton)(opened, "rbVesselSideVenting").Checked)
+        Assert.Equal(enVolSegType.VesselCubeSideVenting, opened.GetVolumeSegments().Single().SegmentType)
+        Assert.Equal({vd.Volume, vd.HzuD, vd.Leff, vd.Veff}, {opened.Volume, opened.HzuD, opened.Leff, opened.Veff})
+        Assert.Equal(1.5, opened.GetVolumeSegments().Single().P12)
+        ' body 2 x 3 x 4 plus the hopper frustum 1/3 * (1 + 6 + sqrt 6)
+        Assert.Equal(27.15, opened.Volume)
+    End Sub
+
+    <Fact>
     Public Sub NfpaTypeCountsTheHopperInFull()
         Dim vd As VolumeDesigner = Hosted()
         EnterCylindricalVessel(vd)
