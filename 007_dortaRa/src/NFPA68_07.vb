@@ -491,7 +491,7 @@ Public Class NFPA68_07
                 Av4 = 0.0
             ElseIf vessel.FillFraction < 1 Then
                 'Eq. 6.8
-                Av4 = Av3 * (vessel.FillFraction ^ (-1.0)) / 3 * Math.Sqrt((vessel.FillFraction - Ptrans) / (1 - Ptrans))
+                Av4 = Av3 * (vessel.FillFraction ^ (-1 / 3)) * Math.Sqrt((vessel.FillFraction - Ptrans) / (1 - Ptrans))
             Else
                 mRepMan.WriteValue("ReportText", My.NFPA68_07Resources.cmNFPA68_07.sCVA_PartialVNoCorr & "<br> A<sub>v4</sub> = A<sub>v3</sub> <br>%ReportText%")
                 Av4 = Av3
