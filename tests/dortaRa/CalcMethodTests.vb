@@ -1,0 +1,189 @@
+Imports dortaRa
+Imports Xunit
+
+''' <summary>
+''' The venting methods as Vent's Calculate runs them: the report manager gets a template with
+''' %ReportText%, the error list is cleared and switched on, then CalcVentArea and (vessel without
+''' duct) the other results follow. Dust: V 10 m³, L/D 1, KSt 200 bar·m/s, pmax 9 bar, pstat 0.1 bar,
+''' pred,max 0.5 bar, unless a test says otherwise.
+''' </summary>
+Public Class CalcMethodTests
+
+    Private Shared Function NewVessel() As melnedorEnclosure
+        Dim v As New melnedorEnclosure With {.Name = "Silo", .Volume = 10, .HzuD = 1, .FillFraction = 1, .ReliefCount = 1}
+        v.Dust = New melnedorDust With {.Name = "Test dust", .KSt = 200, .Pmax = 9}
+        v.Reliefs(0).VentDuct = New melnedorVentDuct
+        Return v
+    End Function
+
+    ''' <summary>Returns the vent area; the other results are only computed, as Vent does when the
+    ''' area is valid.</summary>
+    Private Shared Function RunAsVent(calc As ICalcMethod, vessel As melnedorEnclosure, Optional predmax As Double = 0.5) As Double
+        calc.RepMan.TmpText = "%ReportText%"
+        calc.RepMan.Enabled = True
+        calc.ErrMan.Clear()
+        calc.ErrMan.EnableList = True
+        Dim area As Double = calc.CalcVentArea(predmax, vessel)
+        Dim ok As Boolean = calc.ErrMan.LastCalkOk
+        If ok And vessel.EnclosureType = enEnclosureType.Vessel And vessel.Reliefs(0).VentDuct.Length = 0 Then
+            Dim r(0), pext(0) As Double
+            calc.CalcRecoilForce(predmax, vessel)
+            calc.CalcFlameLength(predmax, vessel)
+            calc.CalcFlameWidth(predmax, vessel)
+            calc.CalcPextMax(predmax, vessel)
+            calc.CalcPextMaxDistance(predmax, vessel)
+            calc.CalcRecoilDuration(predmax, vessel)
+            calc.CalcRecoilImpulse(predmax, vessel)
+            calc.CalcPextR(predmax, vessel, r, pext)
+            calc.CalcPextRW(predmax, vessel, 0, r, pext)
+        End If
+        calc.ErrMan.LastCalkOk = ok
+        Return area
+    End Function
+
+    Private Shared Sub AssertValid(calc As ICalcMethod, area As Double, expected As Double, ParamArray fragments() As String)
+        Assert.Equal(expected, area, 4)
+        Assert.True(calc.ErrMan.LastCalkOk, If(calc.ErrMan.LastError Is Nothing, "", calc.ErrMan.LastError.Description))
+        For Each f In fragments
+            Assert.Contains(f, calc.RepMan.Text)
+        Next
+    End Sub
+
+    ' A = [3.264e-5·9·200·0.5^-0.569 + 0]·10^0.753 = 0.4935 m²; L/D 1 leaves it unchanged.
+    <Fact>
+    Public Sub EN14491_HomogeneousVessel()
+        Dim calc As New EN14491
+        AssertValid(calc, RunAsVent(calc, NewVessel()), 0.4935, "Homogeneous dust cloud in a vessel", "A = [3.264·10<sup>-5</sup>")
+    End Sub
+
+    ' Gas, compact: A = (0.1265·log 100 - 0.0567)·0.5^-0.5817·10^(2/3) = 1.3636 m².
+    <Fact>
+    Public Sub EN14994_CompactEnclosure()
+        Dim calc As New EN14994
+        Dim v = NewVessel()
+        v.Dust.IsGas = True
+        v.Dust.KSt = 100
+        AssertValid(calc, RunAsVent(calc, v), 1.3636, "Compact enclosure (L/D &le; 2)", "A = 1.36 m²")
+    End Sub
+
+    ' Elongated: A = 0.4935 m² plus ΔA = A·(-4.305·log 0.5 + 0.758)·log 3 gives 0.9772 m².
+    <Fact>
+    Public Sub VDI3673_1995_ElongatedVessel()
+        Dim calc As New VDI3673_Juli1995
+        Dim v = NewVessel()
+        v.HzuD = 3
+        AssertValid(calc, RunAsVent(calc, v), 0.9772, "Elongated vessel (L/D &ge; 2)", "A = 0.49 m²<br>&Delta;A<sub>H</sub> = 0.48 m²")
+        Assert.DoesNotContain("%dAh%", calc.RepMan.Text)
+    End Sub
+
+    ' A = 0.4935 m² times 1 + (-4.305·log 0.5 + 0.758)·log 2 gives 0.7987 m².
+    <Fact>
+    Public Sub VDI3673_2002_HomogeneousVessel()
+        Dim calc As New VDI3673_Nov2002
+        Dim v = NewVessel()
+        v.HzuD = 2
+        AssertValid(calc, RunAsVent(calc, v), 0.7987, "A<sub>H</sub> = A · (1 + C · log(L/D))")
+    End Sub
+
+    ' A = 8.535e-5·(1 + 1.75·0.1)·200·10^0.75·(9/0.5 - 1)^½ = 0.4650 m².
+    <Fact>
+    Public Sub NFPA68_Dust()
+        Dim calc As New NFPA68
+        AssertValid(calc, RunAsVent(calc, NewVessel()), 0.465, "<b>Venting of a dust explosion</b>")
+    End Sub
+
+    ' Av0 = 1e-4·(1 + 1.54·0.1^(4/3))·200·10^0.75·17^½ = 0.4969 m²; fill fraction 0.5 with
+    ' Π = 0.5/9: Av4 = Av0·0.5^(-1/3)·((0.5 - Π)/(1 - Π))^½ = 0.4294 m².
+    <Fact>
+    Public Sub NFPA68_2007_PartlyFilledVessel()
+        Dim calc As New NFPA68_07
+        Dim v = NewVessel()
+        v.FillFraction = 0.5
+        AssertValid(calc, RunAsVent(calc, v), 0.4294, "Correction for a partly filled enclosure", "A<sub>v4</sub> = 0.43 m²")
+    End Sub
+
+    ' L/D 3: Av1 = Av0·(1 + 0.6·1^0.75·exp(-0.95·0.25)) = 0.7320 m².
+    <Fact>
+    Public Sub NFPA68_2013_ElongatedVessel()
+        Dim calc As ICalcMethod = New NFPA68_13()
+        Dim v = NewVessel()
+        v.HzuD = 3
+        AssertValid(calc, RunAsVent(calc, v), 0.732, "Elongated enclosure (2 &lt; L/D &le; 6)", "A<sub>vf</sub> = 0.73m²")
+        Assert.Equal(-1, calc.CalcFlameWidth(0.5, v))
+        Assert.Equal("NFPA 68 (2013)", calc.ErrMan.Method)
+    End Sub
+
+    <Fact>
+    Public Sub NFPA68_2018_Dust()
+        Dim calc As New NFPA68_18
+        AssertValid(calc, RunAsVent(calc, NewVessel()), 0.4969, "No correction for a partly filled enclosure.", "A<sub>vf</sub> = 0.5m²")
+    End Sub
+
+    ' KSt ≤ 200 and pred,max ≥ 0.5: A = (0.04 + 0.021/0.5)·10^0.766 = 0.4784 m².
+    <Fact>
+    Public Sub Radandt_HomogeneousVessel()
+        Dim calc As New Radandt
+        AssertValid(calc, RunAsVent(calc, NewVessel()), 0.4784, "A = (a + b/p<sub>red,max</sub>) · V<sup>c</sup>")
+        Assert.Equal(-1, calc.CalcRecoilForce(0.5, NewVessel()))
+    End Sub
+
+    ' With a 2 m duct the given 0.5 bar is the pressure with duct; the lower pressure without duct
+    ' needs a larger area, and the report names both pressures.
+    <Fact>
+    Public Sub EN14491_VentDuctRaisesArea()
+        Dim calc As New EN14491
+        Dim v = NewVessel()
+        v.Reliefs(0).VentDuct.Length = 2
+        v.Reliefs(0).VentDuct.Diameter = 0.8
+        Dim area = RunAsVent(calc, v)
+        Assert.True(calc.ErrMan.LastCalkOk)
+        Assert.True(area > 0.5, area.ToString)
+        Assert.Contains("bar without the vent duct gives p'<sub>red,max</sub> = 0.5 bar with it.", calc.RepMan.Text)
+        Assert.DoesNotContain("%PredmaxOrg%", calc.RepMan.Text)
+    End Sub
+
+    Public Shared ReadOnly Property OutOfRange As IEnumerable(Of Object())
+        Get
+            Return {
+                New Object() {New EN14491, "KSt", 900.0, "Vent area: KSt must lie between 10 and 800 bar·m/s."},
+                New Object() {New EN14994, "Volume", 2000.0, "Vent area: V must not exceed 1000 m³."},
+                New Object() {New VDI3673_Juli1995, "Pmax", 11.0, "Vent area: pmax must lie between 5 and 10 bar."},
+                New Object() {New VDI3673_Nov2002, "HzuD", 25.0, "Vent area: L/D must lie between 1 and 20."},
+                New Object() {New NFPA68, "Pmax", 13.0, "Vent area: pmax must lie between 5 and 12 bar."},
+                New Object() {New NFPA68_07, "Pstat", 0.8, "Vent area: pstat must not exceed 0.75 bar."},
+                New Object() {New NFPA68_13, "Pstat", 0.8, "Vent area: pstat must not exceed 0.75 bar."},
+                New Object() {New NFPA68_18, "Volume", 20000.0, "Vent area: V must lie between 0.1 and 10000 m³."},
+                New Object() {New Radandt, "KSt", 350.0, "Vent area of a vessel: KSt must be below 300 bar·m/s."}}
+        End Get
+    End Property
+
+    <Theory>
+    <MemberData(NameOf(OutOfRange))>
+    Public Sub ValueOutOfRangeIsListed(calc As ICalcMethod, what As String, value As Double, message As String)
+        Dim v = NewVessel()
+        Select Case what
+            Case "KSt" : v.Dust.KSt = value
+            Case "Pmax" : v.Dust.Pmax = value
+            Case "Volume" : v.Volume = value
+            Case "HzuD" : v.HzuD = value
+            Case "Pstat" : v.Reliefs(0).Pstat = value
+        End Select
+        If TypeOf calc Is EN14994 Then v.Dust.IsGas = True
+        RunAsVent(calc, v)
+        Assert.False(calc.ErrMan.LastCalkOk)
+        Assert.Contains(message, calc.ErrMan.Errors.Select(Function(e) e.Description))
+    End Sub
+
+    ' Results that need the vent area report once that the area is not valid.
+    <Fact>
+    Public Sub InvalidAreaMakesRecoilForceInvalid()
+        Dim calc As New VDI3673_Nov2002
+        Dim v = NewVessel()
+        v.Dust.KSt = 900
+        calc.ErrMan.Clear()
+        calc.ErrMan.EnableList = True
+        calc.CalcRecoilForce(0.5, v)
+        Assert.False(calc.ErrMan.LastCalkOk)
+        Assert.Equal("Recoil force: the vent area is not valid, so FR,max is not valid either.", calc.ErrMan.LastError.Description)
+    End Sub
+End Class
