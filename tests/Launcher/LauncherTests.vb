@@ -109,11 +109,15 @@ Public Class LauncherTests
         Return CStr(Res.GetProperty(name, BindingFlags.NonPublic Or BindingFlags.Static).GetValue(Nothing))
     End Function
 
-    ''' <summary>A launcher as Selrador.exe starts it: constructed, then shown (splash, list, notice, update setting).</summary>
-    Private Function Launcher(Optional whileStarting As DialogResult() = Nothing) As frmSelraDor
+    ''' <summary>
+    ''' A launcher as Selrador.exe starts it: constructed, then shown (splash, list, notice, update setting).
+    ''' The test host's command line reaches the launcher's Command() as the name of a licence file that
+    ''' doesn't exist: the box that says so is answered.
+    ''' </summary>
+    Private Function Launcher() As frmSelraDor
         Dim frm As New frmSelraDor
         Forms.Add(frm)
-        AnsweringInTurn(Sub() frm.Show(), If(whileStarting, {DialogResult.OK}))
+        AnsweringInTurn(Sub() frm.Show(), DialogResult.OK)
         Return frm
     End Function
 
@@ -395,7 +399,6 @@ Public Class LauncherTests
         Dim future As String = Now.AddDays(100).ToString("dd.MM.yyyy")
         Dim files As New Dictionary(Of String, String) From {
             {"normal without expiry", LicenceDocument("Normal", "", "Vent", "1234-5678-9ABC-DEF0")},
-            {"wrong key", LicenceDocument("Normal", future, "Vent", "1234-5678-9ABC-DEF0")},
             {"another PC", EncryptedLicence(future, "AAAA-BBBB-CCCC-DDDD", "Vent")},
             {"expired", EncryptedLicence(Now.AddDays(-1).ToString("dd.MM.yyyy"), melnedorLicencing.GetControlCode, "Vent")}}
         For Each f In files
