@@ -267,7 +267,7 @@ Public Class LauncherTests
         Assert.Equal(melnedorLicencing.GetControlCode, frm.lblControlCode.Text)
         Assert.Equal(expiry & String.Format(Text("sRelicensingDaysLeft"), 39), frm.lblExpiryDate.Text)
         Assert.Equal(Color.Green, frm.btnLicense.ForeColor)
-        Assert.All(Rows(frm.lvLics), Sub(r) Assert.EndsWith("|XXXX-XXXX-XXXX-XXXX|Demo", r))
+        Assert.Equal({"Vent", "SELLAFEN", "BEVent"}.Select(Function(p) p & "|XXXX-XXXX-XXXX-XXXX|Demo"), Rows(frm.lvLics))
     End Sub
 
     <Fact>
@@ -279,7 +279,7 @@ Public Class LauncherTests
         Dim boxes = AnsweringInTurn(Sub() frm.btnLoadLicFile.PerformClick(), DialogResult.No, DialogResult.OK, DialogResult.OK)
         Assert.Contains(boxes, Function(b) b.Contains(Text("sLicenceFileNoMatch")))
         Assert.False(melnedorLicencing.Freischaltung("Vent"))
-        Assert.All(Rows(frm.lvLics), Sub(r) Assert.EndsWith("|Demo", r))
+        Assert.Equal({"Vent", "SELLAFEN", "BEVent"}.Select(Function(p) p & "|XXXX-XXXX-XXXX-XXXX|Demo"), Rows(frm.lvLics))
     End Sub
 
     <Fact>
@@ -407,7 +407,7 @@ Public Class LauncherTests
             Dim boxes = AnsweringInTurn(Sub() Invoke(frm, "ReadLicFile", fname), DialogResult.OK)
             Assert.True(boxes.First().Contains(Text("sLicenceFileNoMatch")), f.Key)
         Next
-        Assert.All(Rows(frm.lvApps), Sub(r) Assert.EndsWith("|Demo", r))
+        Assert.Equal({"Vent", "SELLAFEN", "BEVent"}.Select(Function(p) p & "|1.0.0.0|Demo"), Rows(frm.lvApps))
         Dim missing = AnsweringInTurn(Sub() Invoke(frm, "ReadLicFile", Path.Combine(Temp, "none.fsalic")), DialogResult.OK)
         Assert.Contains(Text("sLicenceFileSelect"), missing.Single())
     End Sub
@@ -419,7 +419,7 @@ Public Class LauncherTests
         frm.btnLicense.PerformClick()
         Dim boxes = AnsweringInTurn(Sub() frm.btnLoadLicFile.PerformClick(), DialogResult.Yes, DialogResult.OK)
         Assert.Contains("404", boxes.Last())
-        Assert.All(Rows(frm.lvLics), Sub(r) Assert.EndsWith("|Demo", r))
+        Assert.Equal({"Vent", "SELLAFEN", "BEVent"}.Select(Function(p) p & "|XXXX-XXXX-XXXX-XXXX|Demo"), Rows(frm.lvLics))
     End Sub
 
     <Fact>
