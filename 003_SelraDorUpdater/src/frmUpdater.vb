@@ -508,6 +508,7 @@ Public Class frmUpdater
             End While
             fnl.Flush()
             fnl.Close()
+            WebRequestObject.Close()
             bRetStatus = My.Resources.sUpdateDownloadedOkInfo
         Catch Ex As System.Net.WebException
             lblUpdateInfo.Text = "Error"
