@@ -22,6 +22,12 @@ Public Class LauncherTests
                                                  "Licences\BEVent", "Licences\LicenseType", "Licences\ExpiryDate"}
     Private ReadOnly SavedRegistry As New Dictionary(Of String, String)
     Private ReadOnly SavedFaculty As Object
+    ''' <summary>
+    ''' Held open while a test runs: Mono forgets a registry key's unsaved values once no handle on it is
+    ''' open, so a GetSetting right after a SaveSetting could read the file's older value.
+    ''' </summary>
+    Private ReadOnly HeldKeys As Microsoft.Win32.RegistryKey() =
+        {"Culture", "Licences"}.Select(Function(k) Microsoft.Win32.Registry.CurrentUser.CreateSubKey("Software\VB and VBA Program Settings\SelraDor\" & k)).ToArray()
     Private ReadOnly SavedFiles As New Dictionary(Of String, Byte())
     Private ReadOnly SavedFolder As String = Environment.CurrentDirectory
     Private ReadOnly SavedCultures As Globalization.CultureInfo() = {Threading.Thread.CurrentThread.CurrentCulture, Threading.Thread.CurrentThread.CurrentUICulture}
@@ -93,6 +99,9 @@ Public Class LauncherTests
         Threading.Thread.CurrentThread.CurrentCulture = SavedCultures(0)
         Threading.Thread.CurrentThread.CurrentUICulture = SavedCultures(1)
         Directory.Delete(Temp, True)
+        For Each k In HeldKeys
+            k.Close()
+        Next
     End Sub
 
     Private Shared Function Faculty() As Microsoft.Win32.RegistryKey
