@@ -22,12 +22,6 @@ Public Class LauncherTests
                                                  "Licences\BEVent", "Licences\LicenseType", "Licences\ExpiryDate"}
     Private ReadOnly SavedRegistry As New Dictionary(Of String, String)
     Private ReadOnly SavedFaculty As Object
-    ''' <summary>
-    ''' Held open while a test runs: Mono forgets a registry key's unsaved values once no handle on it is
-    ''' open, so a GetSetting right after a SaveSetting could read the file's older value.
-    ''' </summary>
-    Private ReadOnly HeldKeys As Microsoft.Win32.RegistryKey() =
-        {"Culture", "Licences"}.Select(Function(k) Microsoft.Win32.Registry.CurrentUser.CreateSubKey("Software\VB and VBA Program Settings\SelraDor\" & k)).ToArray()
     Private ReadOnly SavedFiles As New Dictionary(Of String, Byte())
     Private ReadOnly SavedFolder As String = Environment.CurrentDirectory
     Private ReadOnly SavedCultures As Globalization.CultureInfo() = {Threading.Thread.CurrentThread.CurrentCulture, Threading.Thread.CurrentThread.CurrentUICulture}
@@ -99,9 +93,6 @@ Public Class LauncherTests
         Threading.Thread.CurrentThread.CurrentCulture = SavedCultures(0)
         Threading.Thread.CurrentThread.CurrentUICulture = SavedCultures(1)
         Directory.Delete(Temp, True)
-        For Each k In HeldKeys
-            k.Close()
-        Next
     End Sub
 
     Private Shared Function Faculty() As Microsoft.Win32.RegistryKey
@@ -269,8 +260,11 @@ Public Class LauncherTests
     <Fact>
     Public Sub LicencePanelShowsControlCodeExpiryAndTheDemoLicences()
         Dim expiry As String = Now.AddDays(40).ToString("dd.MM.yyyy")
-        SaveSetting("SelraDor", "Licences", "ExpiryDate", expiry)
         Dim frm As frmSelraDor = Launcher()
+        ' Stored just before the list is shown again (as after loading a licence file): all test runs and
+        ' programs on a machine share these settings, a value stored before the 3 s splash may be gone.
+        SaveSetting("SelraDor", "Licences", "ExpiryDate", expiry)
+        Invoke(frm, "ShowAppsInList")
         frm.btnLicense.PerformClick()
         Assert.True(frm.grpLicencing.Visible)
         Assert.Equal(melnedorLicencing.GetControlCode, frm.lblControlCode.Text)
