@@ -19,7 +19,7 @@ Public Class cmSELLAFEN
     Private x() As Double
     Private y() As Double
 
-    Public Sub DelPPbar()
+    Public Sub DelPPbar() Implements dortaRa.ICalcMethod.DelPPbar
         x = Nothing
         y = Nothing
     End Sub
@@ -51,7 +51,7 @@ Public Class cmSELLAFEN
     ''' <summary>
     ''' Maximální plocha 1 pojistného prostřed
     ''' </summary>
-    Public Property MaxArea() As Double
+    Public Property MaxArea() As Double Implements dortaRa.ICalcMethod.MaxArea
         Get
             Return mMaxArea
         End Get

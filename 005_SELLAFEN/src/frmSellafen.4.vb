@@ -103,7 +103,7 @@ Partial Public Class frmSellafen
                 If tabSteps.TabPages.Contains(tabRope) Then
                     tabSteps.TabPages.Remove(tabRope)
                 End If
-                Document.Enclosure.Reliefs(0).ReliefType = enReliefType.rtRectDoor
+                Document.Enclosure.Reliefs(0).ReliefType = enReliefType.rectDoor
                 currTab = tabRectFlap
                 ' A control has only one parent, so adding the shared groups and buttons here
                 ' moves them off whichever tab held them before.
@@ -125,7 +125,7 @@ Partial Public Class frmSellafen
                 If tabSteps.TabPages.Contains(tabRope) Then
                     tabSteps.TabPages.Remove(tabRope)
                 End If
-                Document.Enclosure.Reliefs(0).ReliefType = enReliefType.rtRoundDoor
+                Document.Enclosure.Reliefs(0).ReliefType = enReliefType.roundDoor
                 currTab = tabRoundFlap
                 currTab.Controls.Add(grpDoorNec)
                 currTab.Controls.Add(grpRoundDoorOpt)
@@ -150,7 +150,7 @@ Partial Public Class frmSellafen
                 If tabSteps.TabPages.Contains(tabHinge) Then
                     tabSteps.TabPages.Remove(tabHinge)
                 End If
-                Document.Enclosure.Reliefs(0).ReliefType = enReliefType.rtRoundLid
+                Document.Enclosure.Reliefs(0).ReliefType = enReliefType.roundLid
                 Document.Hinge = Nothing
                 currTab = tabRoundLid
                 currTab.Controls.Add(grpDoorNec)
@@ -178,7 +178,7 @@ Partial Public Class frmSellafen
                 If tabSteps.TabPages.Contains(tabHinge) Then
                     tabSteps.TabPages.Remove(tabHinge)
                 End If
-                Document.Enclosure.Reliefs(0).ReliefType = enReliefType.rtRectLid
+                Document.Enclosure.Reliefs(0).ReliefType = enReliefType.rectLid
                 Document.Hinge = Nothing
                 currTab = tabRectLid
                 currTab.Controls.Add(grpDoorNec)
@@ -316,19 +316,19 @@ ptbEMod.ValueChanged, ptxDiameter.ValueChanged
             ' The simulation runs only when every input this relief type needs is non-zero. Doors
             ' check geometry, centre of gravity and inertia. Lids check geometry and rope data
             ' instead.
-            If Document.Enclosure.Reliefs(0).ReliefType = enReliefType.rtRoundDoor Then
+            If Document.Enclosure.Reliefs(0).ReliefType = enReliefType.roundDoor Then
                 If ptxMass.Value * ptxLength.Value * ptxDiameter.Value * ptxCenterOfGravity.Value * ptxInertia.Value <> 0 Then
                     Druckverlauf(Document.Enclosure)
 
                 End If
 
-            ElseIf Document.Enclosure.Reliefs(0).ReliefType = enReliefType.rtRectDoor Then
+            ElseIf Document.Enclosure.Reliefs(0).ReliefType = enReliefType.rectDoor Then
                 If ptxMass.Value * ptxLength.Value * ptxSideA.Value * ptxSideB.Value * ptxOutlet.Value * ptxCenterOfGravity.Value * ptxInertia.Value <> 0 Then
                     Druckverlauf(Document.Enclosure)
 
                 End If
 
-            ElseIf Document.Enclosure.Reliefs(0).ReliefType = enReliefType.rtRoundLid Then
+            ElseIf Document.Enclosure.Reliefs(0).ReliefType = enReliefType.roundLid Then
                 If ptxMass.Value * _
                     ptxDiameter.Value * _
                     ptbRopeCount.Value * _
@@ -341,7 +341,7 @@ ptbEMod.ValueChanged, ptxDiameter.ValueChanged
 
                 End If
 
-            ElseIf Document.Enclosure.Reliefs(0).ReliefType = enReliefType.rtRectLid Then
+            ElseIf Document.Enclosure.Reliefs(0).ReliefType = enReliefType.rectLid Then
                 If ptxMass.Value * _
                     ptxSideA.Value * ptxSideB.Value * ptxOutlet.Value * _
                     ptbRopeCount.Value * _
@@ -504,16 +504,16 @@ rbPressure.CheckedChanged
         Dim SellafenMethod As dortaRa.ICalcMethod = New cmSELLAFEN()
         Dim ENMethod As dortaRa.ICalcMethod = New dortaRa.EN14491()
         If rbDoor.Checked And rbRound.Checked Then
-            Document.Enclosure.Reliefs(0).ReliefType = dortaRa.enReliefType.rtRoundDoor
+            Document.Enclosure.Reliefs(0).ReliefType = dortaRa.enReliefType.roundDoor
         End If
         If rbDoor.Checked And rbRect.Checked Then
-            Document.Enclosure.Reliefs(0).ReliefType = dortaRa.enReliefType.rtRectDoor
+            Document.Enclosure.Reliefs(0).ReliefType = dortaRa.enReliefType.rectDoor
         End If
         If rbLid.Checked And rbRound.Checked Then
-            Document.Enclosure.Reliefs(0).ReliefType = dortaRa.enReliefType.rtRoundLid
+            Document.Enclosure.Reliefs(0).ReliefType = dortaRa.enReliefType.roundLid
         End If
         If rbLid.Checked And rbRect.Checked Then
-            Document.Enclosure.Reliefs(0).ReliefType = dortaRa.enReliefType.rtRectLid
+            Document.Enclosure.Reliefs(0).ReliefType = dortaRa.enReliefType.rectLid
         End If
 
         lblAe.Text = "-"

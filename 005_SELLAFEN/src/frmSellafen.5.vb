@@ -86,7 +86,7 @@ Partial Public Class frmSellafen
         ' The density includes the dust concentration and falls each step by the expelled mass.
         Dim Rho As Double = ptbAirDensity.Value + vessel.Dust.DustConc
 
-        If vessel.Reliefs(0).ReliefType = enReliefType.LidRound Then
+        If vessel.Reliefs(0).ReliefType = enReliefType.roundLid Then
             mR = MassReliefTot
             rD = DmDeckel / 2
             cWD = 1.17
@@ -102,7 +102,7 @@ Partial Public Class frmSellafen
             sigfk1 = vessel.Reliefs(0).Mass / vessel.Reliefs(0).Ae
             k = (DmDeckel / 2) ^ 2
         End If
-        If vessel.Reliefs(0).ReliefType = enReliefType.LidRectangular Then
+        If vessel.Reliefs(0).ReliefType = enReliefType.rectLid Then
             mR = MassReliefTot
             p = RopeSideA / 2
             If RopeSideA >= RopeSideB Then
@@ -161,13 +161,13 @@ Partial Public Class frmSellafen
             If br = True OrElse Not (hp <= RStat * 10 ^ 5) Then
 
                 ' Open Area function of stroke and length of lip
-                If vessel.Reliefs(0).ReliefType = enReliefType.LidRound Then
+                If vessel.Reliefs(0).ReliefType = enReliefType.roundLid Then
                     ' sqrt(4π·area) is the perimeter of a circle with that area, so the open area
                     ' is perimeter times lift above the lip. Example: 1 m² per vent, lift 0.15 and
                     ' lip 0.05 give 3.545 × 0.10 ≈ 0.354 m².
                     HFD = Math.Sqrt(4 * Math.PI * AreaEncl / NumReliefs) * (StartWeg - RopeLip)
                 End If
-                If vessel.Reliefs(0).ReliefType = enReliefType.LidRectangular Then
+                If vessel.Reliefs(0).ReliefType = enReliefType.rectLid Then
                     ' Treats Opening as one side length a, so the factor is the perimeter 2a +
                     ' 2·(area/a).
                     HFD = (2 * StutzenFl + 2 * AreaEncl / (StutzenFl * NumReliefs)) * (StartWeg - RopeLip)
@@ -220,12 +220,12 @@ Partial Public Class frmSellafen
                 hp1 = PAmbient * Math.Exp(-1 / 2 * ((Math.Abs(cii + Cdst / 2 - 3 / 2 * m0) / Sigma) ^ 2)) * 10 ^ 5
 
                 ' Open Area function of stroke and length of lip (t+dt/2)
-                If vessel.Reliefs(0).ReliefType = enReliefType.LidRound Then
+                If vessel.Reliefs(0).ReliefType = enReliefType.roundLid Then
                     ' Position at the half step: x + v·dt/2 + a·(dt/2)²/2, since 0.25·mD =
                     ' a·dt²/8.
                     HFD1 = Math.Sqrt(4 * Math.PI * AreaEncl / NumReliefs) * (StartWeg + 0.5 * Geschwindigkeit1 * Cdst + 0.25 * mD - RopeLip)
                 End If
-                If vessel.Reliefs(0).ReliefType = enReliefType.LidRectangular Then
+                If vessel.Reliefs(0).ReliefType = enReliefType.rectLid Then
                     HFD1 = (2 * StutzenFl + 2 * AreaEncl / (StutzenFl * NumReliefs)) * (StartWeg + 0.5 * Geschwindigkeit1 * Cdst + 0.25 * mD - RopeLip)
                 End If
                 If HFD1 >= AreaEncl / NumReliefs Then
@@ -282,11 +282,11 @@ Partial Public Class frmSellafen
                 hp2 = PAmbient * Math.Exp(-1 / 2 * ((Math.Abs(cii + Cdst - 3 / 2 * m0) / Sigma) ^ 2)) * 10 ^ 5
 
                 ' Open Area function of stroke and length of lip
-                If vessel.Reliefs(0).ReliefType = enReliefType.LidRound Then
+                If vessel.Reliefs(0).ReliefType = enReliefType.roundLid Then
                     ' Full-step position x + v·dt + mD1It2, with mD1It2 taken as a·dt²/2.
                     HFD2 = Math.Sqrt(4 * Math.PI * AreaEncl / NumReliefs) * (StartWeg + Geschwindigkeit1 * Cdst + mD1It2 - RopeLip)
                 End If
-                If vessel.Reliefs(0).ReliefType = enReliefType.LidRectangular Then
+                If vessel.Reliefs(0).ReliefType = enReliefType.rectLid Then
                     HFD2 = (2 * StutzenFl + 2 * AreaEncl / (StutzenFl * NumReliefs)) * (StartWeg + Geschwindigkeit1 * Cdst + mD1It2 - RopeLip)
                 End If
                 If HFD2 >= AreaEncl / NumReliefs Then
@@ -680,16 +680,16 @@ EndOpen:
 
             chkEditKinematicProps.Checked = .EditKinematicProps
             With .Enclosure.Reliefs(0)
-                If (.ReliefType = enReliefType.DoorRectangular) Then
+                If (.ReliefType = enReliefType.rectDoor) Then
                     rbDoor.Checked = True
                     rbRect.Checked = True
-                ElseIf (.ReliefType = enReliefType.LidRectangular) Then
+                ElseIf (.ReliefType = enReliefType.rectLid) Then
                     rbLid.Checked = True
                     rbRect.Checked = True
-                ElseIf (.ReliefType = enReliefType.DoorRound) Then
+                ElseIf (.ReliefType = enReliefType.roundDoor) Then
                     rbDoor.Checked = True
                     rbRound.Checked = True
-                ElseIf (.ReliefType = enReliefType.LidRound) Then
+                ElseIf (.ReliefType = enReliefType.roundLid) Then
                     rbLid.Checked = True
                     rbRound.Checked = True
                 End If

@@ -759,8 +759,8 @@ Partial Public Class frmSellafen
         Jas = Document.Enclosure.Reliefs(0).Inertia
         Js = Document.Enclosure.Reliefs(0).InertiaCM
 
-        If Document.Enclosure.Reliefs(0).ReliefType = enReliefType.Round Or _
-           Document.Enclosure.Reliefs(0).ReliefType = enReliefType.Drum Then
+        If Document.Enclosure.Reliefs(0).ReliefType = enReliefType.roundDoor Or _
+           Document.Enclosure.Reliefs(0).ReliefType = enReliefType.rectDoor Then
 
             'Winkelgeschwindigkeit finden
             iIndex = UBound(omega)

@@ -26,8 +26,8 @@ Partial Public Class frmSellafen
         Dim mp As Double = Fe.Mass 'masa plug,klapje..
         Dim Ae1 As Double
         ' Lids start the drag angle at 0 whatever sw is; the launch velocity still uses sw.
-        If Fe.ReliefType = dortaRa.enReliefType.RectangularLid Or
-             Fe.ReliefType = dortaRa.enReliefType.RoundLid Then
+        If Fe.ReliefType = dortaRa.enReliefType.rectLid Or
+             Fe.ReliefType = dortaRa.enReliefType.roundLid Then
             Ae1 = 0
         Else : Ae1 = sw
         End If
@@ -300,17 +300,17 @@ Partial Public Class frmSellafen
             ' Each relief type removes the template regions that do not apply to it; lids also
             ' drop DoorRegion.
             Select Case Document.Enclosure.Reliefs(0).ReliefType
-                Case dortaRa.enReliefType.Rectangular
+                Case dortaRa.enReliefType.rectDoor
                     Report.WriteValue("ReliefType", My.Resources.sRectDoor)
                     Report.DeleteRegion("RoundRelief")
-                Case dortaRa.enReliefType.RectangularLid
+                Case dortaRa.enReliefType.rectLid
                     Report.WriteValue("ReliefType", My.Resources.sRectLid)
                     Report.DeleteRegion("RoundRelief")
                     Report.DeleteRegion("DoorRegion")
-                Case dortaRa.enReliefType.Round
+                Case dortaRa.enReliefType.roundDoor
                     Report.WriteValue("ReliefType", My.Resources.sRoundDoor)
                     Report.DeleteRegion("RectRelief")
-                Case dortaRa.enReliefType.RoundLid
+                Case dortaRa.enReliefType.roundLid
                     Report.WriteValue("ReliefType", My.Resources.sRoundLid)
                     Report.DeleteRegion("RectRelief")
                     Report.DeleteRegion("DoorRegion")

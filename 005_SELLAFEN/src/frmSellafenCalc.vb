@@ -173,13 +173,13 @@ Partial Public Class frmSellafen
         If Not tabSteps.Contains(tabPressure) Then tabSteps.TabPages.Add(tabPressure)
         ' FlapB and FlapC go to rungkutKlappe, and LidD and LidE go to rungkutDeckel. Other relief
         ' types get no motion calculation.
-        If Document.Enclosure.Reliefs(0).ReliefType = enReliefType.FlapB Then
+        If Document.Enclosure.Reliefs(0).ReliefType = enReliefType.roundDoor Then
             rungkutKlappe(Vessel)
-        ElseIf Document.Enclosure.Reliefs(0).ReliefType = enReliefType.FlapC Then
+        ElseIf Document.Enclosure.Reliefs(0).ReliefType = enReliefType.rectDoor Then
             rungkutKlappe(Vessel)
-        ElseIf Document.Enclosure.Reliefs(0).ReliefType = enReliefType.LidD Then
+        ElseIf Document.Enclosure.Reliefs(0).ReliefType = enReliefType.roundLid Then
             rungkutDeckel(Vessel)
-        ElseIf Document.Enclosure.Reliefs(0).ReliefType = enReliefType.LidE Then
+        ElseIf Document.Enclosure.Reliefs(0).ReliefType = enReliefType.rectLid Then
             rungkutDeckel(Vessel)
         End If
 
@@ -256,7 +256,7 @@ Partial Public Class frmSellafen
             schritt = 0
             punkt = 0
             winkelGeschw = 0
-            If vessel.Reliefs(0).ReliefType = enReliefType.FlapB Then
+            If vessel.Reliefs(0).ReliefType = enReliefType.roundDoor Then
                 ' Parallel-axis shift: the hinge inertia minus m·s² gives the inertia about the
                 ' centre of gravity, which the tangential force uses.
                 massentraegheit = momDeckelMitKlappe - masse * (schwerpunktLaenge ^ 2)
@@ -271,7 +271,7 @@ Partial Public Class frmSellafen
                 ' m.
                 dEq = 2 * Math.Sqrt(Ae / Math.PI)
             End If
-            If vessel.Reliefs(0).ReliefType = enReliefType.FlapC Then
+            If vessel.Reliefs(0).ReliefType = enReliefType.rectDoor Then
                 massentraegheit = momDeckelMitKlappe - masse * (schwerpunktLaenge ^ 2)
                 ' The side ratio is always ≥ 1. Example: 2 m by 1 m gives cZ = 1.1549 + 0.0278 -
                 ' 0.0343 ≈ 1.148.
@@ -311,7 +311,7 @@ Partial Public Class frmSellafen
                     '1. Stufe
                     xZ1 = abstandKante / Math.Cos(win) - abstandKante
                     xQ1 = abstandKante / (2 * Math.Cos(win)) + laengeDruck / 2
-                    If vessel.Reliefs(0).ReliefType = enReliefType.FlapB Then
+                    If vessel.Reliefs(0).ReliefType = enReliefType.roundDoor Then
                         abstroemFl1 = dEq * Math.PI * ((dEq / 2 + abstandKante) * Math.Sin(win) - Auslaufmoment)
                         If 2 * xZ1 * radius - xZ1 ^ 2 <= 0 Then
                             projFl1 = 0
@@ -324,7 +324,7 @@ Partial Public Class frmSellafen
                             projFl1 = (flaeche - (radius ^ 2 * winkelKreis1 - radius * sinus1 * radius * Math.Cos(winkelKreis1))) * Math.Cos(win)
                         End If
                     End If
-                    If vessel.Reliefs(0).ReliefType = enReliefType.FlapC Then
+                    If vessel.Reliefs(0).ReliefType = enReliefType.rectDoor Then
                         abstroemFl1 = 2 * seitenB * spaltBreite * Math.Sin(win / 2) + spaltBreite ^ 2 * Math.Sin(win) + 2 * (seitenA + seitenB) * (abstandKante * Math.Sin(win) - Auslaufmoment)
                         projFl1 = flaeche - xZ1 * seitenB
                     End If
@@ -362,7 +362,7 @@ Partial Public Class frmSellafen
                     ' The stage 2 angle is win + ω·dt/2 + k1/4, the Nyström midpoint.
                     xZ2 = abstandKante / Math.Cos(win + 0.5 * winkelGeschw * dt + 0.25 * k1) - abstandKante
                     xQ2 = abstandKante / (2 * Math.Cos(win + 0.5 * winkelGeschw * dt + 0.25 * k1)) + laengeDruck / 2
-                    If vessel.Reliefs(0).ReliefType = enReliefType.FlapB Then
+                    If vessel.Reliefs(0).ReliefType = enReliefType.roundDoor Then
                         abstroemFl2 = dEq * Math.PI * ((dEq / 2 + abstandKante) * Math.Sin(win + 0.5 * winkelGeschw * dt + 0.25 * k1) - Auslaufmoment)
                         If 2 * xZ2 * radius - xZ2 ^ 2 <= 0 Then
                             projFl2 = 0
@@ -372,7 +372,7 @@ Partial Public Class frmSellafen
                             projFl2 = (flaeche - (radius ^ 2 * winkelKreis2 - radius * sinus2 * radius * Math.Cos(winkelKreis2))) * Math.Cos(win + 0.5 * winkelGeschw * dt + 0.25 * k1)
                         End If
                     End If
-                    If vessel.Reliefs(0).ReliefType = enReliefType.FlapC Then
+                    If vessel.Reliefs(0).ReliefType = enReliefType.rectDoor Then
                         abstroemFl2 = 2 * seitenB * spaltBreite * Math.Sin((win + 0.5 * winkelGeschw * dt + 0.25 * k1) / 2) + spaltBreite ^ 2 * Math.Sin(win + 0.5 * winkelGeschw * dt + 0.25 * k1) + 2 * (seitenA + seitenB) * (abstandKante * Math.Sin(win + 0.5 * winkelGeschw * dt + 0.25 * k1) - Auslaufmoment)
                         projFl2 = flaeche - xZ2 * seitenB
                     End If
@@ -402,7 +402,7 @@ Partial Public Class frmSellafen
                     pdruck4 = pRed * Math.Exp(-0.5 * ((Math.Abs(zeit + dt - 1.5 * tmax) / wTrim) ^ 2)) * 100000
                     xZ4 = abstandKante / Math.Cos(win + winkelGeschw * dt + k3) - abstandKante
                     xQ4 = abstandKante / (2 * Math.Cos(win + winkelGeschw * dt + k3)) + laengeDruck / 2
-                    If vessel.Reliefs(0).ReliefType = enReliefType.FlapB Then
+                    If vessel.Reliefs(0).ReliefType = enReliefType.roundDoor Then
                         abstroemFl4 = dEq * Math.PI * ((dEq / 2 + abstandKante) * Math.Sin(win + winkelGeschw * dt + k3) - Auslaufmoment)
                         If 2 * xZ4 * radius - xZ4 ^ 2 <= 0 Then
                             projFl4 = 0
@@ -412,7 +412,7 @@ Partial Public Class frmSellafen
                             projFl4 = (flaeche - (radius ^ 2 * winkelKreis4 - radius * sinus4 * radius * Math.Cos(winkelKreis4))) * Math.Cos(win + winkelGeschw * dt + k3)
                         End If
                     End If
-                    If vessel.Reliefs(0).ReliefType = enReliefType.FlapC Then
+                    If vessel.Reliefs(0).ReliefType = enReliefType.rectDoor Then
                         abstroemFl4 = 2 * seitenB * spaltBreite * Math.Sin((win + winkelGeschw * dt + k3) / 2) + spaltBreite ^ 2 * Math.Sin(win + winkelGeschw * dt + k3) + 2 * (seitenA + seitenB) * (abstandKante * Math.Sin(win + winkelGeschw * dt + k3) - Auslaufmoment)
                         projFl4 = flaeche - xZ4 * seitenB
                     End If
