@@ -201,6 +201,9 @@ Partial Public Class frmSellafen
 
         Me.tabBasicInput.Focus()
         Me.tabSteps.SelectedTab = Me.tabBasicInput
+        ' Under Mono the page that moves up to the selected index when the first page is removed
+        ' stays hidden, so it is shown here.
+        Me.tabBasicInput.Show()
 
         'Korrektes laden der Tabs nach setzen der Sprache im Optionen-Menu!
         tabSteps.TabPages.Add(tabHinge)

@@ -468,6 +468,8 @@ rbPressure.CheckedChanged
 
     End Sub
     Private Sub btnCancelVentArea_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnCancelVentArea.Click
+        ' Mono throws when the page holding the focus is removed, so the tab strip takes it first.
+        tabSteps.Focus()
         tabSteps.TabPages.Remove(tabCalcAe)
     End Sub
     Private Sub btnUseVentArea_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnUseVentArea.Click

@@ -486,6 +486,8 @@ EndOpen:
     Private Sub CancelSettings(ByVal sender As Object, ByVal e As EventArgs) Handles btnCancelSettings.Click
         ' Reloading discards edits left in the controls.
         LoadSettings()
+        ' Mono throws when the page holding the focus is removed, so the tab strip takes it first.
+        tabSteps.Focus()
         tabSteps.TabPages.Remove(tabOptions)
     End Sub  ' CancelSettings
 
@@ -553,6 +555,8 @@ EndOpen:
 
         ' Reloads so the report picks up the saved template path.
         LoadSettings()
+        ' Mono throws when the page holding the focus is removed, so the tab strip takes it first.
+        tabSteps.Focus()
         tabSteps.TabPages.Remove(tabOptions)
     End Sub ' SaveSettings
 
@@ -693,9 +697,9 @@ EndOpen:
                     rbLid.Checked = True
                     rbRound.Checked = True
                 End If
+                ptxPstat.Value = .Pstat
                 BasicValuesChanged(Me, Nothing)
 
-                ptxPstat.Value = .Pstat
                 ptxMass.Value = .Mass
                 'on change of radio button the default Length and Diameter of the relief is set, thus
                 ' the following values override the default values
@@ -777,6 +781,7 @@ EndOpen:
                         If .EModule <> 0 Then ptbEMod.Value = .EModule
 
                     End With
+                    Document.Rope = .Rope
                 Else
                     tabSteps.TabPages.Remove(tabRope)
                 End If
@@ -786,7 +791,7 @@ EndOpen:
             If Not (.VolumeSegments Is Nothing) Then
                 ' Only the first segment is checked; a positive volume there shows the designer
                 ' page.
-                If .VolumeSegments(0).Volume > 0 Then
+                If .VolumeSegments.Count > 0 AndAlso .VolumeSegments(0).Volume > 0 Then
                     VolumeDesigner1.SetVolumeSegments(.VolumeSegments)
                     tabSteps.TabPages.Add(tabVolDesigner)
                 End If

@@ -92,7 +92,7 @@ Partial Public Class frmSellafen
         Me.ptxBoltDiameter.Value = 0
         Me.ptxHingeA.Value = 0
         Me.ptxHingeB.Value = 0
-        Me.ptxHingeB.Value = 0
+        Me.ptxHingeD.Value = 0
         Me.cmbBoltMaterial.SelectedIndex = -1
         Me.tabSteps.TabPages.Remove(Me.tabHinge)
 
