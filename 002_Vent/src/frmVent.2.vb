@@ -8,7 +8,6 @@ Partial Public Class frmVent
     Private Report As New melnedorReportManager
 
     Private bDocDirty As Boolean = False
-    Private Property DocDirty As Boolean
 
     Public Sub New()
 

@@ -565,8 +565,8 @@ Partial Public Class frmVent
         ' The volume designer picture and data are reported only for exactly one segment whose
         ' type is neither Custom nor Modular.
         If VolumeDesigner1.GetVolumeSegments.Count = 1 Then
-            If VolumeDesigner1.GetVolumeSegments(0).SegmentType <> enVolSegType.Custom And _
-                VolumeDesigner1.GetVolumeSegments(0).SegmentType <> enVolSegType.Modular Then
+            If VolumeDesigner1.GetVolumeSegments(0).SegmentType <> enVolSegType.Cube And _
+                VolumeDesigner1.GetVolumeSegments(0).SegmentType <> enVolSegType.Zylinder Then
 
                 If chkShowVolDesInProtocol.Checked Then
                     If Not chkImageAsBase64.Checked Then
@@ -593,24 +593,24 @@ Partial Public Class frmVent
                         Report.DeleteRegion("FlamePath")
                     Else
                         Select Case VolumeDesigner1.GetVolumeSegments(0).FlamePathDirection
-                            Case enFlamePathDirection.Vertikal
+                            Case enFlamePathDirection.vertical
                                 Report.WriteValue("FlamePathDir", My.Resources.sReportFlamePathVertical)
                             Case enFlamePathDirection.Horizontal
                                 Report.WriteValue("FlamePathDir", My.Resources.sReportFlamePathHorizontal)
-                            Case enFlamePathDirection.Bottom_up
+                            Case enFlamePathDirection.bottomup
                                 Report.WriteValue("FlamePathDir", My.Resources.sReportFlamePathBottomUp)
-                            Case enFlamePathDirection.Top_down
+                            Case enFlamePathDirection.topdown
                                 Report.WriteValue("FlamePathDir", My.Resources.sReportFlamePathTopDown)
-                            Case enFlamePathDirection.Right_left
+                            Case enFlamePathDirection.rightleft
                                 Report.WriteValue("FlamePathDir", My.Resources.sReportFlamePathRightLeft)
-                            Case enFlamePathDirection.Front_Back
+                            Case enFlamePathDirection.frontback
                                 Report.WriteValue("FlamePathDir", My.Resources.sReportFlamePathFrontBack)
                         End Select
 
                     End If
                     Select Case VolumeDesigner1.GetVolumeSegments(0).SegmentType
 
-                        Case enVolSegType.Filter1, enVolSegType.Filter2
+                        Case enVolSegType.FilterCube, enVolSegType.FilterZylinder
                             Report.WriteValue("CrudeAirVol", VolumeDesigner1.FilterCrudeGasVol, 2)
                             Report.WriteValue("CleanAirVol", VolumeDesigner1.FilterCleanAirVol, 2)
                             Report.WriteValue("FilterVol", VolumeDesigner1.FilterVolume, 2)
@@ -618,7 +618,7 @@ Partial Public Class frmVent
 
                         Case enVolSegType.Conveyor
                             Report.DeleteRegion("FilterData")
-                        Case enVolSegType.Cyclone, enVolSegType.Ellipse, enVolSegType.Rectange, enVolSegType.Triangle
+                        Case enVolSegType.Cyclone, enVolSegType.VesselCubeTopVenting, enVolSegType.VesselCubeSideVenting, enVolSegType.VesselZylinderTopVenting, enVolSegType.VesseZylinderSideVenting, enVolSegType.Room
                             Report.DeleteRegion("FilterData")
                         Case enVolSegType.TubeBundelFilter
                             Report.DeleteRegion("FilterData")

@@ -96,14 +96,14 @@ Partial Public Class frmVent
                 ptbCd.Value = .Reliefs(0).Cd
                 ptbFSH.Value = .Reliefs(0).FSH
                 ptbPstat.Value = .Reliefs(0).Pstat
-                If .Reliefs(0).ReliefType = enReliefType.Rupture Then
+                If .Reliefs(0).ReliefType = enReliefType.burstDisk Then
                 Else
                     rbFlap.Checked = True
                     ' Ef is stored as a fraction and shown as a percentage: 0.7 shows as 70.
                     ptbEf.Value = .Reliefs(0).Ef * 100.0
                 End If
-                If .Reliefs(0).VentingDirection = enVentingDirection.Horizonal Then rbHorizontalVenting.Checked = True
-                If .Reliefs(0).VentingDirection = enVentingDirection.Vertical Then rbVerticalVenting.Checked = True
+                If .Reliefs(0).VentingDirection = enVentingDirection.horizontal Then rbHorizontalVenting.Checked = True
+                If .Reliefs(0).VentingDirection = enVentingDirection.vertical Then rbVerticalVenting.Checked = True
                 If Not .Reliefs(0).VentDuct Is Nothing Then
                     ptbVentDuctLen.Value = .Reliefs(0).VentDuct.Length
                     ptbVentDuctDiam.Value = .Reliefs(0).VentDuct.Diameter
@@ -116,17 +116,17 @@ Partial Public Class frmVent
                 End If
 
                 ' Dustcloud-Type
-                If .Dust.DustCloudType = enDustCloudType.Homogen Then rbHomogen.Checked = True
-                If .Dust.DustCloudType = enDustCloudType.InRadialDirection Then rbAxialRelease.Checked = True
-                If .Dust.DustCloudType = enDustCloudType.FreeFalling Then rbFreeFalling.Checked = True
-                If .Dust.DustCloudType = enDustCloudType.InTangentialDirection Then rbTangentialRelease.Checked = True
+                If .Dust.DustCloudType = enDustCloudType.homogeneous Then rbHomogen.Checked = True
+                If .Dust.DustCloudType = enDustCloudType.pneumAxial Then rbAxialRelease.Checked = True
+                If .Dust.DustCloudType = enDustCloudType.freeFalling Then rbFreeFalling.Checked = True
+                If .Dust.DustCloudType = enDustCloudType.pneumTangent Then rbTangentialRelease.Checked = True
 
                 ' Ducts
                 ptbFillPipeDiam.Value = .PipeDiameter
                 ptbFillPipeSpeed.Value = .AirSpeed
                 ptbProductDischarge.Value = .ProductDischarge
-                If .VentingMethod = enVentingMethod.AlongPipe Then rbAlongVenting.Checked = True
-                If .VentingMethod = enVentingMethod.EndOfPipeSection Then rbEndVenting.Checked = True
+                If .VentingMethod = enVentingMethod.AlongVenting Then rbAlongVenting.Checked = True
+                If .VentingMethod = enVentingMethod.EndVenting Then rbEndVenting.Checked = True
                 ptbQin.Value = .Qin
                 ptbAin.Value = .Ain
                 ptbQair.Value = .Qair
@@ -279,7 +279,7 @@ Partial Public Class frmVent
         ' Dhe updates, but ClearResults still runs.
         Try
             Select Case Document.VolumeSegments.Item(0).SegmentType
-                Case enVolSegType.HorizontalCylinder, enVolSegType.Sphere, enVolSegType.VerticalCylinder, enVolSegType.Prism_triangle_orthog, enVolSegType.Prism_quadrangle_orthog, enVolSegType.Prism_hexagonal_orthog
+                Case enVolSegType.VesselCubeTopVenting, enVolSegType.VesselCubeSideVenting, enVolSegType.VesselZylinderTopVenting, enVolSegType.VesseZylinderSideVenting
                     rbVessel.Checked = True
                 Case enVolSegType.Room
                     rbRoom.Checked = True
@@ -296,7 +296,7 @@ Partial Public Class frmVent
                     ptbAs.Value = VolumeDesigner1.Ai
             End Select
 
-            If Document.VolumeSegments.Item(0).SegmentType = enVolSegType.VentingDuct Then
+            If Document.VolumeSegments.Item(0).SegmentType = enVolSegType.Cyclone Then
                 ptbVentDuctLen.Value = VolumeDesigner1.VentDuctLength
                 ' This turns the duct area back into a round diameter, d = sqrt(4A/pi); A = 0.785
                 ' gives about 1.0.

@@ -13,6 +13,8 @@ Public Enum enVolSegType
     FilterZylinder
     Cyclone
     Room
+    Conveyor
+    TubeBundelFilter
 End Enum
 
 Public Enum enVolumeAddType
