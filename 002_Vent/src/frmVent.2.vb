@@ -156,6 +156,12 @@ Partial Public Class frmVent
         grpVentingWay.Location = Me.GroupBox5.Location
         grpVentingWay.BringToFront()
 
+        ' The venting device and the method-specific inputs stand on the form itself: they go to
+        ' the input tab, at the places the resources give them there.
+        For Each c As Control In New Control() {GroupBox6, ptbSu, pnlDustC, pnlGammab, ptbPinit, ptbAobs, ptbCd, ptbFSH, ptbDistIgnVent, ptbVesselDiam, ptbAcs}
+            c.Parent = tabInput
+        Next
+
 
         ' Load settings file
         LoadSettings()

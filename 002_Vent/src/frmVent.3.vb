@@ -499,7 +499,7 @@ Partial Public Class frmVent
                 P_End = ptbPEndVessel.Value + Vessel.P0
 
             End If
-            If P_Start < Vessel.Reliefs(0).Pstat Then P_Start = Vessel.Reliefs(0).Pstat  ' plot Ae from pstat to pmax
+            If P_Start < Vessel.Reliefs(0).Pstat And Vessel.Reliefs(0).Pstat < P_End Then P_Start = Vessel.Reliefs(0).Pstat  ' plot Ae from pstat to pmax
 
             Dim dP As Double
             ' The step is the span divided by the point count. For example, 0.1 to 1.1 bar with
