@@ -314,6 +314,7 @@ Partial Public Class frmVent
         Call VolumeDesigner1_ValuesChanged()
     End Sub
     Private Sub CloseVolumeDesigner(sender As Object, e As System.EventArgs) Handles btnCloseVolumeDesigner.Click
+        tabSteps.SelectedTab = tabInput ' under Mono, removing the selected last page throws
         tabSteps.TabPages.Remove(tabVolDes)
     End Sub
     Private Sub btnDeleteVolSegs_Click(sender As System.Object, e As System.EventArgs) Handles btnDeleteVolSegs.Click
@@ -326,6 +327,7 @@ Partial Public Class frmVent
             End Try
 
             VolumeDesigner1.SetVolumeSegments(New List(Of VolumeSegment))
+            tabSteps.SelectedTab = tabInput ' under Mono, removing the selected last page throws
             tabSteps.TabPages.Remove(tabVolDes)
         End If
     End Sub
@@ -403,10 +405,12 @@ Partial Public Class frmVent
     Private Sub CancelSettingsClick(sender As Object, e As System.EventArgs) Handles btnCancelSettings.Click
         ' Reloading puts back the stored values, which discards edits made on the tab.
         Call LoadSettings()
+        tabSteps.SelectedTab = tabInput ' under Mono, removing the selected last page throws
         tabSteps.TabPages.Remove(tabOptions)
     End Sub
     Private Sub btnSaveSettings_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSaveSettings.Click
         Call SaveSettings()
+        tabSteps.SelectedTab = tabInput ' under Mono, removing the selected last page throws
         tabSteps.TabPages.Remove(tabOptions)
     End Sub
     Private Sub TemplateReportFileSearch(sender As Object, e As EventArgs) Handles btnTemplateReportFileSearch.Click

@@ -306,6 +306,7 @@ Partial Public Class frmVent
     End Sub
 
     Private Sub btnCloseVarAnal_Click(sender As Object, e As EventArgs) Handles btnCloseVarAnal.Click
+        tabSteps.SelectedTab = tabInput ' under Mono, removing the selected last page throws
         tabSteps.TabPages.Remove(tabVarAnal)
     End Sub
 

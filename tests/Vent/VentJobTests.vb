@@ -67,6 +67,7 @@ Public Class VentJobTests
     Public Sub CalculatesWithEachMethodForVesselAndRoom(method As Integer, room As Boolean)
         OnVent(Sub(frm)
                    ChooseMethod(frm, method)
+                   frm.ptbVentCount.Value = 1
                    If room Then
                        frm.rbRoom.Checked = True
                        frm.ptbL1.Value = 4
@@ -195,11 +196,13 @@ Public Class VentJobTests
                    Assert.Equal(address, settings.sUserAddress)
                    Assert.DoesNotContain(frm.tabOptions, frm.tabSteps.TabPages.Cast(Of TabPage))
 
+                   frm.tabSteps.SelectedTab = frm.tabReport
                    frm.btnProtokollOptions.PerformClick()
                    frm.txtUserAddress.Text = "Saved address"
                    frm.btnSaveSettings.PerformClick()
                    Assert.Equal("Saved address", settings.sUserAddress)
 
+                   frm.tabSteps.SelectedTab = frm.tabReport
                    frm.btnProtokollOptions.PerformClick()
                    FileDialogAnswer.Answering(template, Sub() frm.btnReportTemplateExport.PerformClick())
                    Assert.Equal(Vent.My.Resources.VentReport, File.ReadAllText(template))
