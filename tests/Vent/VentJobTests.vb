@@ -38,6 +38,7 @@ Public Class VentJobTests
     End Function
 
     Friend Shared Function Calculate(frm As frmVent) As List(Of String)
+        frm.tabSteps.SelectedTab = frm.tabInput
         Return ModalAnswer.Answering(Sub() frm.btnCalculate.PerformClick(), DialogResult.Yes)
     End Function
 
