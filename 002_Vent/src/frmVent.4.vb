@@ -103,7 +103,7 @@ Partial Public Class frmVent
                     ptbEf.Value = .Reliefs(0).Ef * 100.0
                 End If
                 If .Reliefs(0).VentingDirection = enVentingDirection.horizontal Then rbHorizontalVenting.Checked = True
-                If .Reliefs(0).VentingDirection = enVentingDirection.vertical Then rbVerticalVenting.Checked = True
+                If .Reliefs(0).VentingDirection = enVentingDirection.Vertical Then rbVerticalVenting.Checked = True
                 If Not .Reliefs(0).VentDuct Is Nothing Then
                     ptbVentDuctLen.Value = .Reliefs(0).VentDuct.Length
                     ptbVentDuctDiam.Value = .Reliefs(0).VentDuct.Diameter
