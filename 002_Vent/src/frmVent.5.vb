@@ -83,7 +83,9 @@ Partial Public Class frmVent
     End Sub
 
     ''' <summary>
-    ''' An input has changed: the old results go and the document counts as changed.
+    ''' An input has changed: the old results go and the document counts as changed. The demo keeps
+    ''' no document (its project group is disabled), so there it stays unchanged and closing offers
+    ''' no save.
     ''' </summary>
     Private Sub ClearResults()
         For Each lbl As Label In New Label() {lblPredmax, lblAe, lblFR, lblFL, lblFw, lblPextMax, lblRs, lblTd, lblImpulse}
@@ -92,7 +94,7 @@ Partial Public Class frmVent
         tabSteps.TabPages.Remove(tabResult)
         tabSteps.TabPages.Remove(tabReport)
         tabSteps.TabPages.Remove(tabErrList)
-        DocDirty = True
+        DocDirty = bFull
     End Sub
 
     Private Sub Swap(ByRef a As Double, ByRef b As Double)

@@ -22,14 +22,14 @@ Public Class VentRuleTests
     End Function
 
     <Fact>
-    Public Sub AnInputChangeClearsTheResultsAndMarksTheDocumentChanged()
+    Public Sub AnInputChangeClearsTheResultsAndTheDemoOffersNoSaveOnClosing()
         VentJobTests.OnVent(Sub(frm)
                                 VentJobTests.Calculate(frm)
-                                VentJobTests.Member(frm, "set_DocDirty", False)
                                 Enter(frm.ptbPstat, 0.05)
                                 Assert.Equal({frm.tabInput}, frm.tabSteps.TabPages.Cast(Of TabPage))
                                 Assert.Equal("", frm.lblAe.Text)
-                                Assert.True(CBool(VentJobTests.Member(frm, "DocDirty")))
+                                Assert.False(CBool(VentJobTests.Member(frm, "DocDirty")))
+                                Assert.Empty(ModalAnswer.Answering(Sub() frm.Close(), DialogResult.Yes))
                             End Sub)
     End Sub
 
