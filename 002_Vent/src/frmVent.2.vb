@@ -8,7 +8,6 @@ Partial Public Class frmVent
     Private Report As New melnedorReportManager
 
     Private bDocDirty As Boolean = False
-    Private Property DocDirty As Boolean
 
     Public Sub New()
 
@@ -156,6 +155,12 @@ Partial Public Class frmVent
         ' grpVentingWay takes GroupBox5's place inside grpVentDevice.
         grpVentingWay.Location = Me.GroupBox5.Location
         grpVentingWay.BringToFront()
+
+        ' The venting device and the method-specific inputs stand on the form itself: they go to
+        ' the input tab, at the places the resources give them there.
+        For Each c As Control In New Control() {GroupBox6, ptbSu, pnlDustC, pnlGammab, ptbPinit, ptbAobs, ptbCd, ptbFSH, ptbDistIgnVent, ptbVesselDiam, ptbAcs}
+            c.Parent = tabInput
+        Next
 
 
         ' Load settings file
