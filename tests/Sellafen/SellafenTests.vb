@@ -15,6 +15,7 @@ Public Class SellafenTests
 
     Private Shared ReadOnly DataFile As String = My.Computer.FileSystem.SpecialDirectories.MyDocuments & "\SelraDor\Data\SELLAFEN_Data.xml"
     Private ReadOnly oldData As String
+    Private ReadOnly made As New List(Of String)
 
     Public Sub New()
         Directory.CreateDirectory(Path.GetDirectoryName(DataFile))
@@ -24,6 +25,7 @@ Public Class SellafenTests
 
     Public Sub Dispose() Implements IDisposable.Dispose
         If oldData Is Nothing Then File.Delete(DataFile) Else File.WriteAllText(DataFile, oldData)
+        made.ForEach(AddressOf File.Delete)
     End Sub
 
     Private Shared Function StartedForm() As frmSellafen
@@ -76,9 +78,12 @@ Public Class SellafenTests
         Return CType(GetType(frmSellafen).GetField("Document", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(frm), SellafenDocument)
     End Function
 
-    Private Shared Function TempFile(extension As String) As String
-        Return Path.Combine(Path.GetTempPath(), Path.GetRandomFileName() & extension)
+    Private Function TempFile(extension As String) As String
+        made.Add(Path.Combine(Path.GetTempPath(), Path.GetRandomFileName() & extension))
+        Return made.Last()
     End Function
+
+    Private Shared ReadOnly TempReport As String = Path.Combine(My.Computer.FileSystem.SpecialDirectories.Temp, "SELLAFENReportTMP.html")
 
     ' ---- the jobs ----
 
@@ -180,7 +185,6 @@ Public Class SellafenTests
             Click(frm.btnHinge)
             Assert.Same(frm.tabHinge, frm.tabSteps.SelectedTab)
             Assert.Equal(360.0, frm.ptxRm.Value)
-            frm.txtHingeCount.Text = "2"
             Click(frm.btnStandardHingeBolt)
             Assert.True(frm.ptxBoltDiameter.Value > 0)
             Assert.Equal(Math.Round(1.6 * frm.ptxBoltDiameter.Value, 2), frm.ptxHingeB.Value, 2)
@@ -244,9 +248,13 @@ Public Class SellafenTests
         Using frm As frmSellafen = StartedForm()
             Click(frm.btnVolumeDesigner)
             Assert.Same(frm.tabVolDesigner, frm.tabSteps.SelectedTab)
-            ' the demo keeps V at 123 whatever the designer computes
-            CallPrivate(frm, "VolumeDesigner1_ValuesChanged")
+            For Each boxAndValue In {("ptbVesselTopDiam", 2.0), ("ptbVesselBodyHeight", 4.0)}
+                Enter(CType(frm.VolumeDesigner1.Controls.Find(boxAndValue.Item1, True).Single(), dortaRa.PhysTextBox), boxAndValue.Item2)
+            Next
+            Assert.Equal(4 * Math.PI, frm.VolumeDesigner1.Volume, 2)
+            ' the demo keeps V and H/D as they were
             Assert.Equal(123.0, frm.ptxV.Value)
+            Assert.Equal(0.0, frm.ptxHzuD.Value)
             Click(frm.btnCloseVolumeDesigner)
             Assert.DoesNotContain(frm.tabVolDesigner, frm.tabSteps.TabPages.Cast(Of TabPage))
         End Using
@@ -256,13 +264,13 @@ Public Class SellafenTests
     Public Sub ReportIsWrittenAndSaved()
         Using frm As frmSellafen = WithVentArea(False, False)
             frm.tabSteps.SelectedTab = frm.tabProtokoll
-            Dim report As String = File.ReadAllText(Path.Combine(My.Computer.FileSystem.SpecialDirectories.Temp, "SELLAFENReportTMP.html"))
+            Dim report As String = File.ReadAllText(TempReport)
             Assert.Contains("Round door", report)
             Assert.Contains("data:image/bmp;base64,", report)
             Assert.DoesNotContain("<RopeRegion>", report)
             Assert.DoesNotMatch("%\w+%", report)
             Dim saved As String = TempFile(".SellafenReport.html")
-            FileDialogAnswer.Answering(saved, Sub() Click(frm.btnSaveReport))
+            FileChoice.Choosing(saved, Sub() Click(frm.btnSaveReport))
             Assert.Equal(report, File.ReadAllText(saved))
         End Using
     End Sub
@@ -295,11 +303,11 @@ Public Class SellafenTests
             Click(frm.btnSettings)
             frm.tabSettingsCategories.SelectedTab = frm.tabSettingsProtocol
             Dim exported As String = TempFile(".html")
-            FileDialogAnswer.Answering(exported, Sub() Click(frm.btnReportTemplateExport))
+            FileChoice.Choosing(exported, Sub() Click(frm.btnReportTemplateExport))
             Assert.Contains("%HingeInfo%", File.ReadAllText(exported))
             Assert.Equal(exported, frm.txtTemplateReportFile.Text)
             frm.txtTemplateReportFile.Text = ""
-            FileDialogAnswer.Answering(exported, Sub() Click(frm.btnTemplateReportFileSearch))
+            FileChoice.Choosing(exported, Sub() Click(frm.btnTemplateReportFileSearch))
             Assert.Equal(exported, frm.txtTemplateReportFile.Text)
         End Using
     End Sub
@@ -310,7 +318,7 @@ Public Class SellafenTests
         Using frm As frmSellafen = WithVentArea(False, True)
             Enter(frm.ptxPstat, 0.2)
             frm.txtProjectInfo.Text = "test project"
-            FileDialogAnswer.Answering(file, Sub() CallPrivate(frm, "SaveDocument", frm, EventArgs.Empty))
+            FileChoice.Choosing(file, Sub() CallPrivate(frm, "SaveDocument", frm, EventArgs.Empty))
             Assert.Equal(Path.GetFileNameWithoutExtension(file), frm.grpProject.Text)
             ModalAnswer.Answering(Sub() CallPrivate(frm, "btnNewDocument_Click", frm, EventArgs.Empty), DialogResult.No)
             Assert.Equal("New project", frm.grpProject.Text)
@@ -332,7 +340,7 @@ Public Class SellafenTests
     Public Sub LoadedLidProjectKeepsItsRopes()
         Dim file As String = TempFile(".melnedorSELLAFEN")
         Using frm As frmSellafen = LidWithRopes()
-            FileDialogAnswer.Answering(file, Sub() CallPrivate(frm, "SaveDocument", frm, EventArgs.Empty))
+            FileChoice.Choosing(file, Sub() CallPrivate(frm, "SaveDocument", frm, EventArgs.Empty))
         End Using
         Using frm As frmSellafen = StartedForm()
             CallPrivate(frm, "LoadDocument", file)
@@ -340,6 +348,37 @@ Public Class SellafenTests
             frm.tabSteps.SelectedTab = frm.tabRectLid
             Enter(frm.ptbRopeFBreak, 85)
             Assert.True(frm.ptbRopeLoad.Value > 1)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub FitTypeSetsTheChuckFactor()
+        Using frm As frmSellafen = WithVentArea(False, False)
+            frm.tabSteps.SelectedTab = frm.tabRoundFlap
+            Click(frm.btnHinge)
+            Dim factors As New List(Of Double)
+            For Each fit In {frm.rbBoltLoose, frm.rbBoltFixInYoke, frm.rbBoltFixInRod}
+                fit.Checked = True
+                For Each sliding In {False, True}
+                    frm.chkSlidingFit.Checked = sliding
+                    factors.Add(frm.ptxChuckFactor.Value)
+                Next
+            Next
+            Assert.Equal({1.6, 1.9, 1.1, 1.4, 1.1, 1.2}, factors)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub LidReportKeepsTheRopesAndDropsTheDoorParts()
+        Using frm As frmSellafen = LidWithRopes()
+            frm.tabSteps.SelectedTab = frm.tabProtokoll
+            Dim report As String = File.ReadAllText(TempReport)
+            Assert.Contains("Rectangular lid", report)
+            Assert.Contains("Spiral strand 1x7", report)
+            Assert.Contains("<RectRelief>", report)
+            Assert.DoesNotContain("<RoundRelief>", report)
+            Assert.DoesNotContain("<DoorRegion>", report)
+            Assert.DoesNotContain("<HingeRegion>", report)
         End Using
     End Sub
 

@@ -4,8 +4,8 @@
 ''' opens in turn (overwrite?) is accepted; a dialog still open after that is cancelled, so a test
 ''' never hangs on it.
 ''' </summary>
-Public Module FileDialogAnswer
-    Public Sub Answering(fileName As String, action As Action)
+Public Module FileChoice
+    Public Sub Choosing(fileName As String, action As Action)
         Dim ticks As Integer = 0
         Dim t As New Timer With {.Interval = 100}
         AddHandler t.Tick, Sub()
