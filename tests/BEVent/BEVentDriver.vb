@@ -2,9 +2,7 @@ Imports System.Reflection
 
 ''' <summary>
 ''' Drives frmBEVent as a user does: types into its value boxes and leaves them, calls its private
-''' handlers, answers Mono's file dialogs (file name typed into the dialog's name box, then its
-''' accept button) and reads the texts of Mono's message boxes, which ModalAnswer can't see (the
-''' box draws its text itself).
+''' handlers, answers its message boxes and file dialogs.
 ''' </summary>
 Public Module BEVentDriver
     Private Const Hidden As BindingFlags = BindingFlags.NonPublic Or BindingFlags.Instance
@@ -32,42 +30,14 @@ Public Module BEVentDriver
         Return MessagesOf(Sub() f.btnCalc.PerformClick())
     End Function
 
-    ''' <summary>
-    ''' Runs the action and answers the file dialog it opens with the given file name; message
-    ''' boxes get DialogResult.Yes. Returns the texts of the message boxes.
-    ''' </summary>
-    Public Function AnsweringFile(action As Action, dialog As FileDialog, fileName As String) As List(Of String)
-        Return Answering(action, DialogResult.Yes, dialog, fileName)
+    ''' <summary>Runs the action and answers the file dialog it opens with the given file name.</summary>
+    Public Function AnsweringFile(action As Action, fileName As String) As List(Of String)
+        Return ModalAnswer.Answering(action, DialogResult.Yes, fileName)
     End Function
 
     ''' <summary>Runs the action, answers its message boxes and returns their texts.</summary>
     Public Function MessagesOf(action As Action, Optional answer As DialogResult = DialogResult.OK) As List(Of String)
-        Return Answering(action, answer, Nothing, "")
-    End Function
-
-    Private Function Answering(action As Action, answer As DialogResult, dialog As FileDialog, fileName As String) As List(Of String)
-        Dim seen As New List(Of String)
-        Dim t As New Timer With {.Interval = 100}
-        AddHandler t.Tick, Sub()
-                               For Each m As Form In New ArrayList(Application.OpenForms)
-                                   If Not (m.Modal AndAlso m.Visible) Then Continue For
-                                   If m.GetType().Name = "DialogForm" Then
-                                       dialog.FileName = fileName
-                                       CType(GetType(FileDialog).GetField("fileNameComboBox", Hidden).GetValue(dialog), ComboBox).Text = fileName
-                                       CType(m.AcceptButton, Button).PerformClick()
-                                   Else
-                                       seen.Add(CStr(m.GetType().GetField("msgbox_text", Hidden)?.GetValue(m)))
-                                       m.DialogResult = answer
-                                   End If
-                               Next
-                           End Sub
-        t.Start()
-        Try
-            action()
-        Finally
-            t.Stop()
-        End Try
-        Return seen
+        Return ModalAnswer.Answering(action, answer)
     End Function
 
     Public Function TempFile(name As String) As String

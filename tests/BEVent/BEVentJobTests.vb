@@ -93,7 +93,7 @@ Public Class BEVentJobTests
             Calculate(f)
             f.tabSteps.SelectedTab = f.tabReport
             Dim target As String = TempFile("Site.BeVentReport.html")
-            AnsweringFile(Sub() f.btnSaveReport.PerformClick(), f.SaveFileDialog, target)
+            AnsweringFile(Sub() f.btnSaveReport.PerformClick(), target)
             Assert.Equal(File.ReadAllText(ReportFile), File.ReadAllText(target))
         End Using
     End Sub
@@ -104,7 +104,7 @@ Public Class BEVentJobTests
             TypeSmallElevator(f)
             f.rbPlastik.Checked = True
             Dim asked = MessagesOf(Sub() CallHandler(f, "btnNewDocument_Click"), DialogResult.No)
-            Assert.Equal(BEVent.My.Resources.sSaveFileQuest, Assert.Single(asked))
+            Assert.EndsWith(": " & BEVent.My.Resources.sSaveFileQuest, Assert.Single(asked))
             Assert.Equal(0.0, f.ptbLA.Value)
             Assert.True(f.rbMetal.Checked)
             Assert.Equal(BEVent.My.Resources.sNewProjectName, f.grpProject.Text)
@@ -119,7 +119,7 @@ Public Class BEVentJobTests
             f.rbHeadLeg.Checked = True
             f.txtProjectInfo.Text = "Line 3"
             Dim target As String = TempFile("Mill.melnedorBeVent")
-            AnsweringFile(Sub() CallHandler(f, "btnSaveDocument_Click"), f.SaveFileDialog, target)
+            AnsweringFile(Sub() CallHandler(f, "btnSaveDocument_Click"), target)
             Dim doc = LoadDoc(target)
             Assert.Equal("Mill", doc.Name)
             Assert.Equal("Line 3", doc.Info)
@@ -136,7 +136,7 @@ Public Class BEVentJobTests
                 .LH = 10, .BA = 0.15D, .BB = 0.1D, .BS = 0.15D, .Pm = 0.3D, .KSt = 123, .Pmax = 7,
                 .Material = BEVent.enBucketMat.Plastic})
         Using f = Opened()
-            AnsweringFile(Sub() CallHandler(f, "btnLoadDocument_Click"), f.OpenFileDialog, source)
+            AnsweringFile(Sub() CallHandler(f, "btnLoadDocument_Click"), source)
             Assert.Equal("Silo", f.grpProject.Text)
             Assert.Equal("East", f.txtProjectInfo.Text)
             Assert.Equal(0.15, f.ptbLB.Value)
@@ -181,7 +181,7 @@ Public Class BEVentJobTests
         File.WriteAllText(template, "<html>%Pred%</html>")
         Using f = Opened()
             f.btnSettings.PerformClick()
-            AnsweringFile(Sub() f.btnTemplateReportFileSearch.PerformClick(), f.OpenFileDialog, template)
+            AnsweringFile(Sub() f.btnTemplateReportFileSearch.PerformClick(), template)
             Assert.Equal(template, f.txtTemplateReportFile.Text)
         End Using
     End Sub
@@ -191,7 +191,7 @@ Public Class BEVentJobTests
         Using f = Opened()
             f.btnSettings.PerformClick()
             Dim target As String = TempFile("BeVent_Report_Temp.html")
-            AnsweringFile(Sub() f.btnReportTemplateExport.PerformClick(), f.SaveFileDialog, target)
+            AnsweringFile(Sub() f.btnReportTemplateExport.PerformClick(), target)
             Assert.Equal(BEVent.My.Resources.BeVentReport, File.ReadAllText(target))
             Assert.Equal(target, f.txtTemplateReportFile.Text)
         End Using

@@ -197,7 +197,7 @@ Public Class BEVentRuleTests
         Try
             Using f = Opened()
                 f.btnSettings.PerformClick()
-                AnsweringFile(Sub() f.btnTemplateReportFileSearch.PerformClick(), f.OpenFileDialog, template)
+                AnsweringFile(Sub() f.btnTemplateReportFileSearch.PerformClick(), template)
                 f.btnSaveSettings.PerformClick()
                 Calculate(f)
                 Assert.Equal("<p>" & (0.2).ToString() & " m: " & (0.25).ToString() & " bar</p>", Report())

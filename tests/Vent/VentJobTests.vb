@@ -162,7 +162,7 @@ Public Class VentJobTests
                    frm.txtProjectInfo.Text = "line 1" & vbCrLf & "line 2"
                    frm.ptbPstat.Value = 0.2
                    ChooseMethod(frm, 7)
-                   FileDialogAnswer.Answering(file, Sub() Member(frm, "btnSaveDocument_Click", frm.btnSaveDocument, EventArgs.Empty))
+                   ModalAnswer.Answering(Sub() Member(frm, "btnSaveDocument_Click", frm.btnSaveDocument, EventArgs.Empty), DialogResult.OK, file)
                    Assert.Contains("<Pstat>0.2</Pstat>", IO.File.ReadAllText(file))
                    Assert.Equal("VentTest", frm.grpProject.Text)
 
@@ -171,7 +171,7 @@ Public Class VentJobTests
                    Assert.Equal("", frm.txtProjectInfo.Text)
                    Assert.False(CBool(Member(frm, "DocDirty")))
 
-                   FileDialogAnswer.Answering(file, Sub() Member(frm, "btnLoadDocument_Click", frm.btnLoadDocument, EventArgs.Empty))
+                   ModalAnswer.Answering(Sub() Member(frm, "btnLoadDocument_Click", frm.btnLoadDocument, EventArgs.Empty), DialogResult.OK, file)
                    Assert.Equal(0.2, frm.ptbPstat.Value)
                    Assert.Equal("line 1" & vbCrLf & "line 2", frm.txtProjectInfo.Text)
                    Assert.True(frm.rbNFPA18.Checked)
@@ -205,7 +205,7 @@ Public Class VentJobTests
 
                    frm.tabSteps.SelectedTab = frm.tabReport
                    frm.btnProtokollOptions.PerformClick()
-                   FileDialogAnswer.Answering(template, Sub() frm.btnReportTemplateExport.PerformClick())
+                   ModalAnswer.Answering(Sub() frm.btnReportTemplateExport.PerformClick(), DialogResult.OK, template)
                    Assert.Equal(Vent.My.Resources.VentReport, File.ReadAllText(template))
                    Assert.Equal(template, frm.txtTemplateReportFile.Text)
                End Sub)
@@ -220,7 +220,7 @@ Public Class VentJobTests
         OnVent(Sub(frm)
                    Calculate(frm)
                    frm.tabSteps.SelectedTab = frm.tabReport
-                   FileDialogAnswer.Answering(dir & "/Plant.VentReport.html", Sub() frm.btnSaveReport.PerformClick())
+                   ModalAnswer.Answering(Sub() frm.btnSaveReport.PerformClick(), DialogResult.OK, dir & "/Plant.VentReport.html")
                    Dim html As String = File.ReadAllText(dir & "/Plant.VentReport.html")
                    Assert.Contains(frm.rbEN14491.Text.Replace(" ", ""), html.Replace(" ", ""))
                    Assert.Contains(">123 m³<", html)
