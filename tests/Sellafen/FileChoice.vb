@@ -1,28 +1,23 @@
 ''' <summary>
-''' Answers a file dialog that a call opens: a Forms timer, started before the call, types the file
-''' name into the name box of Mono's dialog form and clicks its accept button. A box the dialog
-''' opens in turn (overwrite?) is accepted; a dialog still open after that is cancelled, so a test
-''' never hangs on it.
+''' Chooses a file in a file dialog whose accept opens a further box (a SaveFileDialog asks
+''' "overwrite?" when an existing file is chosen): as ModalAnswer does with a file name, but the
+''' accept button is clicked after the timer's tick, so that the timer is free to accept that box.
 ''' </summary>
 Public Module FileChoice
     Public Sub Choosing(fileName As String, action As Action)
-        Dim ticks As Integer = 0
+        Dim typed As Boolean = False
         Dim t As New Timer With {.Interval = 100}
         AddHandler t.Tick, Sub()
                                For Each f As Form In New ArrayList(Application.OpenForms)
-                                   If f.InvokeRequired OrElse Not (f.Modal AndAlso f.Visible) Then Continue For
-                                   Dim box As ComboBox = NameBox(f)
-                                   If box Is Nothing Then
+                                   If Not (f.Modal AndAlso f.Visible) Then Continue For
+                                   If f.GetType().Name <> "DialogForm" Then
                                        f.DialogResult = DialogResult.OK
-                                       Return
-                                   End If
-                                   ticks += 1
-                                   If ticks = 1 Then
-                                       box.Text = fileName
-                                       ' clicked later, so that a box the click opens finds this timer free
-                                       f.BeginInvoke(New Action(AddressOf f.AcceptButton.PerformClick))
-                                   ElseIf ticks > 20 Then
-                                       f.DialogResult = DialogResult.Cancel
+                                   ElseIf Not typed Then
+                                       typed = True
+                                       For Each c As ComboBox In f.Controls.OfType(Of ComboBox)()
+                                           c.Text = fileName
+                                       Next
+                                       f.BeginInvoke(New Action(AddressOf CType(f.AcceptButton, Button).PerformClick))
                                    End If
                                Next
                            End Sub
@@ -33,13 +28,4 @@ Public Module FileChoice
             t.Stop()
         End Try
     End Sub
-
-    Private Function NameBox(c As Control) As ComboBox
-        For Each k As Control In c.Controls
-            If k.GetType() Is GetType(ComboBox) AndAlso CType(k, ComboBox).DropDownStyle = ComboBoxStyle.DropDown Then Return CType(k, ComboBox)
-            Dim found As ComboBox = NameBox(k)
-            If found IsNot Nothing Then Return found
-        Next
-        Return Nothing
-    End Function
 End Module

@@ -210,7 +210,7 @@ Public Class SellafenTests
             Assert.Contains("<Name>S355</Name>", File.ReadAllText(DataFile))
             frm.cmbBoltMaterial.SelectedItem = "S355"
             Dim boxes = ModalAnswer.Answering(Sub() Click(frm.btnDelHingeMaterial), DialogResult.Yes)
-            Assert.Single(boxes)
+            Assert.Contains("S355", boxes.Single())
             Assert.DoesNotContain("S355", File.ReadAllText(DataFile))
             Assert.DoesNotContain("S355", frm.cmbBoltMaterial.Items.Cast(Of String))
         End Using
@@ -270,7 +270,7 @@ Public Class SellafenTests
             Assert.DoesNotContain("<RopeRegion>", report)
             Assert.DoesNotMatch("%\w+%", report)
             Dim saved As String = TempFile(".SellafenReport.html")
-            FileChoice.Choosing(saved, Sub() Click(frm.btnSaveReport))
+            ModalAnswer.Answering(Sub() Click(frm.btnSaveReport), DialogResult.OK, saved)
             Assert.Equal(report, File.ReadAllText(saved))
         End Using
     End Sub
@@ -303,7 +303,7 @@ Public Class SellafenTests
             Click(frm.btnSettings)
             frm.tabSettingsCategories.SelectedTab = frm.tabSettingsProtocol
             Dim exported As String = TempFile(".html")
-            FileChoice.Choosing(exported, Sub() Click(frm.btnReportTemplateExport))
+            ModalAnswer.Answering(Sub() Click(frm.btnReportTemplateExport), DialogResult.OK, exported)
             Assert.Contains("%HingeInfo%", File.ReadAllText(exported))
             Assert.Equal(exported, frm.txtTemplateReportFile.Text)
             frm.txtTemplateReportFile.Text = ""
@@ -318,7 +318,7 @@ Public Class SellafenTests
         Using frm As frmSellafen = WithVentArea(False, True)
             Enter(frm.ptxPstat, 0.2)
             frm.txtProjectInfo.Text = "test project"
-            FileChoice.Choosing(file, Sub() CallPrivate(frm, "SaveDocument", frm, EventArgs.Empty))
+            ModalAnswer.Answering(Sub() CallPrivate(frm, "SaveDocument", frm, EventArgs.Empty), DialogResult.OK, file)
             Assert.Equal(Path.GetFileNameWithoutExtension(file), frm.grpProject.Text)
             ModalAnswer.Answering(Sub() CallPrivate(frm, "btnNewDocument_Click", frm, EventArgs.Empty), DialogResult.No)
             Assert.Equal("New project", frm.grpProject.Text)
@@ -340,7 +340,7 @@ Public Class SellafenTests
     Public Sub LoadedLidProjectKeepsItsRopes()
         Dim file As String = TempFile(".melnedorSELLAFEN")
         Using frm As frmSellafen = LidWithRopes()
-            FileChoice.Choosing(file, Sub() CallPrivate(frm, "SaveDocument", frm, EventArgs.Empty))
+            ModalAnswer.Answering(Sub() CallPrivate(frm, "SaveDocument", frm, EventArgs.Empty), DialogResult.OK, file)
         End Using
         Using frm As frmSellafen = StartedForm()
             CallPrivate(frm, "LoadDocument", file)
