@@ -468,8 +468,7 @@ rbPressure.CheckedChanged
 
     End Sub
     Private Sub btnCancelVentArea_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnCancelVentArea.Click
-        ' Mono throws when the page holding the focus is removed, so the tab strip takes it first.
-        tabSteps.Focus()
+        tabSteps.Focus() ' under Mono, removing the page that holds the focus throws
         tabSteps.TabPages.Remove(tabCalcAe)
     End Sub
     Private Sub btnUseVentArea_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnUseVentArea.Click

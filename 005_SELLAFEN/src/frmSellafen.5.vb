@@ -486,8 +486,7 @@ EndOpen:
     Private Sub CancelSettings(ByVal sender As Object, ByVal e As EventArgs) Handles btnCancelSettings.Click
         ' Reloading discards edits left in the controls.
         LoadSettings()
-        ' Mono throws when the page holding the focus is removed, so the tab strip takes it first.
-        tabSteps.Focus()
+        tabSteps.Focus() ' under Mono, removing the page that holds the focus throws
         tabSteps.TabPages.Remove(tabOptions)
     End Sub  ' CancelSettings
 
@@ -555,8 +554,7 @@ EndOpen:
 
         ' Reloads so the report picks up the saved template path.
         LoadSettings()
-        ' Mono throws when the page holding the focus is removed, so the tab strip takes it first.
-        tabSteps.Focus()
+        tabSteps.Focus() ' under Mono, removing the page that holds the focus throws
         tabSteps.TabPages.Remove(tabOptions)
     End Sub ' SaveSettings
 

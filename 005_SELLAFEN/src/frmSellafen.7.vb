@@ -446,8 +446,7 @@ Partial Public Class frmSellafen
         Document.VolumeSegments = VolumeDesigner1.GetVolumeSegments()
     End Sub
     Private Sub btnCloseVolumeDesignerClick(ByVal sender As System.Object, ByVal e As EventArgs) Handles btnCloseVolumeDesigner.Click
-        ' Mono throws when the page holding the focus is removed, so the tab strip takes it first.
-        tabSteps.Focus()
+        tabSteps.Focus() ' under Mono, removing the page that holds the focus throws
         tabSteps.TabPages.Remove(tabVolDesigner)
     End Sub
 #End Region
@@ -510,8 +509,7 @@ Partial Public Class frmSellafen
             Catch
             End Try
             VolumeDesigner1.SetVolumeSegments(New List(Of dortaRa.VolumeSegment)())
-            ' Mono throws when the page holding the focus is removed, so the tab strip takes it first.
-            tabSteps.Focus()
+            tabSteps.Focus() ' under Mono, removing the page that holds the focus throws
             tabSteps.TabPages.Remove(tabVolDesigner)
         End If
     End Sub
