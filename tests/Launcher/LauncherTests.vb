@@ -22,6 +22,12 @@ Public Class LauncherTests
                                                  "Licences\BEVent", "Licences\LicenseType", "Licences\ExpiryDate"}
     Private ReadOnly SavedRegistry As New Dictionary(Of String, String)
     Private ReadOnly SavedFaculty As Object
+    ''' <summary>
+    ''' Held open while a test runs: Mono forgets a registry key's unsaved values once no handle on it is
+    ''' open, so a GetSetting right after a SaveSetting could read the file's older value.
+    ''' </summary>
+    Private ReadOnly HeldKeys As Microsoft.Win32.RegistryKey() =
+        {"Culture", "Licences"}.Select(Function(k) Microsoft.Win32.Registry.CurrentUser.CreateSubKey("Software\VB and VBA Program Settings\SelraDor\" & k)).ToArray()
     Private ReadOnly SavedFiles As New Dictionary(Of String, Byte())
     Private ReadOnly SavedFolder As String = Environment.CurrentDirectory
     Private ReadOnly SavedCultures As Globalization.CultureInfo() = {Threading.Thread.CurrentThread.CurrentCulture, Threading.Thread.CurrentThread.CurrentUICulture}
@@ -93,6 +99,9 @@ Public Class LauncherTests
         Threading.Thread.CurrentThread.CurrentCulture = SavedCultures(0)
         Threading.Thread.CurrentThread.CurrentUICulture = SavedCultures(1)
         Directory.Delete(Temp, True)
+        For Each k In HeldKeys
+            k.Close()
+        Next
     End Sub
 
     Private Shared Function Faculty() As Microsoft.Win32.RegistryKey
@@ -267,7 +276,7 @@ Public Class LauncherTests
         Assert.Equal(melnedorLicencing.GetControlCode, frm.lblControlCode.Text)
         Assert.Equal(expiry & String.Format(Text("sRelicensingDaysLeft"), 39), frm.lblExpiryDate.Text)
         Assert.Equal(Color.Green, frm.btnLicense.ForeColor)
-        Assert.All(Rows(frm.lvLics), Sub(r) Assert.EndsWith("|XXXX-XXXX-XXXX-XXXX|Demo", r))
+        Assert.Equal({"Vent", "SELLAFEN", "BEVent"}.Select(Function(p) p & "|XXXX-XXXX-XXXX-XXXX|Demo"), Rows(frm.lvLics))
     End Sub
 
     <Fact>
@@ -279,7 +288,7 @@ Public Class LauncherTests
         Dim boxes = AnsweringInTurn(Sub() frm.btnLoadLicFile.PerformClick(), DialogResult.No, DialogResult.OK, DialogResult.OK)
         Assert.Contains(boxes, Function(b) b.Contains(Text("sLicenceFileNoMatch")))
         Assert.False(melnedorLicencing.Freischaltung("Vent"))
-        Assert.All(Rows(frm.lvLics), Sub(r) Assert.EndsWith("|Demo", r))
+        Assert.Equal({"Vent", "SELLAFEN", "BEVent"}.Select(Function(p) p & "|XXXX-XXXX-XXXX-XXXX|Demo"), Rows(frm.lvLics))
     End Sub
 
     <Fact>
@@ -407,7 +416,7 @@ Public Class LauncherTests
             Dim boxes = AnsweringInTurn(Sub() Invoke(frm, "ReadLicFile", fname), DialogResult.OK)
             Assert.True(boxes.First().Contains(Text("sLicenceFileNoMatch")), f.Key)
         Next
-        Assert.All(Rows(frm.lvApps), Sub(r) Assert.EndsWith("|Demo", r))
+        Assert.Equal({"Vent", "SELLAFEN", "BEVent"}.Select(Function(p) p & "|1.0.0.0|Demo"), Rows(frm.lvApps))
         Dim missing = AnsweringInTurn(Sub() Invoke(frm, "ReadLicFile", Path.Combine(Temp, "none.fsalic")), DialogResult.OK)
         Assert.Contains(Text("sLicenceFileSelect"), missing.Single())
     End Sub
@@ -419,7 +428,7 @@ Public Class LauncherTests
         frm.btnLicense.PerformClick()
         Dim boxes = AnsweringInTurn(Sub() frm.btnLoadLicFile.PerformClick(), DialogResult.Yes, DialogResult.OK)
         Assert.Contains("404", boxes.Last())
-        Assert.All(Rows(frm.lvLics), Sub(r) Assert.EndsWith("|Demo", r))
+        Assert.Equal({"Vent", "SELLAFEN", "BEVent"}.Select(Function(p) p & "|XXXX-XXXX-XXXX-XXXX|Demo"), Rows(frm.lvLics))
     End Sub
 
     <Fact>
