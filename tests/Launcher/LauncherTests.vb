@@ -439,7 +439,7 @@ Public Class LauncherTests
                     End Function
         Assert.Empty(check("1.0.0.0", "\u.zip"))
         Assert.Equal(Text("sUpdateInfoUptodate"), frm.lblUpdateInfo.Text)
-        Assert.Single(check("1.0.0.1", "\u.zip"))
+        Assert.Equal(Text("sUpdateExist"), check("1.0.0.1", "\u.zip").Single())
         Assert.Equal(Text("sUpdateInfoUpdateExist"), frm.lblUpdateInfo.Text)
         Assert.Contains("Invalid update file name.", check("1.0.0.1", "\..\u.zip").Single())
         Assert.Equal(Text("sUpdateInfoErr"), frm.lblUpdateInfo.Text)
