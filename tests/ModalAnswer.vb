@@ -20,7 +20,7 @@ Public Module ModalAnswer
                                        Next
                                        CType(f.AcceptButton, Button).PerformClick()
                                    Else
-                                       Dim message As Object = f.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance)?.GetValue(f)
+                                       Dim message As Object = MessageOf(f)
                                        seen.Add(f.Text & ": " & If(message, String.Join(" ", AllTexts(f))).ToString())
                                        f.DialogResult = answer
                                    End If
@@ -35,7 +35,12 @@ Public Module ModalAnswer
         Return seen
     End Function
 
-    Private Function AllTexts(c As Control) As IEnumerable(Of String)
+    ''' <summary>The message of Mono's message box (drawn by the box itself), Nothing for another form.</summary>
+    Friend Function MessageOf(f As Form) As Object
+        Return f.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance)?.GetValue(f)
+    End Function
+
+    Friend Function AllTexts(c As Control) As IEnumerable(Of String)
         Return c.Controls.Cast(Of Control).SelectMany(Function(k) {k.Text}.Concat(AllTexts(k)))
     End Function
 End Module

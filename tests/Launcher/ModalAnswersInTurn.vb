@@ -12,10 +12,10 @@ Public Module ModalAnswersInTurn
         AddHandler t.Tick, Sub()
                                For Each f As Form In New ArrayList(Application.OpenForms)
                                    If Not (f.Modal AndAlso f.Visible) Then Continue For
-                                   Dim message = f.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)?.GetValue(f)
+                                   Dim message = ModalAnswer.MessageOf(f)
                                    If Not given.ContainsKey(f) Then
                                        given(f) = answers(Math.Min(seen.Count, answers.Length - 1))
-                                       seen.Add(If(CStr(message), f.Text & ": " & String.Join(" ", Texts(f))))
+                                       seen.Add(If(CStr(message), f.Text & ": " & String.Join(" ", ModalAnswer.AllTexts(f))))
                                    End If
                                    If given(f) = DialogResult.OK AndAlso message Is Nothing AndAlso f.AcceptButton IsNot Nothing Then
                                        CType(f.AcceptButton, Button).PerformClick()
@@ -31,9 +31,5 @@ Public Module ModalAnswersInTurn
             t.Stop()
         End Try
         Return seen
-    End Function
-
-    Private Function Texts(c As Control) As IEnumerable(Of String)
-        Return c.Controls.Cast(Of Control).SelectMany(Function(k) {k.Text}.Concat(Texts(k)))
     End Function
 End Module
