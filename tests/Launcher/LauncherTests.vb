@@ -27,7 +27,6 @@ Public Class LauncherTests
     Private ReadOnly SavedCultures As Globalization.CultureInfo() = {Threading.Thread.CurrentThread.CurrentCulture, Threading.Thread.CurrentThread.CurrentUICulture}
     Private ReadOnly Docs As String = Path.Combine(My.Computer.FileSystem.SpecialDirectories.MyDocuments, "SelraDor")
     Private ReadOnly Desktop As String = My.Computer.FileSystem.SpecialDirectories.Desktop
-    Private ReadOnly DesktopMade As Boolean = Not Directory.Exists(Desktop)
     Private ReadOnly BinFolder As String = Path.GetDirectoryName(New Uri(GetType(LauncherTests).Assembly.CodeBase).LocalPath)
     Private ReadOnly Temp As String = Path.Combine(Path.GetTempPath(), Path.GetRandomFileName())
 
@@ -39,7 +38,7 @@ Public Class LauncherTests
         SavedFaculty = Faculty()?.GetValue("Encryption")
         Faculty()?.DeleteValue("Encryption", False)
         Language.SetLanguage("en")
-        Directory.CreateDirectory(Desktop)
+        Directory.CreateDirectory(Desktop) ' kept: Mono's file dialogs reopen their last folder, and one that is gone blocks them
         For Each f In {Path.Combine(Docs, "Data", "Apps.xml"), Path.Combine(Docs, "selrador.fsalic"), UpdateZip, UpdateZip.Replace(".zip", ".exe"),
                        Path.Combine(Desktop, "SelraDorLicenseReturn.txt"), Path.Combine(Desktop, "SelraDorLicenseRequest.txt")}
             SavedFiles(f) = If(File.Exists(f), File.ReadAllBytes(f), Nothing)
@@ -88,7 +87,6 @@ Public Class LauncherTests
         For Each f In SavedFiles
             If f.Value Is Nothing Then File.Delete(f.Key) Else File.WriteAllBytes(f.Key, f.Value)
         Next
-        If DesktopMade Then Directory.Delete(Desktop)
         Environment.CurrentDirectory = SavedFolder
         Threading.Thread.CurrentThread.CurrentCulture = SavedCultures(0)
         Threading.Thread.CurrentThread.CurrentUICulture = SavedCultures(1)
