@@ -609,12 +609,12 @@ Public Class frmBEVent
                 ' ptbAeBorder is in cm, so /100 converts it to metres, and it is counted twice for
                 ' the two edges. A front vent must fit within LA and a side vent within LB.
                 ' Example: a 0.25 m vent with a 5 cm border needs at least 0.35 m.
-                If System.Convert.ToDouble(aAB) + 2 * ptbAeBorder.Value / 100 > System.Convert.ToDouble(aLA) Then
+                If aAB + 2 * CDec(ptbAeBorder.Value) / 100 > aLA Then
                     MsgBox(My.Resources.s_ABLA_RangeErr)
                     bDataError = 0
                 End If
             Else
-                If System.Convert.ToDouble(aAB) + 2 * ptbAeBorder.Value / 100 > System.Convert.ToDouble(aLB) Then
+                If aAB + 2 * CDec(ptbAeBorder.Value) / 100 > aLB Then
                     MsgBox(My.Resources.s_ABLA_RangeErr)
                     bDataError = 0
                 End If
@@ -658,6 +658,8 @@ Public Class frmBEVent
                     If chkFront.Checked Then
                         If System.Convert.ToDouble(aAB) > System.Convert.ToDouble(aLA) - 2 * ptbAeBorder.Value / 100 Then
                             aAB = System.Convert.ToDouble(aLA) - 2 * ptbAeBorder.Value / 100
+                            ' The borders use up the whole leg width, so no vent width is left.
+                            If aAB <= 0 Then MsgBox(My.Resources.sBorderError)
                             aAH = Ae / aAB
                             If System.Convert.ToDouble(aAH) < 1.5 * System.Convert.ToDouble(aBS) Then
                                 MsgBox(My.Resources.s_AHBS_RangeErr)
@@ -667,6 +669,7 @@ Public Class frmBEVent
                     Else
                         If System.Convert.ToDouble(aAB) > System.Convert.ToDouble(aLB) - 2 * ptbAeBorder.Value / 100 Then
                             aAB = System.Convert.ToDouble(aLB) - 2 * ptbAeBorder.Value / 100
+                            If aAB <= 0 Then MsgBox(My.Resources.sBorderError)
                             aAH = Ae / aAB
                             If chkSideDBL.Checked Then aAH = aAH / 2
                             If System.Convert.ToDouble(aAH) < 1.5 * System.Convert.ToDouble(aBS) Then
@@ -674,11 +677,6 @@ Public Class frmBEVent
                                 bDataError = 0
                             End If
                         End If
-                    End If
-
-                    ' The borders use up the whole leg width, so no vent width is left.
-                    If aAB <= 0 Then
-                        MsgBox(My.Resources.sBorderError)
                     End If
                 ElseIf aAB * aAH <= 0 Then
 
@@ -698,12 +696,12 @@ Public Class frmBEVent
                         End If
 
                         If chkFront.Checked Then
-                            If System.Convert.ToDouble(aAB) + 2 * ptbAeBorder.Value / 100 > System.Convert.ToDouble(aLA) Then
+                            If aAB + 2 * CDec(ptbAeBorder.Value) / 100 > aLA Then
                                 MsgBox(My.Resources.s_ABLA_RangeErr)
                                 bDataError = 0
                             End If
                         Else
-                            If System.Convert.ToDouble(aAB) + 2 * ptbAeBorder.Value / 100 > System.Convert.ToDouble(aLB) Then
+                            If aAB + 2 * CDec(ptbAeBorder.Value) / 100 > aLB Then
                                 MsgBox(My.Resources.s_ABLA_RangeErr)
                                 bDataError = 0
                             End If
@@ -1048,10 +1046,12 @@ Public Class frmBEVent
     ''' </summary>
     Private Sub CancelSettingsClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnCancelSettings.Click
         LoadSettings()
+        tabSteps.SelectedTab = tabInput ' under Mono, removing the selected last page throws
         tabSteps.TabPages.Remove(tabOptions)
     End Sub
     Private Sub btnSaveSettings_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSaveSettings.Click
         SaveSettings()
+        tabSteps.SelectedTab = tabInput ' under Mono, removing the selected last page throws
         tabSteps.TabPages.Remove(tabOptions)
     End Sub
 

@@ -154,6 +154,7 @@ Public Class BEVentJobTests
             Assert.Same(f.tabOptions, f.tabSteps.SelectedTab)
             f.txtUserAddress.Text = "Dust Ltd" & vbCrLf & "Mill Road"
             Assert.True(f.btnSaveSettings.Enabled)
+            f.btnSaveSettings.Focus()
             f.btnSaveSettings.PerformClick()
             Assert.Equal("Dust Ltd" & vbCrLf & "Mill Road", BEVent.My.Settings.sUserAddress)
             Assert.DoesNotContain(f.tabOptions, f.tabSteps.TabPages.Cast(Of TabPage)())
@@ -168,6 +169,7 @@ Public Class BEVentJobTests
             Dim stored As String = f.txtUserAddress.Text
             f.txtUserAddress.Text = "changed"
             f.chkShowPlotInReport.Checked = Not f.chkShowPlotInReport.Checked
+            f.btnCancelSettings.Focus()
             f.btnCancelSettings.PerformClick()
             Assert.Equal(stored, f.txtUserAddress.Text)
             Assert.Equal(BEVent.My.Settings.ShowPlotInReport, f.chkShowPlotInReport.Checked)

@@ -34,6 +34,20 @@ Public Class BEVentRuleTests
     End Sub
 
     <Fact>
+    Public Sub AVentThatFitsTheLegExactlyWithItsBordersIsKept()
+        Using f = Opened()
+            Calculate(f)
+            ' the derived 0.05 m vent and two 5 cm borders fill LB = 0.15 m exactly
+            Assert.Empty(Calculate(f))
+            Assert.Contains(f.tabReport, f.tabSteps.TabPages.Cast(Of TabPage)())
+            ' from the height alone, AB = 0.03 / 0.6 = 0.05 m fills it too
+            TypeValue(f.ptbAB, 0)
+            Assert.Empty(Calculate(f))
+            Assert.Contains(f.tabReport, f.tabSteps.TabPages.Cast(Of TabPage)())
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub GivenVentWidthGetsItsHeightFromTheCrossSection()
         Using f = Opened()
             TypeValue(f.ptbAB, 0.04)
@@ -113,6 +127,14 @@ Public Class BEVentRuleTests
             Assert.Contains(BEVent.My.Resources.ResourceManager.GetString(message), shown)
             Assert.Equal("", f.lblPred.Text)
             Assert.DoesNotContain(f.tabReport, f.tabSteps.TabPages.Cast(Of TabPage)())
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub BordersThatTakeTheWholeLegWidthShowTheirMessage()
+        Using f = Opened()
+            TypeValue(f.ptbLB, 0.1)
+            Assert.Contains(BEVent.My.Resources.sBorderError, String.Join("|", Calculate(f)))
         End Using
     End Sub
 
