@@ -383,9 +383,9 @@ Partial Public Class frmVent
         Next
         ' Sorting happens once all names are added, so index 0 is the alphabetically first name.
         cmbDust.Sorted = True
-        ' This requires at least one entry of the current kind. Selecting it raises
+        ' Selecting the first entry of the current kind, if there is one, raises
         ' SelectedIndexChanged, which fills the property boxes.
-        cmbDust.SelectedIndex = 0
+        If cmbDust.Items.Count > 0 Then cmbDust.SelectedIndex = 0
     End Sub
 
 #End Region

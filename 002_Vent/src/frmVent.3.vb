@@ -411,6 +411,8 @@ Partial Public Class frmVent
                     Report.WriteValue("ReportText", My.Resources.sMoreCalcNoRoom & "<br>%ReportText%")
                 End If
 
+                PextRPlot.Clear()
+                PextRwPlot.Clear()
                 lblFR.Text = "-"
                 lblFL.Text = "-"
                 lblPextMax.Text = "-"
@@ -506,6 +508,7 @@ Partial Public Class frmVent
             ' 100 points gives dP = 0.01, which yields about 101 points because both ends are
             ' included.
             dP = (P_End - P_Start) / ptbPlotPointCount.Value
+            If dP = 0 Then dP = 1 ' an empty range gives its one point; a step of 0 never ends the loop
             ' This loop also reassigns Predmax. Each point is drawn red when its vent area
             ' calculation failed, so invalid ranges stay visible on the curve.
             For Predmax = P_Start To P_End Step dP
@@ -550,7 +553,7 @@ Partial Public Class frmVent
         Report.FileName = My.Computer.FileSystem.SpecialDirectories.Temp & "\VentReportTMP.html"
         Report.WriteValue("AppName", "Vent")
         Report.WriteValue("AppVersion", My.Application.Info.Version.ToString)
-        Report.WriteValue("Address", txtUserAddress.Text.Replace(vbNewLine, "<br>"))
+        Report.WriteValue("Address", txtUserAddress.Text.Replace(vbCr, "").Replace(vbLf, "<br>"))
         Report.WriteValue("Date", Now.ToString)
         Report.WriteValue("CalcMethod", ErrMan.Method)
         ' fill vessel data
@@ -725,6 +728,11 @@ Partial Public Class frmVent
         End If
 
 
+        ' The result tab is shown before the plots are drawn for the report: under Mono a plot
+        ' drawn while its tab is off the form never shows on it.
+        tabResult.Text = My.Resources.sCalculatedWith & ErrMan.Method
+        tabSteps.TabPages.Add(tabResult)
+        tabSteps.SelectedTab = tabResult
         ' A plot is put into the report only when it was requested and holds at least one curve.
         If chkShowAePlotInReport.Checked And AePlot.CurveCount > 0 Then
             If Not chkImageAsBase64.Checked Then
@@ -782,9 +790,6 @@ Partial Public Class frmVent
         Report.SaveFile()
         ReportBrowser.Navigate(Report.FileName)
 
-        tabResult.Text = My.Resources.sCalculatedWith & ErrMan.Method
-        tabSteps.TabPages.Add(tabResult)
-        tabSteps.SelectedTab = tabResult
         ' The error tab is shown only when this calculation collected errors.
         If ErrMan.Errors.Count > 0 Then
             tabSteps.TabPages.Add(tabErrList)

@@ -67,6 +67,8 @@ Partial Public Class frmVent
                 ptbDustConc.Value = .Dust.DustConc
                 ptbSu.Value = .Dust.BurnVelocity
                 ptbGammab.Value = .Dust.gammab
+                ptbC.Value = .Dust.C
+                chkHFMethod.Checked = .Dust.HF <> 0
 
                 ' res keeps its default value when no question was asked, so this branch runs only
                 ' after a Yes. It comes after the dust fields are filled so that the save uses the
@@ -87,6 +89,7 @@ Partial Public Class frmVent
                 ptbDistIgnVent.Value = .x
                 ptbVesselDiam.Value = .D
                 ptbAcs.Value = .Acs
+                ptbPinit.Value = .P0
                 If .EnclosureType = enEnclosureType.Room Then rbRoom.Checked = True
                 If .EnclosureType = enEnclosureType.Vessel Then rbVessel.Checked = True
 
@@ -97,10 +100,20 @@ Partial Public Class frmVent
                 ptbFSH.Value = .Reliefs(0).FSH
                 ptbPstat.Value = .Reliefs(0).Pstat
                 If .Reliefs(0).ReliefType = enReliefType.burstDisk Then
+                    rbBurstDisk.Checked = True
                 Else
                     rbFlap.Checked = True
                     ' Ef is stored as a fraction and shown as a percentage: 0.7 shows as 70.
                     ptbEf.Value = .Reliefs(0).Ef * 100.0
+                    ' A square relief is stored as a rectangular one of side ratio 1.
+                    If .Reliefs(0).ReliefType = enReliefType.roundDoor Then
+                        rbRoundRelief.Checked = True
+                    ElseIf .Reliefs(0).SideRatio = 1 Then
+                        rbQuadRelief.Checked = True
+                    Else
+                        rbRectRelief.Checked = True
+                        txtReliefSideRatio.Text = .Reliefs(0).SideRatio.ToString
+                    End If
                 End If
                 If .Reliefs(0).VentingDirection = enVentingDirection.horizontal Then rbHorizontalVenting.Checked = True
                 If .Reliefs(0).VentingDirection = enVentingDirection.Vertical Then rbVerticalVenting.Checked = True
@@ -133,6 +146,8 @@ Partial Public Class frmVent
                 ptbLaxial.Value = .Laxial
                 ptbRotRev.Value = .RotRev
                 ptbRotR.Value = .RotR
+                ' The tangential velocity came from a rotation where one was given.
+                If .RotRev > 0 Then rbRotProcess.Checked = True Else rbInflowProcess.Checked = True
                 ptbVtan.Value = .Vtan
                 ptbVaxial.Value = .Vaxial
             End With
@@ -378,10 +393,11 @@ Partial Public Class frmVent
         chkShowPPPlotInReport.Checked = My.Settings.ShowPpPlotInReport
         chkImageAsBase64.Checked = My.Settings.ImageAsBase64
 
-        ' Setting these widths raises ColumnWidthChanged, which writes the same widths back to
-        ' My.Settings.
+        ' Setting a width raises ColumnWidthChanged, which stores both current widths in
+        ' My.Settings, so the second width is read before the first is set.
+        Dim ColWidth1 As Integer = My.Settings.ColWidth1
         lvErrorMessages.Columns(0).Width = My.Settings.ColWidth0
-        lvErrorMessages.Columns(1).Width = My.Settings.ColWidth1
+        lvErrorMessages.Columns(1).Width = ColWidth1
 
         ' Filling the controls above raises OptionsChanged, which enables the button, so it is
         ' disabled again here. The two volume designer controls set below come after this reset,

@@ -18,9 +18,9 @@ Partial Public Class frmVent
             If rbAxialRelease.Checked Then .Dust.DustCloudType = enDustCloudType.pneumAxial
             If rbTangentialRelease.Checked Then .Dust.DustCloudType = enDustCloudType.pneumTangent
             If rbFreeFalling.Checked Then .Dust.DustCloudType = enDustCloudType.freeFalling
-            ' Radandt's HF: 0 keeps the plain formula of a homogeneous cloud, the HF method takes
-            ' 1, 2, 5 or 10 from the cloud type.
-            If chkHFMethod.Checked Or Not rbHomogen.Checked Then .Dust.HF = {1, 2, 5, 10}(.Dust.DustCloudType)
+            ' Radandt's HF: the HF method takes the chosen dust's (0 where none was chosen), else 0
+            ' keeps the plain formula of a homogeneous cloud.
+            If chkHFMethod.Checked Then .Dust.HF = If(Dusts.Find(Function(d) d.Name = cmbDust.Text)?.HF, 0)
             .Volume = ptbV.Value
             .HzuD = ptbHzuD.Value
             .Ai = ptbAs.Value
@@ -78,7 +78,7 @@ Partial Public Class frmVent
             If rbNFPA18.Checked Then .CalcMethod = enCalcMethod.NFPA68_2018
             If rbRadandt.Checked Then .CalcMethod = enCalcMethod.Radandt
             .Vessel = Vessel
-            .VolumeSegments = VolumeDesigner1.GetVolumeSegments
+            If bFull Then .VolumeSegments = VolumeDesigner1.GetVolumeSegments
         End With
     End Sub
 
@@ -188,7 +188,6 @@ Partial Public Class frmVent
         ' A room is given by its lengths, a vessel by H/D.
         ptbL1.Visible = rbRoom.Checked
         ptbL2.Visible = rbRoom.Checked
-        ptbL3.Visible = rbRoom.Checked
         ptbHzuD.Visible = rbVessel.Checked
         VolumeDesigner1.IsRoom = rbRoom.Checked
         Call ClearResults()
@@ -201,7 +200,12 @@ Partial Public Class frmVent
     End Sub
 
     Private Sub DustCloudTypeChanged(sender As Object, e As EventArgs) Handles rbHomogen.CheckedChanged, rbAxialRelease.CheckedChanged,
-        rbTangentialRelease.CheckedChanged, rbFreeFalling.CheckedChanged
+        rbTangentialRelease.CheckedChanged, rbFreeFalling.CheckedChanged, rbRoom.CheckedChanged, rbEN14491.CheckedChanged,
+        rbVDI2002.CheckedChanged, rbVDI95.CheckedChanged
+        ' L3 is a room's length; EN 14491 and VDI 3673 (2002) read it as the vessel's length with axial or
+        ' free-falling filling, VDI 3673 (1995) with any inhomogeneous cloud.
+        ptbL3.Visible = rbRoom.Checked Or ((rbEN14491.Checked Or rbVDI2002.Checked) And (rbAxialRelease.Checked Or rbFreeFalling.Checked)) Or
+            (rbVDI95.Checked And Not rbHomogen.Checked)
         ' Filling through a pipe needs its diameter and air speed, free falling also the discharge.
         ptbFillPipeDiam.Enabled = Not rbHomogen.Checked
         ptbFillPipeSpeed.Enabled = Not rbHomogen.Checked
@@ -297,7 +301,8 @@ Partial Public Class frmVent
     End Sub
 
     Private Sub cmbResult_SelectedIndexChanged(sender As Object, e As EventArgs) Handles cmbResult.SelectedIndexChanged
-        VarAnalPlot.YLabel = cmbResult.Text
+        ' The result's name without the unit that its label holds: the plot adds the unit.
+        VarAnalPlot.YLabel = cmbResult.Text.Split("["c)(0).TrimEnd()
         VarAnalPlot.YUnit = {"m²", "m", "m", "bar", "m", "kN·s", "s"}(cmbResult.SelectedIndex)
         Call btnClearVarAnalPlot_Click(sender, e)
     End Sub

@@ -916,9 +916,11 @@ Public Class melnedorPlotBoxNet
     End Sub
     Private Sub BoundChanged()
         Dim nX, nY As Double
-        ' The product is zero when either span is zero. The method then returns before dividing,
-        ' and the previous scales and offsets stay in effect.
-        If (x1 - x0) * (y0 - y1) = 0 Then Exit Sub
+        ' The product is zero when either span is zero, and not finite when a bound is not (an
+        ' infinite result). The method then returns before dividing, and the previous scales and
+        ' offsets stay in effect.
+        Dim Span As Double = (x1 - x0) * (y0 - y1)
+        If Span = 0 Or Double.IsNaN(Span) Or Double.IsInfinity(Span) Then Exit Sub
         xScale = pic.ClientRectangle.Width / (x1 - x0)
         yScale = pic.ClientRectangle.Height / (y0 - y1)
         ' px0 and py0 are the pixel positions of data x = 0 and y = 0, used as the origin for tick

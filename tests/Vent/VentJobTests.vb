@@ -39,6 +39,7 @@ Public Class VentJobTests
 
     Friend Shared Function Calculate(frm As frmVent) As List(Of String)
         frm.tabSteps.SelectedTab = frm.tabInput
+        frm.btnCalculate.Focus()
         Return ModalAnswer.Answering(Sub() frm.btnCalculate.PerformClick(), DialogResult.Yes)
     End Function
 
@@ -104,7 +105,7 @@ Public Class VentJobTests
                    Calculate(frm)
                    Assert.True(frm.rbPPPlot.Enabled)
                    Assert.Equal(1, frm.PPPlot.CurveCount)
-                   Assert.Contains("PpPlot.jpg", File.ReadAllText(ReportFile).Replace("data:image", "PpPlot.jpg"))
+                   Assert.Contains(frm.PPPlot.ImageToBase64(), File.ReadAllText(ReportFile))
                End Sub)
     End Sub
 
@@ -124,9 +125,13 @@ Public Class VentJobTests
                    vd.GetType().GetMethod("CreateSpecialVolSeg", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(vd, Nothing)
                    vd.GetType().GetMethod("RoomParamsChanged", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(vd, {Nothing, Nothing})
                    Assert.Equal(120, vd.Volume, 6)
-                   ' the designer feeds V and H/D in the full version only
+                   ' the designer feeds V and H/D in the full version only, also once a calculation
+                   ' has made the document
+                   Calculate(frm)
+                   vd.GetType().GetMethod("RoomParamsChanged", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(vd, {Nothing, Nothing})
                    Assert.Equal(123, frm.ptbV.Value)
                    Assert.Equal(1, frm.ptbHzuD.Value)
+                   frm.tabSteps.SelectedTab = frm.tabVolDes
                    frm.btnCloseVolumeDesigner.PerformClick()
                    Assert.DoesNotContain(frm.tabVolDes, frm.tabSteps.TabPages.Cast(Of TabPage))
                End Sub)
@@ -150,19 +155,62 @@ Public Class VentJobTests
                    Assert.StartsWith(Vent.My.Resources.sDustDataDeleteTitle, Assert.Single(seen))
                    Assert.DoesNotContain("Test dust", frm.cmbDust.Items.Cast(Of String))
                    Assert.DoesNotContain("Test dust", File.ReadAllText(VentDustFile.UserFile))
+
+                   ' deleting the last gas leaves an empty list, also when Gas is ticked again
+                   frm.chkGas.Checked = True
+                   For Each gas As String In frm.cmbDust.Items.Cast(Of String).ToList()
+                       frm.cmbDust.SelectedItem = gas
+                       ModalAnswer.Answering(Sub() frm.btnDelDust.PerformClick(), DialogResult.Yes)
+                   Next
+                   frm.chkGas.Checked = False
+                   frm.chkGas.Checked = True
+                   Assert.Empty(frm.cmbDust.Items)
                End Sub)
+        File.Copy(AppDomain.CurrentDomain.BaseDirectory & "/Resources/DustData.xml", VentDustFile.UserFile, True)
     End Sub
+
+    ''' <summary>The state of every input below a control: value boxes, texts, ticks and choices.</summary>
+    Private Shared Function InputsOf(c As Control) As IEnumerable(Of String)
+        Return c.Controls.Cast(Of Control).SelectMany(
+            Function(k) InputsOf(k).Concat({k.Name & "=" & If(TypeOf k Is dortaRa.PhysTextBox, CType(k, dortaRa.PhysTextBox).Value.ToString(),
+                                            If(TypeOf k Is CheckBox, CType(k, CheckBox).Checked.ToString(),
+                                            If(TypeOf k Is RadioButton, CType(k, RadioButton).Checked.ToString(), k.Text)))}))
+    End Function
 
     <Fact>
     Public Sub NewSaveAndLoadProject()
         Dim file As String = Path.Combine(Path.GetTempPath(), "VentTest.melnedorVent")
+        Dim inputs As String() = Nothing
         OnVent(Sub(frm)
                    ' the demo disables the project buttons: the handlers behind them are called
                    Assert.False(frm.btnSaveDocument.CanSelect)
+                   Dim save = Sub() ModalAnswer.Answering(Sub() Member(frm, "btnSaveDocument_Click", frm.btnSaveDocument, EventArgs.Empty), DialogResult.OK, file)
+                   Dim load = Sub() ModalAnswer.Answering(Sub() Member(frm, "btnLoadDocument_Click", frm.btnLoadDocument, EventArgs.Empty), DialogResult.OK, file)
+
+                   ' a bursting disk comes back
+                   frm.rbBurstDisk.Checked = True
+                   IO.File.Delete(file) ' no question to overwrite
+                   save()
+                   frm.rbFlap.Checked = True
+                   load()
+                   Assert.True(frm.rbBurstDisk.Checked)
+
                    frm.txtProjectInfo.Text = "line 1" & vbCrLf & "line 2"
                    frm.ptbPstat.Value = 0.2
-                   ChooseMethod(frm, 7)
-                   ModalAnswer.Answering(Sub() Member(frm, "btnSaveDocument_Click", frm.btnSaveDocument, EventArgs.Empty), DialogResult.OK, file)
+                   ChooseMethod(frm, 8)
+                   frm.ptbPinit.Value = 0.1
+                   frm.ptbC.Value = 150
+                   frm.cmbDust.SelectedItem = "Wood dust"
+                   frm.chkHFMethod.Checked = True
+                   frm.rbFlap.Checked = True
+                   frm.rbRectRelief.Checked = True
+                   frm.txtReliefSideRatio.Text = "2"
+                   frm.rbRotProcess.Checked = True
+                   frm.ptbRotR.Value = 1
+                   frm.ptbRotRev.Value = 60
+                   inputs = InputsOf(frm.tabInput).ToArray()
+                   IO.File.Delete(file) ' no question to overwrite
+                   save()
                    Assert.Contains("<Pstat>0.2</Pstat>", IO.File.ReadAllText(file))
                    Assert.Equal("VentTest", frm.grpProject.Text)
 
@@ -170,12 +218,12 @@ Public Class VentJobTests
                    Assert.Equal(0.1, frm.ptbPstat.Value)
                    Assert.Equal("", frm.txtProjectInfo.Text)
                    Assert.False(CBool(Member(frm, "DocDirty")))
-
+               End Sub)
+        ' a window that starts anew shows every input of the project
+        OnVent(Sub(frm)
                    ModalAnswer.Answering(Sub() Member(frm, "btnLoadDocument_Click", frm.btnLoadDocument, EventArgs.Empty), DialogResult.OK, file)
-                   Assert.Equal(0.2, frm.ptbPstat.Value)
-                   Assert.Equal("line 1" & vbCrLf & "line 2", frm.txtProjectInfo.Text)
-                   Assert.True(frm.rbNFPA18.Checked)
-                   Assert.Equal(frm.rbNFPA18.Text, frm.cbCalcMethod.Text)
+                   Assert.Equal(inputs, InputsOf(frm.tabInput))
+                   Assert.Equal(frm.rbRadandt.Text, frm.cbCalcMethod.Text)
                End Sub)
         IO.File.Delete(file)
     End Sub
@@ -193,15 +241,20 @@ Public Class VentJobTests
                    Assert.Same(frm.tabSubOptionReport, frm.tabSubOptions.SelectedTab)
 
                    frm.txtUserAddress.Text = "Cancelled address"
+                   frm.btnCancelSettings.Focus()
                    frm.btnCancelSettings.PerformClick()
                    Assert.Equal(address, settings.sUserAddress)
                    Assert.DoesNotContain(frm.tabOptions, frm.tabSteps.TabPages.Cast(Of TabPage))
 
                    frm.tabSteps.SelectedTab = frm.tabReport
                    frm.btnProtokollOptions.PerformClick()
-                   frm.txtUserAddress.Text = "Saved address"
+                   ' a multi-line box gives LF under Mono
+                   frm.txtUserAddress.Text = "Saved" & vbLf & "address"
+                   frm.btnSaveSettings.Focus()
                    frm.btnSaveSettings.PerformClick()
-                   Assert.Equal("Saved address", settings.sUserAddress)
+                   Assert.Equal("Saved" & vbLf & "address", settings.sUserAddress)
+                   Calculate(frm)
+                   Assert.Contains("Saved<br>address", File.ReadAllText(ReportFile))
 
                    frm.tabSteps.SelectedTab = frm.tabReport
                    frm.btnProtokollOptions.PerformClick()

@@ -86,6 +86,14 @@ Public Class VentRuleTests
     <Fact>
     Public Sub EnclosureDeviceCloudAndGasChoicesShowTheInputsTheyNeed()
         VentJobTests.OnVent(Sub(frm)
+                                ' EN 14491 reads a vessel's L3 for axial filling, not for tangential
+                                Assert.False(frm.ptbL3.Visible)
+                                frm.rbAxialRelease.Checked = True
+                                Assert.True(frm.ptbL3.Visible)
+                                frm.rbTangentialRelease.Checked = True
+                                Assert.False(frm.ptbL3.Visible)
+                                frm.rbHomogen.Checked = True
+
                                 frm.rbRoom.Checked = True
                                 Assert.True(frm.ptbL3.Visible)
                                 Assert.False(frm.ptbHzuD.Visible)
@@ -117,6 +125,8 @@ Public Class VentRuleTests
                                 frm.rbRectRelief.Checked = True
                                 frm.txtReliefSideRatio.Text = "2"
                                 frm.rbTangentialRelease.Checked = True
+                                frm.chkHFMethod.Checked = True
+                                frm.cmbDust.SelectedItem = "Wood dust"
                                 VentJobTests.Member(frm, "MakeDocument")
                                 Dim vessel = CType(VentJobTests.Member(frm, "Vessel"), melnedorEnclosure)
                                 Dim doc = CType(VentJobTests.Member(frm, "Document"), VentDocument)
@@ -125,7 +135,7 @@ Public Class VentRuleTests
                                 Assert.Equal(123, vessel.Volume)
                                 Assert.Equal(0.1, vessel.P0)
                                 Assert.Equal(enDustCloudType.pneumTangent, vessel.Dust.DustCloudType)
-                                Assert.Equal(5, vessel.Dust.HF)
+                                Assert.Equal(5, vessel.Dust.HF) ' the chosen dust's
                                 With vessel.Reliefs(0)
                                     Assert.Equal(0.8, .Ef, 6)
                                     Assert.Equal(enReliefType.rectDoor, .ReliefType)
@@ -133,10 +143,12 @@ Public Class VentRuleTests
                                     Assert.Equal(3, .VentDuct.Length)
                                 End With
 
-                                ' a bursting disk opens fully
+                                ' a bursting disk opens fully; without the HF method HF is 0
                                 frm.rbBurstDisk.Checked = True
+                                frm.chkHFMethod.Checked = False
                                 VentJobTests.Member(frm, "MakeDocument")
                                 vessel = CType(VentJobTests.Member(frm, "Vessel"), melnedorEnclosure)
+                                Assert.Equal(0, vessel.Dust.HF)
                                 Assert.Equal(1, vessel.Reliefs(0).Ef)
                                 Assert.Equal(enReliefType.burstDisk, vessel.Reliefs(0).ReliefType)
                             End Sub)
@@ -170,6 +182,11 @@ Public Class VentRuleTests
                                 frm.ptbPstat.Value = 0.05
                                 VentJobTests.Calculate(frm)
                                 Assert.Equal(0.05, Points(frm.AePlot).First().X, 6)
+
+                                ' an empty range gives its one point
+                                frm.ptbPStartRoom.Value = 0.1
+                                VentJobTests.Calculate(frm)
+                                Assert.Single(Points(frm.AePlot))
                             End Sub)
     End Sub
 
@@ -180,6 +197,7 @@ Public Class VentRuleTests
                                 frm.cmbVarAnal.SelectedIndex = 2
                                 Assert.Equal("bar·m/s", frm.ptbVarAnalTo.TextUnit)
                                 frm.cmbResult.SelectedIndex = 1
+                                Assert.Equal("Flame length", frm.VarAnalPlot.YLabel)
                                 Assert.Equal("m", frm.VarAnalPlot.YUnit)
                                 frm.ptbVarAnalFrom.Value = 100
                                 frm.ptbVarAnalTo.Value = 600
@@ -187,7 +205,68 @@ Public Class VentRuleTests
                                 ' EN 14491 holds for KSt up to 300
                                 Assert.NotEmpty(frm.lvVarAnalError.Items)
                                 Assert.All(frm.lvVarAnalError.Items.Cast(Of ListViewItem), Sub(i) Assert.True(CDbl(i.Text) > 300))
+                                Assert.Equal(View.Details, frm.lvVarAnalError.View) ' the descriptions show
                                 Assert.Equal(Points(frm.VarAnalPlot).Length, frm.progBarVarAnal.Maximum + 1)
                             End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub NoVentsGiveAnInfiniteFlameWithoutBreakingTheCalculationsAfterIt()
+        VentJobTests.OnVent(Sub(frm)
+                                VentJobTests.ChooseMethod(frm, 5)
+                                Assert.Equal(0, frm.ptbVentCount.Value)
+                                Assert.Empty(VentJobTests.Calculate(frm))
+                                Assert.Same(frm.tabResult, frm.tabSteps.SelectedTab)
+                                frm.ptbVentCount.Value = 1
+                                Assert.Empty(VentJobTests.Calculate(frm))
+                                Assert.Equal(1, frm.PextRPlot.CurveCount)
+                            End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub SkippedOutsidePressuresLeaveNoPlotsAndNoFieldsInTheReport()
+        VentJobTests.OnVent(Sub(frm)
+                                VentJobTests.Calculate(frm)
+                                Assert.Equal(1, frm.PextRPlot.CurveCount)
+                                frm.ptbVentDuctLen.Value = 3
+                                frm.ptbVentDuctDiam.Value = 0.5
+                                VentJobTests.Calculate(frm)
+                                Assert.Equal(0, frm.PextRPlot.CurveCount)
+                                Assert.Equal(0, frm.PextRwPlot.CurveCount)
+                                Assert.DoesNotMatch("%\w+%", IO.File.ReadAllText(VentJobTests.ReportFile))
+                            End Sub)
+    End Sub
+
+    ''' <summary>Whether Mono's window of the control lies in the form's (one made while its tab is off the form stays hidden).</summary>
+    Private Shared Function InTheForm(c As Control, frm As Form) As Boolean
+        Dim hwnd As Type = GetType(Control).Assembly.GetType("System.Windows.Forms.Hwnd")
+        Dim window As Object = hwnd.GetMethod("ObjectFromHandle").Invoke(Nothing, {c.Handle})
+        Dim form As Object = hwnd.GetMethod("ObjectFromHandle").Invoke(Nothing, {frm.Handle})
+        Do Until window Is Nothing OrElse window Is form
+            window = hwnd.GetField("parent", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(window)
+        Loop
+        Return window IsNot Nothing
+    End Function
+
+    <Fact>
+    Public Sub TheChosenOutsidePressurePlotShows()
+        VentJobTests.OnVent(Sub(frm)
+                                VentJobTests.Calculate(frm)
+                                frm.rbPextRPlot.Checked = True
+                                Assert.True(InTheForm(frm.PextRPlot, frm))
+                                frm.rbPextRwPlot.Checked = True
+                                Assert.True(InTheForm(frm.PextRwPlot, frm))
+                            End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub TheErrorListTakesBothStoredColumnWidths()
+        Dim settings As Vent.My.MySettings = Vent.My.MySettings.Default
+        Dim kept As Integer() = {settings.ColWidth0, settings.ColWidth1}
+        settings.ColWidth0 = 90
+        settings.ColWidth1 = 400
+        VentJobTests.OnVent(Sub(frm) Assert.Equal({90, 400}, frm.lvErrorMessages.Columns.Cast(Of ColumnHeader).Select(Function(c) c.Width)))
+        settings.ColWidth0 = kept(0)
+        settings.ColWidth1 = kept(1)
     End Sub
 End Class
