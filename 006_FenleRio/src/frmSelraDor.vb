@@ -948,6 +948,8 @@ Partial Public Class frmSelraDor
                         bResult = bResult And bReturn
                     Next
                 End If
+            ElseIf melnedorCrypt.Decrypt(System.Text.Encoding.UTF8.GetString(IO.File.ReadAllBytes(fname)), "YOUR_LICENCE_FILE_KEY") Is Nothing Then
+                bResult = False
             Else
 
 

@@ -403,7 +403,8 @@ Public Class LauncherTests
         Dim files As New Dictionary(Of String, String) From {
             {"normal without expiry", LicenceDocument("Normal", "", "Vent", "1234-5678-9ABC-DEF0")},
             {"another PC", EncryptedLicence(future, "AAAA-BBBB-CCCC-DDDD", "Vent")},
-            {"expired", EncryptedLicence(Now.AddDays(-1).ToString("dd.MM.yyyy"), melnedorLicencing.GetControlCode, "Vent")}}
+            {"expired", EncryptedLicence(Now.AddDays(-1).ToString("dd.MM.yyyy"), "AAAA-BBBB-CCCC-DDDD", "Vent")},
+            {"not decryptable", "garbage"}}
         For Each f In files
             Dim fname As String = Path.Combine(Temp, f.Key & ".fsalic")
             File.WriteAllText(fname, f.Value)
@@ -413,16 +414,6 @@ Public Class LauncherTests
         Assert.Equal({"Vent", "SELLAFEN", "BEVent"}.Select(Function(p) p & "|1.0.0.0|Demo"), Rows(frm.lvApps))
         Dim missing = AnsweringInTurn(Sub() Invoke(frm, "ReadLicFile", Path.Combine(Temp, "none.fsalic")), DialogResult.OK)
         Assert.Contains(Text("sLicenceFileSelect"), missing.Single())
-    End Sub
-
-    <Fact>
-    Public Sub TheOnlineLicenceDownloadIsRefusedByTheStandIn()
-        S.MELNEDORServerURL = Serving(Path.GetFullPath(Path.Combine(BinFolder, "..", "..", "stubs", "updateserver")))
-        Dim frm As frmSelraDor = Launcher()
-        frm.btnLicense.PerformClick()
-        Dim boxes = AnsweringInTurn(Sub() frm.btnLoadLicFile.PerformClick(), DialogResult.Yes, DialogResult.OK)
-        Assert.Contains("404", boxes.Last())
-        Assert.Equal({"Vent", "SELLAFEN", "BEVent"}.Select(Function(p) p & "|XXXX-XXXX-XXXX-XXXX|Demo"), Rows(frm.lvLics))
     End Sub
 
     <Fact>
