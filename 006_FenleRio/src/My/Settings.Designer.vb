@@ -113,7 +113,7 @@ Namespace My
         
         <Global.System.Configuration.UserScopedSettingAttribute(),  _
          Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
-         Global.System.Configuration.DefaultSettingValueAttribute("130")>  _
+         Global.System.Configuration.DefaultSettingValueAttribute("150")>  _
         Public Property Column1Width() As Integer
             Get
                 Return CType(Me("Column1Width"),Integer)
