@@ -24,18 +24,6 @@ Partial Public Class frmSellafen
                 AutoCount = False
             End If
         End If
-        If AutoArea Then
-            Dim temp As Boolean = AutoCount
-            ' AutoArea is cleared during the call because btnCalcAe_Click ends in
-            ' btnUseVentArea_Click, which calls this handler again. With the flag off, that inner
-            ' call does not start another area calculation. AutoCount is kept as it was across the
-            ' flag change.
-            AutoArea = False
-            AutoCount = temp
-            btnCalcAe_Click(Nothing, Nothing)
-            AutoArea = True
-        End If
-
         ' Doors use hinges, not ropes. Lids use ropes, not hinges. Switching type drops the other
         ' part's data and its tab.
         If sender Is rbDoor And rbDoor.Checked Then
@@ -74,6 +62,17 @@ Partial Public Class frmSellafen
             ' 0.4.
             Document.Enclosure.Reliefs(0).Ae = ptxAe.Value / ptxAeCount.Value
             Document.Enclosure.Reliefs(0).Ae = ptxAe.Value / ptxAeCount.Value
+            If AutoArea Then
+                Dim temp As Boolean = AutoCount
+                ' The area is calculated again from the inputs copied above. AutoArea is cleared
+                ' during the call because btnCalcAe_Click ends in btnUseVentArea_Click, which calls
+                ' this handler again. With the flag off, that inner call does not start another
+                ' area calculation. AutoCount is kept as it was across the flag change.
+                AutoArea = False
+                AutoCount = temp
+                btnCalcAe_Click(Nothing, Nothing)
+                AutoArea = True
+            End If
 
             lblAeDeviceCount.Text = ptxAeCount.TextValue
 
@@ -524,6 +523,8 @@ rbPressure.CheckedChanged
         ' The Double is used as a Boolean, so a zero pressure skips the calculation and leaves all
         ' result labels at "-".
         If ptxPredmaxAe.Value Then
+            ' Off (its field alone, the page stays) so that btnUseVentArea_Click starts no second run.
+            bAutoArea = False
             Try
                 Dim pstat As Double
                 With Document.Enclosure

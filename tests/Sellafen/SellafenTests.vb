@@ -134,6 +134,31 @@ Public Class SellafenTests
     End Sub
 
     <Fact>
+    Public Sub VentAreaIsCalculatedAgainForAnotherPredmax()
+        Using frm As frmSellafen = WithVentArea(False, False)
+            Dim first As Double = frm.ptxAe.Value
+            ' typed into the box and left with Tab
+            frm.ptxPredmaxAe.Controls("txtValue").Focus()
+            frm.ptxPredmaxAe.Value = 0.4
+            frm.rbSellafenMethod.Focus()
+            Application.DoEvents()
+            Assert.Same(frm.tabCalcAe, frm.tabSteps.SelectedTab)
+            Assert.Equal(frm.lblAe.Text, frm.ptxAe.TextValue)
+            Assert.True(frm.ptxAe.Value > first)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub VentAreaIsRecalculatedForANewPmax()
+        Using frm As frmSellafen = WithVentArea(False, False)
+            frm.tabSteps.SelectedTab = frm.tabBasicInput
+            Enter(frm.ptxPmax, 8)
+            ' EN 14491 by hand: 3.264E-5 pmax KSt pred,max^-0.569 V^0.753
+            Assert.Equal(3.264E-5 * 8 * 120 * 0.5 ^ -0.569 * 123 ^ 0.753, CDbl(frm.lblAeEN.Text), 3)
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub StandardDoorIsSizedFromTheVentArea()
         Using frm As frmSellafen = WithVentArea(False, False)
             Enter(frm.ptxMass, 1)
