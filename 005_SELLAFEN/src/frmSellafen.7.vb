@@ -328,7 +328,8 @@ Partial Public Class frmSellafen
             Report.WriteValue("MassPerArea", Document.Enclosure.Reliefs(0).Mass / Math.Round(Document.Enclosure.Reliefs(0).Area, 2), 2)
             Report.WriteValue("Inertia", Document.Enclosure.Reliefs(0).Inertia, 2)
             Report.WriteValue("CM", Document.Enclosure.Reliefs(0).CenterOfGravity, 2)
-            If (Not Document.Hinge Is Nothing) Then
+            ' Hinges are reported only once checked, while the hinge tab is part of the tab control.
+            If (Not Document.Hinge Is Nothing) And tabSteps.TabPages.Contains(tabHinge) Then
                 Dim HingeInfo As String = lblHingeInfo.Text
                 If lblHingeInfo.BackColor = Drawing.Color.Red Then
                     HingeInfo = "<span style=""color:red"">" & HingeInfo & My.Resources.sHingeToSmall

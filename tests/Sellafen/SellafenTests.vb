@@ -408,6 +408,18 @@ Public Class SellafenTests
     End Sub
 
     <Fact>
+    Public Sub DoorReportHoldsTheHingesOnceChecked()
+        Using frm As frmSellafen = WithVentArea(False, False)
+            frm.tabSteps.SelectedTab = frm.tabProtokoll
+            Assert.DoesNotContain("<HingeRegion>", File.ReadAllText(TempReport))
+            frm.tabSteps.SelectedTab = frm.tabRoundFlap
+            Click(frm.btnHinge)
+            frm.tabSteps.SelectedTab = frm.tabProtokoll
+            Assert.Contains("<HingeRegion>", File.ReadAllText(TempReport))
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub ProjectWithoutVolumeSegmentsLoads()
         Using frm As frmSellafen = StartedForm()
             Dim doc As New SellafenDocument With {.VolumeSegments = New List(Of dortaRa.VolumeSegment)}
