@@ -280,7 +280,7 @@ Partial Public Class frmSellafen
             Report.WriteValue("AppName", "SELLAFEN")
             Report.WriteValue("AppVersion", My.Application.Info.Version.ToString)
             ' Newlines become <br> so the multi-line address keeps its breaks in HTML.
-            Report.WriteValue("Address", txtUserAddress.Text.Replace(vbNewLine, "<br>"))
+            Report.WriteValue("Address", txtUserAddress.Text.Replace(vbCr, "").Replace(vbLf, "<br>"))
             Report.WriteValue("Date", Now.ToString)
             Report.WriteValue("EnclosureName", Document.Enclosure.Name)
             Report.WriteValue("Volume", Document.Enclosure.Volume, 2)

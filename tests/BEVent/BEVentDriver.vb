@@ -27,6 +27,7 @@ Public Module BEVentDriver
 
     ''' <summary>Clicks Calculate; returns the texts of the message boxes it showed (answered OK).</summary>
     Public Function Calculate(f As BEVent.frmBEVent) As List(Of String)
+        f.btnCalc.Focus()
         Return MessagesOf(Sub() f.btnCalc.PerformClick())
     End Function
 

@@ -152,12 +152,15 @@ Public Class BEVentJobTests
         Using f = Opened()
             f.btnSettings.PerformClick()
             Assert.Same(f.tabOptions, f.tabSteps.SelectedTab)
-            f.txtUserAddress.Text = "Dust Ltd" & vbCrLf & "Mill Road"
+            f.txtUserAddress.Text = "Dust Ltd" & vbLf & "Mill Road" ' a multi-line box gives LF under Mono
             Assert.True(f.btnSaveSettings.Enabled)
             f.btnSaveSettings.Focus()
             f.btnSaveSettings.PerformClick()
-            Assert.Equal("Dust Ltd" & vbCrLf & "Mill Road", BEVent.My.Settings.sUserAddress)
+            Assert.Equal("Dust Ltd" & vbLf & "Mill Road", BEVent.My.Settings.sUserAddress)
             Assert.DoesNotContain(f.tabOptions, f.tabSteps.TabPages.Cast(Of TabPage)())
+            TypeSmallElevator(f)
+            Calculate(f)
+            Assert.Contains("Dust Ltd<br>Mill Road", File.ReadAllText(ReportFile))
         End Using
         BEVent.My.Settings.sUserAddress = before
     End Sub

@@ -288,9 +288,11 @@ Public Class SellafenTests
     <Fact>
     Public Sub ReportIsWrittenAndSaved()
         Using frm As frmSellafen = WithVentArea(False, False)
+            frm.txtUserAddress.Text = "Dust Ltd" & vbLf & "Mill Road" ' a multi-line box gives LF under Mono
             frm.tabSteps.SelectedTab = frm.tabProtokoll
             Dim report As String = File.ReadAllText(TempReport)
             Assert.Contains("Round door", report)
+            Assert.Contains("Dust Ltd<br>Mill Road", report)
             Assert.Contains("data:image/bmp;base64,", report)
             Assert.DoesNotContain("<RopeRegion>", report)
             Assert.DoesNotMatch("%\w+%", report)
