@@ -133,8 +133,9 @@ Partial Public Class frmVent
         lvErrorMessages.Columns.Add(My.Resources.sErrListColPred)
         lvErrorMessages.Columns.Add(My.Resources.sErrListColDescription)
 
-        lvVarAnalError.Columns.Add(My.Resources.sErrListColPred)
-        lvVarAnalError.Columns.Add(My.Resources.sErrListColDescription)
+        ' The variation analysis lists its errors in columns as wide as the error list's.
+        lvVarAnalError.Columns.Add(My.Resources.sErrListColPred, My.Settings.ColWidth0)
+        lvVarAnalError.Columns.Add(My.Resources.sErrListColDescription, My.Settings.ColWidth1)
 
         ' arrange processspeed 
         grpProcessSpeed.Location = grpHomInhom.Location

@@ -413,6 +413,7 @@ Partial Public Class frmVent
 
                 PextRPlot.Clear()
                 PextRwPlot.Clear()
+                If rbPextRPlot.Checked Or rbPextRwPlot.Checked Then rbAePlot.Checked = True
                 lblFR.Text = "-"
                 lblFL.Text = "-"
                 lblPextMax.Text = "-"

@@ -228,11 +228,13 @@ Public Class VentRuleTests
         VentJobTests.OnVent(Sub(frm)
                                 VentJobTests.Calculate(frm)
                                 Assert.Equal(1, frm.PextRPlot.CurveCount)
+                                frm.rbPextRwPlot.Checked = True
                                 frm.ptbVentDuctLen.Value = 3
                                 frm.ptbVentDuctDiam.Value = 0.5
                                 VentJobTests.Calculate(frm)
                                 Assert.Equal(0, frm.PextRPlot.CurveCount)
                                 Assert.Equal(0, frm.PextRwPlot.CurveCount)
+                                Assert.True(frm.AePlot.Visible)
                                 Assert.DoesNotMatch("%\w+%", IO.File.ReadAllText(VentJobTests.ReportFile))
                             End Sub)
     End Sub
