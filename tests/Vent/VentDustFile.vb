@@ -14,6 +14,11 @@ Public Class VentDustFile
 
     Public Sub New()
         Directory.CreateDirectory(Path.GetDirectoryName(UserFile))
+        PutShippedCopy()
+    End Sub
+
+    ''' <summary>Puts the shipped dust database in the user's place (again, after a test that changed it).</summary>
+    Public Shared Sub PutShippedCopy()
         File.Copy(AppDomain.CurrentDomain.BaseDirectory & "/Resources/DustData.xml", UserFile, True)
     End Sub
 

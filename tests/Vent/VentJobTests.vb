@@ -166,7 +166,7 @@ Public Class VentJobTests
                    frm.chkGas.Checked = True
                    Assert.Empty(frm.cmbDust.Items)
                End Sub)
-        File.Copy(AppDomain.CurrentDomain.BaseDirectory & "/Resources/DustData.xml", VentDustFile.UserFile, True)
+        VentDustFile.PutShippedCopy()
     End Sub
 
     ''' <summary>The state of every input below a control: value boxes, texts, ticks and choices.</summary>
