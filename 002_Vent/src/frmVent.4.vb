@@ -158,7 +158,7 @@ Partial Public Class frmVent
                 ' The designer tab is shown only when the document has volume segments.
                 If tabSteps.TabPages.Contains(tabVolDes) = False Then tabSteps.TabPages.Add(tabVolDes)
             Else
-                Debugger.Break()
+                If Debugger.IsAttached Then Debugger.Break()
                 VolumeDesigner1.SetVolumeSegments(.VolumeSegments)
             End If
 
@@ -181,8 +181,12 @@ Partial Public Class frmVent
     End Property
 
     Private Sub btnNewDocument_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnNewDocument.Click
-        ' If the save dialog is cancelled, the new document still replaces the current one.
-        If DocDirty AndAlso MsgBoxResult.Yes = MsgBox(My.Resources.sSaveFileQuest, MsgBoxStyle.Question + MsgBoxStyle.YesNo) Then Call btnSaveDocument_Click(sender, e)
+        ' If the save dialog is cancelled, the current document is kept.
+        If DocDirty AndAlso MsgBoxResult.Yes = MsgBox(My.Resources.sSaveFileQuest, MsgBoxStyle.Question + MsgBoxStyle.YesNo) Then
+            Dim ce As New System.ComponentModel.CancelEventArgs
+            Call btnSaveDocument_Click(sender, ce)
+            If ce.Cancel Then Exit Sub
+        End If
         Document = New VentDocument
         ' ShowDocument adds the designer tab back only if the new document has segments.
         tabSteps.TabPages.Remove(tabVolDes)
@@ -257,8 +261,11 @@ Partial Public Class frmVent
         ' Laden
         Dim sRead As StreamReader = New StreamReader(fName)
         Dim xmlSerializerDust As XmlSerializer = New XmlSerializer(d.GetType())
-        d = CType(xmlSerializerDust.Deserialize(sRead), VentDocument)
-        sRead.Close()
+        Try
+            d = CType(xmlSerializerDust.Deserialize(sRead), VentDocument)
+        Finally
+            sRead.Close()
+        End Try
 
         ' XmlSerializer adds deserialized list items to the list the constructor already created,
         ' so this drops the first entry on the assumption that it is the constructor's default
@@ -400,13 +407,14 @@ Partial Public Class frmVent
         lvErrorMessages.Columns(1).Width = ColWidth1
 
         ' Filling the controls above raises OptionsChanged, which enables the button, so it is
-        ' disabled again here. The two volume designer controls set below come after this reset,
-        ' so a change in them leaves it enabled.
+        ' disabled again here. The two volume designer controls set below are followed by a
+        ' second reset.
         btnSaveSettings.Enabled = False
 
         ' Settings-Tab (3): Volume Designer Picture Layout
         chkShowVolDesInProtocol.Checked = My.Settings.ShowVolumeDesignerPicture
         nudVolDesSize.Value = My.Settings.VolDesPicSize
+        btnSaveSettings.Enabled = False
     End Sub
     Private Sub ShowOptionsTab(sender As Object, e As System.EventArgs) Handles btnOptions.Click, btnProtokollOptions.Click
         Call LoadSettings()
@@ -512,6 +520,7 @@ Partial Public Class frmVent
         ' such as "Plant.VentReport_Ae.jpg".
         Dim sName As String = My.Computer.FileSystem.GetName(SaveFileDialog.FileName).Replace(".html", "")
         Dim sTemp As String = My.Computer.FileSystem.SpecialDirectories.Temp
+        Dim sReportText As String = Report.Text
 
         ' Without embedded images, the report's image names are rewritten to files placed next to
         ' the report. The plots are then copied there from the temp folder.
@@ -562,6 +571,7 @@ Partial Public Class frmVent
 
         Report.FileName = SaveFileDialog.FileName
         Report.SaveFile()
+        Report.Text = sReportText
     End Sub
 #End Region
 
