@@ -225,8 +225,15 @@ Public Class frmUpdater
             lblUpdateInfo.Text = My.Resources.sIsChecking
             Dim sr As New StreamReader(updateFile)
             Dim xs As New XmlSerializer(UpdatableApps.GetType)
-            UpdatableApps = CType(xs.Deserialize(sr), clsApps)
-            sr.Close()
+            Try
+                UpdatableApps = CType(xs.Deserialize(sr), clsApps)
+            Catch ex As InvalidOperationException
+                lblUpdateInfo.Text = "Error"
+                txtLogging.Text = ex.Message & vbNewLine & txtLogging.Text
+                Exit Sub
+            Finally
+                sr.Close()
+            End Try
             bServerVersionFound = False
             bUpdateFound = False
 
@@ -253,9 +260,7 @@ Public Class frmUpdater
                                 InstalledApp.InfoEN = UpdateableApp.InfoEN
                             End If
                             InstalledApp.Version = Replace(InstalledApp.Version, My.Resources.sNewAppInfo, "0")
-                            Dim LocalVersion As Long = CType(Replace(InstalledApp.Version.ToString, ".", ""), Long)
-                            Dim ServerVersion As Long = CType(Replace(UpdateableApp.UpdateVersion.ToString, ".", ""), Long)
-                            If ServerVersion <= LocalVersion Then
+                            If CompareVersions(UpdateableApp.UpdateVersion.ToString, InstalledApp.Version.ToString) <= 0 Then
                                 UpdateableApp.UpdateVersion = My.Resources.sAppNeedNoUpdate
                                 If InstalledApp.UpdateVersion = "" Then
                                     InstalledApp.UpdateVersion = UpdateableApp.UpdateVersion
@@ -271,11 +276,7 @@ Public Class frmUpdater
                             'Wenn es ein File ist, Version vergleichen
                             If My.Computer.FileSystem.FileExists(Application.StartupPath & "\" & UpdateableApp.Link) = True Then
                                 Try
-                                    'Version aus dem Lokalen File anpassen
-                                    Dim LocalVersion As Long = CType(Replace(FileVersionInfo.GetVersionInfo(Application.StartupPath & "\" & UpdateableApp.Link).ProductVersion.ToString, ".", ""), Integer)
-                                    'Version aus dem Server anpassen
-                                    Dim ServerVersion As Long = CType(Replace(UpdateableApp.UpdateVersion, ".", ""), Integer)
-                                    If ServerVersion <= LocalVersion Then
+                                    If CompareVersions(UpdateableApp.UpdateVersion, FileVersionInfo.GetVersionInfo(Application.StartupPath & "\" & UpdateableApp.Link).ProductVersion.ToString) <= 0 Then
                                         UpdateableApp.UpdateVersion = My.Resources.sAppNeedNoUpdate
                                         If InstalledApp.UpdateVersion = "" Then
                                             InstalledApp.UpdateVersion = UpdateableApp.UpdateVersion
@@ -331,11 +332,7 @@ Public Class frmUpdater
                 If bServerVersionFound = False Then
                     If UpdateableApp.UpdateType = enUpdateType.File Then
                         If My.Computer.FileSystem.FileExists(Application.StartupPath & "\" & UpdateableApp.Link) = True Then
-                            'Version aus dem Lokalen File anpassen
-                            Dim LocalVersion As Long = CType(Replace(FileVersionInfo.GetVersionInfo(Application.StartupPath & "\" & UpdateableApp.Link).ProductVersion.ToString, ".", ""), Integer)
-                            'Version aus dem Server anpassen
-                            Dim ServerVersion As Long = CType(Replace(UpdateableApp.UpdateVersion, ".", ""), Integer)
-                            If ServerVersion <= LocalVersion Then
+                            If CompareVersions(UpdateableApp.UpdateVersion, FileVersionInfo.GetVersionInfo(Application.StartupPath & "\" & UpdateableApp.Link).ProductVersion.ToString) <= 0 Then
                                 UpdateableApp.UpdateVersion = My.Resources.sAppNeedNoUpdate
                             Else
                                 bUpdateFound = True
@@ -468,7 +465,8 @@ Public Class frmUpdater
     '-------------------------------------------------------------------
     Private Function GetUpdateFile(ByVal updLink As String, ByVal updFile As String) As String
         Dim bRetStatus As String
-        Dim fnl As FileStream
+        Dim fnl As FileStream = Nothing
+        Dim WebRequestObject As System.Net.WebResponse = Nothing
 
         Try
 
@@ -493,7 +491,7 @@ Public Class frmUpdater
                 webRequest.Proxy = System.Net.WebRequest.GetSystemWebProxy()
                 webRequest.Proxy.Credentials = System.Net.CredentialCache.DefaultCredentials
             End If
-            Dim WebRequestObject As System.Net.WebResponse = webRequest.GetResponse()
+            WebRequestObject = webRequest.GetResponse()
             resultStream = WebRequestObject.GetResponseStream()
             'read from response, write to file
             result_BinReader = New BinaryReader(resultStream)
@@ -501,14 +499,13 @@ Public Class frmUpdater
             fnl = New FileStream(updFile, FileMode.Create)
             Dim dataLength As Long = WebRequestObject.ContentLength
             Dim pos As Long = 1
+            If dataLength < 0 Then resultStream.CopyTo(fnl)
             While pos <= dataLength
                 'Downloaddata in File schreiben
                 fnl.WriteByte(result_BinReader.ReadByte)
                 pos += 1
             End While
             fnl.Flush()
-            fnl.Close()
-            WebRequestObject.Close()
             bRetStatus = My.Resources.sUpdateDownloadedOkInfo
         Catch Ex As System.Net.WebException
             lblUpdateInfo.Text = "Error"
@@ -517,6 +514,13 @@ Public Class frmUpdater
         Catch ex As Exception
             bRetStatus = ex.Message.ToString & vbNewLine
             bError = True
+        Finally
+            If fnl IsNot Nothing Then
+                fnl.Close()
+            End If
+            If WebRequestObject IsNot Nothing Then
+                WebRequestObject.Close()
+            End If
         End Try
         txtLogging.Text = bRetStatus & " : " & updFile.Replace(".dnl", "").Replace("/", "\").Replace("\\", "\") & " " & vbNewLine & txtLogging.Text
         Return bRetStatus
@@ -624,7 +628,7 @@ Public Class frmUpdater
             AES.Key = hash
             AES.Mode = Security.Cryptography.CipherMode.ECB
             Dim DESEncrypter As System.Security.Cryptography.ICryptoTransform = AES.CreateEncryptor
-            Dim Buffer As Byte() = System.Text.ASCIIEncoding.ASCII.GetBytes(input)
+            Dim Buffer As Byte() = System.Text.Encoding.UTF8.GetBytes(input)
             encrypted = Convert.ToBase64String(DESEncrypter.TransformFinalBlock(Buffer, 0, Buffer.Length))
             Return encrypted
         Catch ex As Exception
@@ -645,11 +649,24 @@ Public Class frmUpdater
             AES.Mode = Security.Cryptography.CipherMode.ECB
             Dim DESDecrypter As System.Security.Cryptography.ICryptoTransform = AES.CreateDecryptor
             Dim Buffer As Byte() = Convert.FromBase64String(input)
-            decrypted = System.Text.ASCIIEncoding.ASCII.GetString(DESDecrypter.TransformFinalBlock(Buffer, 0, Buffer.Length))
+            decrypted = System.Text.Encoding.UTF8.GetString(DESDecrypter.TransformFinalBlock(Buffer, 0, Buffer.Length))
             Return decrypted
         Catch ex As Exception
             Return Nothing
         End Try
+    End Function
+
+    Private Function CompareVersions(ByVal v1 As String, ByVal v2 As String) As Integer
+        Dim p1() As String = v1.Split("."c)
+        Dim p2() As String = v2.Split("."c)
+        For i As Integer = 0 To Math.Max(p1.Length, p2.Length) - 1
+            Dim n1 As Long = 0
+            Dim n2 As Long = 0
+            If i < p1.Length Then n1 = CLng(p1(i))
+            If i < p2.Length Then n2 = CLng(p2(i))
+            If n1 <> n2 Then Return n1.CompareTo(n2)
+        Next
+        Return 0
     End Function
 
     Private Sub frmUpdater_Shown(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Shown
