@@ -50,7 +50,9 @@ Public Class frmRenamer
         End If
         If My.Computer.FileSystem.FileExists(My.Application.Info.DirectoryPath & "\en\New_SelraDorUpdater.resources.dll") Then
             lblRenameInfo.Text = "Renaming \en\New_SelraDorUpdater.dll"
-            My.Computer.FileSystem.DeleteFile(My.Application.Info.DirectoryPath & "\en\SelraDorUpdater.resources.dll")
+            If My.Computer.FileSystem.FileExists(My.Application.Info.DirectoryPath & "\en\SelraDorUpdater.resources.dll") Then
+                My.Computer.FileSystem.DeleteFile(My.Application.Info.DirectoryPath & "\en\SelraDorUpdater.resources.dll")
+            End If
             My.Computer.FileSystem.RenameFile(My.Application.Info.DirectoryPath & "\en\New_SelraDorUpdater.resources.dll", "SelraDorUpdater.resources.dll")
         End If
     End Sub
