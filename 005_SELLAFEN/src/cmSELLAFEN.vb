@@ -78,7 +78,7 @@ Public Class cmSELLAFEN
         Dim V As Double
         Dim val As Double
         ' Region moves by d each pass, and d halves when the direction reverses. The search ends
-        ' once d reaches 0.
+        ' once d is too small to change Region.
         Dim d As Double = 0.5
         Dim plus As Boolean
         ' The first comparison only records the direction; Region starts moving on the second
@@ -143,7 +143,7 @@ Public Class cmSELLAFEN
                         val = 0.1
                         Do
                             val2 = ((3.264 * 10 ^ -5 * vessel.Dust.KSt * vessel.Dust.Pmax) + 0.25 * (pstat - 0.1)) * (vessel.Volume ^ 0.75) * (Math.Exp(0.00235 * vessel.Dust.KSt / (V ^ 0.6) * Math.Sqrt(.QValue)) / val) ^ (4 / 7) * (1 + (-4.305 * Math.Log(val) / Math.Log(10) + 0.758) * Math.Log10(vessel.HzuD))
-                            valaux = Math.Abs(val2 - .Ae)
+                            valaux = Math.Abs(val2 - Region)
                             If valaux < dval Then
                                 dval = Math.Abs(val2 - Region)
                                 hval = val
@@ -163,12 +163,12 @@ Public Class cmSELLAFEN
                     ' Pressure below the target means the area is too large, so Region shrinks.
                     If val < predmax Then
                         If Not nebylminus Then
-                            ' When Region equals d, d is halved first so the step cannot take
+                            ' While Region is not above d, d is halved first so the step cannot take
                             ' Region to 0. Example: Region 0.5, d 0.5 gives d 0.25, then Region
                             ' 0.25.
-                            If Region = d Then
+                            Do While Region <= d
                                 d /= 2
-                            End If
+                            Loop
                             ' plus holds the previous direction. A reversal moves by the full d
                             ' and then halves it.
                             If plus = True Then
@@ -194,7 +194,7 @@ Public Class cmSELLAFEN
                             nebylminus = False
                         End If
                     End If
-                    If d <> 0 Then
+                    If Region + d <> Region Then
                         ' After 1000 passes the search aborts and returns 0 with ReliefCount reset
                         ' to 0.
                         If iter > 1000 Then
@@ -251,12 +251,17 @@ Public Class cmSELLAFEN
         Dim mstep As Double = 0.2  'krok hledání
         Dim Aecalc As Double 'vypočtená hodnota plochy průduchu
         Dim plus As Boolean = True  'přičtena hodnota Mstep
+        Dim startCount As Integer = Vessel.ReliefCount
+        Dim iter As Long
         Do
+            iter += 1
+            Vessel.ReliefCount = startCount
             'vypočítá plochu Aecalc odvětrání => vypočte M odpovídající vypočtené ploše Aecalc
             '=> porovná M s požadovanou hodnotou p a upraví krok m
             Aecalc = Me.CalcVentArea(m, Vessel)
             ' Tolerance is on area in m², not on pressure.
             If Math.Abs(Aecalc - Ae) < 0.0001 Then Exit Do
+            If iter > 1000 Then Exit Do
             If Aecalc > Ae Then 'hodnota m se musí zvětšit
                 m += mstep
                 ' Example: 1.25616 rises to 1.45616. On a reversal m drops by the full 0.2 back to
