@@ -308,7 +308,7 @@ Partial Public Class frmSellafen
                 ' Fluid force acting on the lid
                 FFD3 = C1 * cWD * rop2 * AD * VD2 ^ 2
                 C16 = C2
-                C17 = C3 * Geschwindigkeit1 ^ 2
+                C17 = C3 * (Geschwindigkeit1 + 2 * mD1It2 / Cdst) ^ 2
                 If Geschwindigkeit1 < 0 Then
                     C17 = -C17
                 End If
@@ -328,10 +328,10 @@ Partial Public Class frmSellafen
             ' Each mD is a·dt²/2, so 2·Geschwindigkeit2/Cdst added next equals dt/6·(a1 + 2a2 +
             ' 2a3 + a4), and mDSum equals dt²/6·(a1 + a2 + a3).
             Geschwindigkeit2 = 1 / 6 * (mD + 2 * mD1 + 2 * mD1It2 + mD2)
-            ' The position update below uses this new velocity, so swapping the two lines changes
-            ' the result.
-            Geschwindigkeit1 = Geschwindigkeit1 + 2 * Geschwindigkeit2 / Cdst
+            ' The position update uses the start-of-step velocity, so it comes before the velocity
+            ' update.
             StartWeg = StartWeg + Geschwindigkeit1 * Cdst + mDSum
+            Geschwindigkeit1 = Geschwindigkeit1 + 2 * Geschwindigkeit2 / Cdst
 
             ' Mass flow expelled during full travel
             mpSum = (mp + mp1 + mp2) / 3
@@ -595,6 +595,7 @@ EndOpen:
                 txtTemplateReportFile.Text = CType(.FileName, String)
 
             End If
+            .CheckFileExists = False
 
         End With
     End Sub
@@ -791,7 +792,7 @@ EndOpen:
                 ' page.
                 If .VolumeSegments.Count > 0 AndAlso .VolumeSegments(0).Volume > 0 Then
                     VolumeDesigner1.SetVolumeSegments(.VolumeSegments)
-                    tabSteps.TabPages.Add(tabVolDesigner)
+                    If Not tabSteps.TabPages.Contains(tabVolDesigner) Then tabSteps.TabPages.Add(tabVolDesigner)
                 End If
             Else
                 tabSteps.TabPages.Remove(tabVolDesigner)
