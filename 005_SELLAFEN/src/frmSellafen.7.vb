@@ -129,7 +129,8 @@ Partial Public Class frmSellafen
         plotTrajectory.YUnit = "m"
         plotTrajectory.AxesOutside = True
         plotTrajectory.ShowGrid = True
-        For i = 0 To UBound(xrt0) Step 1
+        Dim n As Long = i
+        For i = 0 To n - 1 Step 1
             plotTrajectory.AddPoint(New dortaRa.PlotPoint() With {.X = xrt0(i), .Y = yrt0(i), .DrawSize = 1, .Color = Drawing.Color.Black})
         Next
         ' Only the furthest x reached is reported, and the safety distance is twice that. For
@@ -475,6 +476,7 @@ Partial Public Class frmSellafen
         ' The placeholder names are replaced in Report.Text itself. The copies read the images
         ' written when the protocol tab was last built, and Windows file names ignore case, so
         ' ftmp.jpg finds FTmp.jpg. Existing files are overwritten.
+        Dim reportText As String = Report.Text
         If Not chkImageAsBase64.Checked Then
             Report.Text = Report.Text.Replace("FTmp.jpg", filename & "_F.jpg")
             Report.Text = Report.Text.Replace("PTmp.jpg", filename & "_P.jpg")
@@ -486,7 +488,7 @@ Partial Public Class frmSellafen
             If chkShowPressurePlotInReport.Checked Then
                 My.Computer.FileSystem.CopyFile(temp & "\ptmp.jpg", dir & "\" & filename & "_P.jpg", True)
             End If
-            If chkShowTrajectoryPlotInReport.Checked Then
+            If tabSteps.TabPages.Contains(tabFly) And chkShowTrajectoryPlotInReport.Checked Then
                 My.Computer.FileSystem.CopyFile(temp & "\ttmp.jpg", dir & "\" & filename & "_T.jpg", True)
             End If
             If chkShowPositionPlotInReport.Checked Then
@@ -495,6 +497,7 @@ Partial Public Class frmSellafen
         End If
         Report.FileName = SaveFileDialog.FileName
         Report.SaveFile()
+        Report.Text = reportText
     End Sub
 #End Region
 
