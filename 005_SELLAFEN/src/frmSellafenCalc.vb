@@ -246,7 +246,7 @@ Partial Public Class frmSellafen
             'Zeitpunkt suchen, an dem pstat erreicht wird
             Do
                 zeit = i * dt
-                pdruck = pRed * Math.Exp(-0.5 * ((Math.Abs(zeit - 1.5 * tmax) / wTrim) ^ 2))
+                pdruck = pRed * Math.Exp(-0.5 * ((Math.Abs(zeit - 1.75 * tmax) / wTrim) ^ 2))
                 i += 1
                 If zeit > 20 Then
                     Exit Sub
@@ -301,7 +301,7 @@ Partial Public Class frmSellafen
                 If abbruch Then Exit Try
                 zeit = (i + schritt) * dt
                 zeiten(schritt) = zeit
-                pdruck1 = pRed * Math.Exp(-0.5 * ((Math.Abs(zeit - 1.5 * tmax) / wTrim) ^ 2)) * 100000
+                pdruck1 = pRed * Math.Exp(-0.5 * ((Math.Abs(zeit - 1.75 * tmax) / wTrim) ^ 2)) * 100000
                 ' Once opened, the flap stays open, so integration continues even after the
                 ' pressure drops below pStat.
                 If pdruck1 > pStat * 100000 Then
@@ -358,7 +358,7 @@ Partial Public Class frmSellafen
                     k1 = (momentDruck1 * beiwertAuftrieb1 + momentWiderstand1 * beiwertWiderstand1 - momentGewicht1 - momentLuft1 - momentReib1) * (dt ^ 2 / 2)
 
                     '2. Stufe
-                    pdruck2 = pRed * Math.Exp(-0.5 * ((Math.Abs(zeit + dt / 2 - 1.5 * tmax) / wTrim) ^ 2)) * 100000
+                    pdruck2 = pRed * Math.Exp(-0.5 * ((Math.Abs(zeit + dt / 2 - 1.75 * tmax) / wTrim) ^ 2)) * 100000
                     ' The stage 2 angle is win + ω·dt/2 + k1/4, the Nyström midpoint.
                     xZ2 = abstandKante / Math.Cos(win + 0.5 * winkelGeschw * dt + 0.25 * k1) - abstandKante
                     xQ2 = abstandKante / (2 * Math.Cos(win + 0.5 * winkelGeschw * dt + 0.25 * k1)) + laengeDruck / 2
@@ -399,7 +399,7 @@ Partial Public Class frmSellafen
                     k3 = (momentDruck2 * beiwertAuftrieb2 + momentWiderstand3 * beiwertWiderstand2 - momentGewicht2 - momentLuft3 - momentReib3) * (dt ^ 2 / 2)
 
                     '4. Stufe
-                    pdruck4 = pRed * Math.Exp(-0.5 * ((Math.Abs(zeit + dt - 1.5 * tmax) / wTrim) ^ 2)) * 100000
+                    pdruck4 = pRed * Math.Exp(-0.5 * ((Math.Abs(zeit + dt - 1.75 * tmax) / wTrim) ^ 2)) * 100000
                     xZ4 = abstandKante / Math.Cos(win + winkelGeschw * dt + k3) - abstandKante
                     xQ4 = abstandKante / (2 * Math.Cos(win + winkelGeschw * dt + k3)) + laengeDruck / 2
                     If vessel.Reliefs(0).ReliefType = enReliefType.roundDoor Then
@@ -436,10 +436,10 @@ Partial Public Class frmSellafen
                 ' velocity change.
                 kMittel3 = 1 / 3 * (k1 + k2 + k3)
                 kMittel6 = 1 / 6 * (k1 + 2 * k2 + 2 * k3 + k4)
-                ' winkelGeschw is updated before win, so the angle step at 411 adds the already
-                ' updated angular velocity times dt.
-                winkelGeschw += 2 * kMittel6 / dt
+                ' win is advanced before winkelGeschw, so the angle step adds the angular
+                ' velocity from the start of the step times dt.
                 win = win + winkelGeschw * dt + kMittel3
+                winkelGeschw += 2 * kMittel6 / dt
                 ' 57.29578 is 180/π, the number of degrees per radian.
                 winkelGrad(schritt) = win * 57.29578
                 omega(schritt) = winkelGeschw
@@ -487,12 +487,12 @@ Partial Public Class frmSellafen
         End Try
 
         'Ergebnisse in 300 Punkte aufteilen
-        Dim spacer As Double = schritt / 300
+        Dim spacer As Double = (schritt - 1) / 300
         Try
             For punkt = 0 To 300
                 time(punkt) = punkt * spacer * dt
                 w(punkt) = winkelGrad(CInt(punkt * spacer))
-                Press(punkt) = pRed * Math.Exp(-0.5 * ((Math.Abs((i + punkt * spacer) * dt - 1.5 * tmax) / wTrim) ^ 2))
+                Press(punkt) = pRed * Math.Exp(-0.5 * ((Math.Abs((i + punkt * spacer) * dt - 1.75 * tmax) / wTrim) ^ 2))
                 Dim fZentrifugal As Double = masse * schwerpunktLaenge * omega(CInt(punkt * spacer)) ^ 2
                 Dim fTangential As Double = massentraegheit / schwerpunktLaenge * winkelBeschl(CInt(punkt * spacer))
                 Kraft(punkt) = Math.Sqrt(fZentrifugal ^ 2 + fTangential ^ 2)
