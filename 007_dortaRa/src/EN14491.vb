@@ -308,7 +308,7 @@ Public Class EN14491
             mRepMan.WriteValue("ReportText", "A = " & Math.Round(Ae, 2).ToString & " m² " & "<br>%ReportText%")
 
             ' F14
-            If Vessel.Reliefs(0).Ef < 1 Then
+            If Vessel.Reliefs(0).Ef < 1 And Not Vessel.Reliefs(0).Ef = 0 Then
                 Dim EFtext As String = "E<sub>f</sub> = %EF%%"
                 ' Ef = 0.8 is shown as "E_f = 80%". The trailing %% leaves one literal percent
                 ' sign after the replace.
@@ -501,11 +501,11 @@ Public Class EN14491
         ReDim r(100)
         ReDim pextr(100)
         i = 0
-        For Rcur = Rs To Re Step (Re - Rs) / 100
+        For i = 0 To 100
+            Rcur = Rs + i * (Re - Rs) / 100
             r(i) = Rcur
             ' F27
             pextr(i) = Pextmax * (Rs / Rcur) ^ 1.5
-            i += 1
 
         Next
 
@@ -578,19 +578,30 @@ Public Class EN14491
         Dim step1 As Double = 0.2
         Dim A As Double
         Dim plus1 As Boolean = True
+        Dim OldEnableList As Boolean = mErrMan.EnableList
+        Dim OldEnableRep As Boolean = RepMan.Enabled
 
+        Pred = Math.Min(Math.Max(Pred, pStart), pEnd)
+        mErrMan.EnableList = False ' don not add output errors
+        RepMan.Enabled = False
         Do
             A = CalcVentArea(Pred, Vessel)
             If Math.Abs(A - Ae) < 0.0001 Then
                 Exit Do
             End If
             If A > Ae Then
+                If Pred > pEnd Or Pred + step1 = Pred Then
+                    Exit Do
+                End If
                 Pred = Pred + step1
                 If Not plus1 Then
                     step1 = step1 / 2
                 End If
                 plus1 = True
             Else
+                If Pred < pStart Or Pred - step1 = Pred Then
+                    Exit Do
+                End If
                 Pred = Pred - step1
                 If plus1 Then
                     step1 = step1 / 2
@@ -598,6 +609,9 @@ Public Class EN14491
                 plus1 = False
             End If
         Loop
+
+        mErrMan.EnableList = OldEnableList
+        RepMan.Enabled = OldEnableRep
 
         ' The result is checked only after the search finishes.
         mErrMan.IsRangeOK(0.1, "<=", Pred, "<=", 2, "", 0, Nothing)
@@ -766,6 +780,7 @@ Public Class EN14491
         mRepMan.WriteValue("ReportText", "l = " & (Math.Round(l, 2)) & " m" & "<br>%ReportText%")
 
         ' range check 
+        mErrMan.LastCalkOk = True
         mErrMan.IsRangeOK(0.1, "<=", vessel.Volume, "<=", 10000, cmEN14491.sCVDP_V, 0, Nothing)
         mErrMan.IsRangeOK(0.1, "<=", vessel.Reliefs(0).Pstat, "<=", 1, cmEN14491.sCVDP_pstat, 0, Nothing)
         mErrMan.IsRangeOK(10, "<=", vessel.Dust.KSt, "<=", 400, cmEN14491.sCVDP_KSt, 0, Nothing)
@@ -786,7 +801,7 @@ Public Class EN14491
 
         Dim OldEnableList As Boolean = mErrMan.EnableList
         Dim OldEnableRep As Boolean = RepMan.Enabled
-        mErrMan.LastCalkOk = True
+        Dim OldCalkOk As Boolean = mErrMan.LastCalkOk
         mErrMan.EnableList = False ' don not add output errors
         RepMan.Enabled = False
 
@@ -795,6 +810,7 @@ Public Class EN14491
 
         mErrMan.EnableList = OldEnableList
         RepMan.Enabled = OldEnableRep
+        mErrMan.LastCalkOk = mErrMan.LastCalkOk And OldCalkOk
 
         ' set back old l
         vessel.Reliefs(0).VentDuct.Length = LengthOrj
