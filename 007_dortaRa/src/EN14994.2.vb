@@ -303,7 +303,7 @@ Public Class EN14994
 
         mRepMan.WriteValue("ReportText", "L<sub>F</sub> = 10·V<sup>1/3</sup><br>%ReportText%")
 
-        temp = 5 * System.Math.Pow(Vessel.Volume, 1 / 3)
+        temp = 10 * System.Math.Pow(Vessel.Volume, 1 / 3)
         mRepMan.WriteValue("ReportText", "L<sub>F</sub> = " & System.Math.Round(temp, 2).ToString & " m<br>%ReportText%")
         Return temp
     End Function
@@ -420,9 +420,9 @@ Public Class EN14994
         Dim lastUp As Boolean = True
 
         ' Vent area falls as pred rises, so an area above Ae pushes pred up, and the step halves
-        ' at each change of direction. The loop exits only when the area comes within 0.0001 m² of
-        ' Ae.
-        Do
+        ' at each change of direction. The loop exits when the area comes within 0.0001 m² of
+        ' Ae, or when pred is no longer positive.
+        Do While pred > 0
             area = CalcVentArea(pred, Vessel)
             If System.Math.Abs(area - Ae) < 0.0001 Then
                 Exit Do
