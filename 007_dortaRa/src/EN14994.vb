@@ -293,6 +293,8 @@ Public Class EN14994
 
             End If
 
+        Else
+            mErrMan.IsRangeOK(2.0, "<", Vessel.HzuD, "<=", 10, My.EN14994Resources.cmEN14994.sCVA_HzuD)
         End If
 
         ' Non-finite results, for example from KSt or predmax of 0, are returned as 0.
@@ -467,11 +469,17 @@ Public Class EN14994
 
         ' Bisection-like search. A larger area means a lower pressure, so an area above Ae raises
         ' pTemp. The step starts at 0.2 bar and is halved on each reversal of direction. The loop
-        ' ends only when the area is within 0.0001 m² of Ae.
+        ' ends when the area is within 0.0001 m² of Ae, the search leaves pStart to pEnd or the
+        ' step no longer changes pTemp.
         Dim pTemp As Double = 1.25616
         Dim i As Double = 0.2
         Dim aeTemp As Double
         Dim inc As Boolean = True 'True...Increment, False...Decrement
+        Dim EH As Boolean = mErrMan.EnableList
+        Dim RM As Boolean = RepMan.Enabled
+
+        mErrMan.EnableList = False
+        RepMan.Enabled = False
 
         Do
             aeTemp = CalcVentArea(pTemp, Vessel)
@@ -480,6 +488,7 @@ Public Class EN14994
                 Exit Do
             ElseIf aeTemp > Ae Then
                 'Increment
+                If pTemp > pEnd Or pTemp + i = pTemp Then Exit Do
                 pTemp += i
                 If inc = False Then 'Die Suchrichtung wurde geändert. D.h. das Teilungsintervall muss geändert werden.
                     i = i / 2
@@ -487,6 +496,7 @@ Public Class EN14994
                 inc = True
             Else
                 'Decrement
+                If pTemp < pStart Or pTemp - i = pTemp Then Exit Do
                 pTemp -= i
                 If inc = True Then 'Die Suchrichtung wurde geändert. D.h. das Teilungsintervall muss geändert werden.
                     i = i / 2
@@ -496,6 +506,9 @@ Public Class EN14994
 
 
         Loop
+
+        mErrMan.EnableList = EH
+        RepMan.Enabled = RM
 
         mErrMan.IsRangeOK(0.1, "<=", pTemp, "<=", 2, "", 0.0)
         Return pTemp
