@@ -239,9 +239,9 @@ Public Class NFPA68
                 End If
             Else
                 mRepMan.WriteValue("ReportText", "D<sub>v</sub>= 2(A<sub>v</sub>/&pi;)<sup>&frac12;</sup> = %Dv% m<br>%ReportText%")
-                mRepMan.WriteValue("ReportText", "L<sub>s</sub>=3.764 · P<sub>red</sub><sup>-0.3742</sup><br>%ReportText%")
+                mRepMan.WriteValue("ReportText", "L<sub>s</sub>=3.764 · P<sub>red</sub><sup>-0.3724</sup><br>%ReportText%")
                 ' Example: P_red 1 bar gives L_s = 3.764 m.
-                tmp = 3.764 * predmax ^ (-0.3742)
+                tmp = 3.764 * predmax ^ (-0.3724)
                 mRepMan.WriteValue("ReportText", "L<sub>s</sub> = " & Math.Round(tmp, 2).ToString & " m<br>%ReportText%")
                 ' A duct longer than L_s is calculated with L_s, as CalcVentDuctPbar does.
                 If vessel.Reliefs(0).VentDuct.Length > tmp Then
@@ -282,7 +282,7 @@ Public Class NFPA68
                 ' C = 0 means no gas constant has been chosen yet. The user is asked, with 0.045
                 ' offered for burning velocities below 0.598. The answer is stored in
                 ' vessel.Dust.C, so repeated calls, such as the search in CalcPredFromAe, do not
-                ' ask again.
+                ' ask again. An empty or non-numeric answer leaves C at 0 and records an error.
                 If vessel.Dust.C = 0 Then
                     If vessel.Dust.BurnVelocity > 0 And vessel.Dust.BurnVelocity < 0.598 Then
 
@@ -290,13 +290,14 @@ Public Class NFPA68
                         tmp_str = tmp_str.Replace("%GasName%", vessel.Dust.Name)
                         tmp_str = tmp_str.Replace("%BurnVelocity%", CStr(vessel.Dust.BurnVelocity))
                         'Abfagen --> GasKlasse ----> Wert c wählen
-                        tmp = CDec(InputBox(tmp_str, My.NFPA68Resources.cmNFPA68.sCVA_CTitle, 0.045.ToString))
+                        Double.TryParse(InputBox(tmp_str, My.NFPA68Resources.cmNFPA68.sCVA_CTitle, 0.045.ToString), tmp)
                     Else
                         tmp_str = My.NFPA68Resources.cmNFPA68.sCVA_C2
                         tmp_str = tmp_str.Replace("%GasName%", vessel.Dust.Name)
-                        tmp = CDec(InputBox(tmp_str + vbNewLine + " C = ", My.NFPA68Resources.cmNFPA68.sCVA_CTitle))
+                        Double.TryParse(InputBox(tmp_str + vbNewLine + " C = ", My.NFPA68Resources.cmNFPA68.sCVA_CTitle), tmp)
                     End If
                     vessel.Dust.C = tmp
+                    mErrMan.IsRangeOK(tmp, "<>", 0, , 0, My.NFPA68Resources.cmNFPA68.sCVA_C2.Replace("%GasName%", vessel.Dust.Name))
                 End If
                 tmp = vessel.Dust.C
                 mRepMan.WriteValue("ReportText", "C = " + tmp.ToString + " bar<sup>½</sup> <br>%ReportText%")
@@ -393,7 +394,8 @@ Public Class NFPA68
 
         ' This is a step search for P_red. A computed area above Ae moves f up and one below moves
         ' it down, and each change of direction halves the step, which starts at 0.2 bar from
-        ' 1.25616 bar. The search stops once the area is within 0.0001 m² of Ae.
+        ' 1.25616 bar. The search stops once the area is within 0.0001 m² of Ae, once f has passed
+        ' pStart or pEnd, or once the step no longer changes f.
         Do
             ae0 = CalcVentArea(f, Vessel)
 
@@ -402,15 +404,17 @@ Public Class NFPA68
             End If
 
             If ae0 > Ae Then
+                If f > pEnd Then Exit Do
                 f = f + fs
                 If dir = False Then fs = fs / 2
                 dir = True
             Else
+                If f < pStart Then Exit Do
                 f = f - fs
                 If dir = True Then fs = fs / 2
                 dir = False
             End If
-        Loop
+        Loop Until f + fs = f And f - fs = f
 
         ' The found P_red must lie from 0.1 to 2 bar; this check has no message text.
         mErrMan.IsRangeOK(0.1, "<=", f, "<=", 2, "")
@@ -629,11 +633,13 @@ Public Class NFPA68
 
         Dim index As Integer = 0
 
-        For ActEx = 0.2 * U To EndEx Step (EndEx - (0.2 * U)) / 100 ' (6.14)
-            r(index) = ActEx
-            pextr(index) = Pex_max * (0.2 * U / ActEx)
-            index += 1
-        Next
+        If U > 0 Then
+            For ActEx = 0.2 * U To EndEx Step (EndEx - (0.2 * U)) / 100 ' (6.14)
+                r(index) = ActEx
+                pextr(index) = Pex_max * (0.2 * U / ActEx)
+                index += 1
+            Next
+        End If
 
         mErrMan.IsRangeOK(0.3, "<=", Vessel.Volume, "<=", 10000, My.NFPA68Resources.cmNFPA68.sCPE_V)
         mErrMan.IsRangeOK(Vessel.Reliefs(0).Pstat, "<=", 0.1, , 0, My.NFPA68Resources.cmNFPA68.sCPE_pstat)
