@@ -243,16 +243,17 @@ Public Class NFPA68
                 mErrMan.IsRangeOK(vessel.Ai, ">", 0, "", 0, My.NFPA68Resources.cmNFPA68.sCVA_Ai, 0)
 
                 mRepMan.WriteValue("ReportText", "A<sub>v</sub> = C · A<sub>s</sub>·(P<sub>red</sub>)<sup>-½</sup><br>%ReportText%")
-                ' C is stored on the dust object, so the user is asked once per dust. CDec throws
-                ' out of this method on an empty or non-numeric entry.
+                ' C is stored on the dust object, so the user is asked once per dust. An empty or
+                ' non-numeric entry leaves C at 0 and records an error.
                 If vessel.Dust.C = 0 Then ' C not yet set
                     If vessel.Dust.BurnVelocity > 0 And vessel.Dust.BurnVelocity < 0.598 Then
-                        x = CDec(InputBox(My.NFPA68Resources.cmNFPA68.sCVA_C.Replace("%GasName%", vessel.Dust.Name).Replace("%BurnVelocity%", CStr(vessel.Dust.BurnVelocity)), My.NFPA68Resources.cmNFPA68.sCVA_CTitle, 0.045.ToString))
+                        x = ParseC(InputBox(My.NFPA68Resources.cmNFPA68.sCVA_C.Replace("%GasName%", vessel.Dust.Name).Replace("%BurnVelocity%", CStr(vessel.Dust.BurnVelocity)), My.NFPA68Resources.cmNFPA68.sCVA_CTitle, 0.045.ToString))
                     Else
-                        x = CDec(InputBox(My.NFPA68Resources.cmNFPA68.sCVA_C2.Replace("%GasName%", vessel.Dust.Name) + ControlChars.NewLine & " C = ", My.NFPA68Resources.cmNFPA68.sCVA_CTitle))
+                        x = ParseC(InputBox(My.NFPA68Resources.cmNFPA68.sCVA_C2.Replace("%GasName%", vessel.Dust.Name) + ControlChars.NewLine & " C = ", My.NFPA68Resources.cmNFPA68.sCVA_CTitle))
                     End If
 
                     vessel.Dust.C = x
+                    mErrMan.IsRangeOK(x, "<>", 0, "", 0, My.NFPA68Resources.cmNFPA68.sCVA_C2.Replace("%GasName%", vessel.Dust.Name), 0)
                 End If
                 x = vessel.Dust.C
                 mRepMan.WriteValue("ReportText", "C = " & x.ToString & " bar<sup>½</sup> <br>%ReportText%")
@@ -336,7 +337,8 @@ Public Class NFPA68
 
     ''' <summary>
     ''' Steps pred by 0.2 bar from 1.25616 and halves the step at each change of direction, until
-    ''' the area is within 0.0001 m² of Ae. Raising pred when the area is too large assumes the area
+    ''' the area is within 0.0001 m² of Ae, the estimate moves further beyond pStart or pEnd, or the
+    ''' step no longer changes it. Raising pred when the area is too large assumes the area
     ''' falls as pred rises.
     ''' </summary>
     Public Function CalcPredFromAe(Ae As Double, Vessel As melnedorEnclosure, Optional pStart As Double = 0.1, Optional pEnd As Double = 2.0) As Double Implements ICalcMethod.CalcPredFromAe
@@ -356,15 +358,17 @@ Public Class NFPA68
                 Exit Do
             ElseIf tmpAv > Ae Then
                 'Elevate pred and calc new one
+                If predEst > pEnd Then Exit Do
                 predEst += predOffset
                 If predGPVA = False Then predOffset = predOffset / 2.0
                 predGPVA = True
             Else
+                If predEst < pStart Then Exit Do
                 predEst -= predOffset
                 If predGPVA = True Then predOffset = predOffset / 2.0
                 predGPVA = False
             End If
-        Loop
+        Loop Until predEst + predOffset = predEst And predEst - predOffset = predEst
 
         mErrMan.IsRangeOK(0.1, "<=", predEst, "<=", 2)
 
@@ -537,11 +541,13 @@ Public Class NFPA68
         Dim i As Integer = 0
         ' Radii run from R_S = 0.2 · D_F to 5 · D_F in 100 steps, and the pressure falls as 1/r,
         ' so pextr(0) equals the maximum. With D_F = 21.54 m the range is 4.31 m to 107.7 m.
-        For rt As Double = (0.2 * Ds) To dR Step (dR - 0.2 * Ds) / 100
-            r(i) = rt
-            pextr(i) = pext * (0.2 * Ds / rt)
-            i += 1
-        Next
+        If Ds > 0 Then
+            For rt As Double = (0.2 * Ds) To dR Step (dR - 0.2 * Ds) / 100
+                r(i) = rt
+                pextr(i) = pext * (0.2 * Ds / rt)
+                i += 1
+            Next
+        End If
 
         mErrMan.IsRangeOK(0.3, "<=", Vessel.Volume, "<=", 10000, My.NFPA68Resources.cmNFPA68.sCPE_V)
         mErrMan.IsRangeOK(Vessel.Reliefs(0).Pstat, "<=", 0.1, "", 0, My.NFPA68Resources.cmNFPA68.sCPE_pstat)
@@ -555,5 +561,11 @@ Public Class NFPA68
 
     Public Function CalcPextRW(predmax As Double, Vessel As melnedorEnclosure, w As Double, ByRef r() As Double, ByRef pextr() As Double) As Double Implements ICalcMethod.CalcPextRW
         Return -1
+    End Function
+
+    Private Shared Function ParseC(ByVal s As String) As Double
+        Dim d As Decimal
+        If Decimal.TryParse(s, d) Then Return d
+        Return 0
     End Function
 End Class
