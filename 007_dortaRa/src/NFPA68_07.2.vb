@@ -172,8 +172,8 @@ Public Class NFPA68_07
         mErrMan.EnableList = False
         RepMan.Enabled = False
 
-        ' F_R = α·pred·Av with α = 100; for example, pred 0.5 bar and Av 2 m² give 100 kN.
-        value = Alpha * predmax * CalcVentArea(predmax, vessel)
+        ' F_R = α·DLF·pred·Av with α = 100; for example, DLF 1, pred 0.5 bar and Av 2 m² give 100 kN.
+        value = Alpha * DLF * predmax * CalcVentArea(predmax, vessel)
 
         mErrMan.EnableList = bSaveEnableList
         RepMan.Enabled = saveRepMan
@@ -248,13 +248,18 @@ Public Class NFPA68_07
                 Else
                     sMsg = NFPA68_07Resources.cmNFPA68_07.sCVA_C2
                     sMsg = sMsg.Replace("%GasName%", vessel.Dust.Name)
-                    ' Blocks on a modal prompt until a positive Su is entered. The value is
+                    ' Blocks on a modal prompt until a positive Su is entered; an empty answer or
+                    ' Cancel stops asking and records an error. The value is
                     ' written into vessel.Dust.BurnVelocity, so later calls take the other
                     ' branch and do not ask again.
                     Do
-                        vessel.Dust.BurnVelocity = CDec(InputBox(sMsg & vbNewLine & " Su / (cm/s) = ", NFPA68_07Resources.cmNFPA68_07.sCVA_CTitle))
+                        Dim sSu As String = InputBox(sMsg & vbNewLine & " Su / (cm/s) = ", NFPA68_07Resources.cmNFPA68_07.sCVA_CTitle)
+                        If sSu = "" Then Exit Do
+                        Dim dSu As Decimal
+                        If Decimal.TryParse(sSu, dSu) Then vessel.Dust.BurnVelocity = dSu
 
                     Loop Until vessel.Dust.BurnVelocity > 0
+                    mErrMan.IsRangeOK(vessel.Dust.BurnVelocity, ">", 0, "", 0, sMsg, 0, Nothing)
 
                     vessel.Dust.C = 0.0000157 * vessel.Dust.BurnVelocity ^ 2 + 0.000157 * vessel.Dust.BurnVelocity + 0.0109
                     sMsg = NFPA68_07Resources.cmNFPA68_07.sCVA_C
@@ -471,7 +476,7 @@ Public Class NFPA68_07
 
 
             'Panel inertia
-            mRepMan.WriteValue("ReportText", NFPA68_07Resources.cmNFPA68_07.sCVA_PanelInertiaMInfo & Round(vessel.Reliefs(0).Inertia, 2) & " kg/m² &le; 40 kg/m² <br>%ReportText%")
+            mRepMan.WriteValue("ReportText", NFPA68_07Resources.cmNFPA68_07.sCVA_PanelInertiaMInfo & Round(vessel.Reliefs(0).Inertia, 2) & If(vessel.Reliefs(0).Inertia <= 40, " kg/m² &le; 40 kg/m² <br>%ReportText%", " kg/m² &gt; 40 kg/m² <br>%ReportText%"))
             ' This is the same inertia test as for gas rooms, but with the dust KSt. Panels
             ' over 40 kg/m² keep Av3 = Av2 but record an error.
             If vessel.Reliefs(0).Inertia <= 40 Then
@@ -520,7 +525,7 @@ Public Class NFPA68_07
                 Av4 = 0
             ElseIf vessel.FillFraction < 1 Then
                 ' equation 6-14
-                Av4 = Av3 * vessel.FillFraction ^ (-1) / 3 * Sqrt((vessel.FillFraction - Xcr) / (1 - Xcr))
+                Av4 = Av3 * vessel.FillFraction ^ (-1 / 3) * Sqrt((vessel.FillFraction - Xcr) / (1 - Xcr))
             Else
                 mRepMan.WriteValue("ReportText", NFPA68_07Resources.cmNFPA68_07.sCVA_PartialVNoCorr & "<br> A<sub>v4</sub> = A<sub>v3</sub> <br>%ReportText%")
                 Av4 = Av3
@@ -873,6 +878,11 @@ Public Class NFPA68_07
         Dim Ai As Double
         Dim up As Boolean = True
 
+        Dim bSaveEnableList As Boolean = mErrMan.EnableList
+        Dim saveRepMan As Boolean = RepMan.Enabled
+        mErrMan.EnableList = False
+        RepMan.Enabled = False
+
         'search the solution
         While True
             Ai = CalcVentArea(Pred, Vessel)
@@ -883,15 +893,23 @@ Public Class NFPA68_07
             End If
 
             If Ai > Ae Then
+                If Pred > pEnd Then Exit While
                 Pred += mStep
                 If Not up Then mStep = mStep / 2
                 up = True
             Else
+                If Pred < pStart Then Exit While
                 Pred -= mStep
                 If up Then mStep = mStep / 2
                 up = False
             End If
+
+            'the step no longer changes Pred
+            If Pred + mStep = Pred And Pred - mStep = Pred Then Exit While
         End While
+
+        mErrMan.EnableList = bSaveEnableList
+        RepMan.Enabled = saveRepMan
 
         'Check the range
         mErrMan.IsRangeOK(0.1, "<=", Pred, "<=", 2, "", 0, Nothing)
