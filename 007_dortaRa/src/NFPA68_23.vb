@@ -122,13 +122,13 @@ Public Class NFPA68_23
         sav = Me.mErrMan.EnableList
         repsav = Me.RepMan.Enabled
         mRepMan.Enabled = False
+        Me.mErrMan.LastCalkOk = True
         Lv = CalcFlameLength(predmax, Vessel)
         Me.mErrMan.EnableList = sav
         Me.RepMan.Enabled = repsav
 
         Me.mRepMan.WriteValue("ReportText", " D = " + CStr(Math.Round(Lv, 2)) + " m <br>%ReportText%")
-        ' LastCalkOk is not reset here, so it covers CalcFlameLength's checks and anything that
-        ' ran before.
+        ' LastCalkOk is reset before the call, so it covers only CalcFlameLength's checks.
         If Not Me.mErrMan.LastCalkOk Then
             ' 1 = 0 never holds, so this call always records its message; the same form posts a
             ' plain error throughout the class.
@@ -256,8 +256,8 @@ Public Class NFPA68_23
         RepMan.Enabled = False
         ' This runs while the list is off, together with the area call; the LastCalkOk test below
         ' then posts one message for both.
-        mErrMan.IsRangeOK(vessel.Reliefs(0).VentDuct.Length, "=", 0, "", 0, My.NFPA68_23Resources.cmNFPA68_23.sCFR_NoVentDuct, 0.0, Nothing)
         Fr = A * DLF * predmax * CalcVentArea(predmax, vessel)
+        mErrMan.IsRangeOK(vessel.Reliefs(0).VentDuct.Length, "=", 0, "", 0, My.NFPA68_23Resources.cmNFPA68_23.sCFR_NoVentDuct, 0.0, Nothing)
         Me.mErrMan.EnableList = savList
         RepMan.Enabled = repsav
 
@@ -619,6 +619,8 @@ Public Class NFPA68_23
                     Av2 = Av4korr * FSH * (1.0 + 0.05 * vessel.Reliefs(0).Inertia ^ 0.6 * Math.Sqrt(Su * Kin) / vessel.ReliefCount ^ 0.3 / vessel.Volume / predmax ^ 0.2)
 
                 End If
+            Else
+                Av2 = Av4korr
             End If
             Me.mRepMan.WriteValue("ReportText", " A<sub>v2</sub> = " + CStr(Math.Round(Av2, 2)) + " m² <br>%ReportText%")
 
@@ -929,6 +931,7 @@ Public Class NFPA68_23
             Else
                 Me.mRepMan.WriteValue("ReportText", My.NFPA68_23Resources.cmNFPA68_23.sCVA_PanelInertiaToHighInfo + "<br> A<sub>v3</sub> = A<sub>v2</sub> <br>%ReportText%")
                 Me.mErrMan.IsRangeOK(1.0, "<", 0.0, "", 0.0, My.NFPA68_23Resources.cmNFPA68_23.sCVA_PanelInertiaToHighInfo, 0.0, Nothing)
+                Av3 = Av2
                 Me.mRepMan.WriteValue("ReportText", " A<sub>v4</sub> = " + CStr(Math.Round(Av4, 2)) + " m² <br>%ReportText%")
 
             End If
@@ -1052,8 +1055,9 @@ Public Class NFPA68_23
     Public Function CalcPredFromAe(ByVal Ae As Double, ByVal Vessel As melnedorEnclosure, Optional ByVal pStart As Double = 0.1, Optional ByVal pEnd As Double = 2.0) As Double Implements ICalcMethod.CalcPredFromAe
         ' The loop searches for the P at which CalcVentArea matches Ae within 0.0001 m², assuming
         ' the area falls as pred rises. Too large an area moves P up and too small moves it down,
-        ' and the 0.2 step is halved at each reversal. Every trial writes to the report and the
-        ' error list with the current flags.
+        ' and the 0.2 step is halved at each reversal. It also stops when P would move further
+        ' beyond pStart or pEnd, or when the step no longer changes P. Every trial writes to the
+        ' report and the error list with the current flags.
         Dim P As Double = 1.25616
         Dim N As Double = 0.2
         Dim Ac As Double
@@ -1062,15 +1066,17 @@ Public Class NFPA68_23
             Ac = CalcVentArea(P, Vessel)
             If Math.Abs(Ac - Ae) < 0.0001 Then Exit Do
             If Ac > Ae Then
+                If P > pEnd Then Exit Do
                 P = P + N
                 If Not inc Then N = N / 2
                 inc = True
             Else
+                If P < pStart Then Exit Do
                 P = P - N
                 If inc Then N = N / 2
                 inc = False
             End If
-        Loop
+        Loop Until P + N = P And P - N = P
         ' The message is empty; this only flags a converged P outside 0.1..2 bar.
         Me.mErrMan.IsRangeOK(0.1, "<=", P, "<=", 2.0, "", 0.0, Nothing)
         Return P
