@@ -36,10 +36,15 @@ Public Class PhysTextBox
     <CategoryAttribute("PhysTextBox")> _
     Property Value() As Double
         Get
+            Dim d As Double
             Try
                 ' CDec parses with the current culture. Empty or unparsable text returns 0, so 0
                 ' can't be told apart from invalid input.
                 Return Convert.ToDouble(CDec(txtValue.Text))
+            Catch ex As OverflowException
+                ' A number beyond the Decimal range is read as Double.
+                Double.TryParse(txtValue.Text, d)
+                Return d
             Catch
                 Return 0
             End Try
@@ -160,14 +165,17 @@ Public Class PhysTextBox
         If txtValue.Text.Contains(sWrongDezimalTrenner) Then
             txtValue.Text = txtValue.Text.Replace(sWrongDezimalTrenner, sDezimalTrenner)
         End If
+        ' Assigning Text here raises TextChanged again; pasted line breaks are stripped from the
+        ' multiline box.
+        If txtValue.Text.Contains(vbCrLf) Then
+            iStart = txtValue.Text.Substring(0, iStart).Replace(vbCrLf, "").Length
+            txtValue.Text = txtValue.Text.Replace(vbCrLf, "")
+        End If
         txtValue.SelectionStart = iStart
         txtValue.SelectionLength = iLength
         ' Every text change sets this, including Value and TextValue setters, so the next
         ' Validated raises ValueChanged.
         bValueHasChanged = True
-        ' Assigning Text here raises TextChanged again; pasted line breaks are stripped from the
-        ' multiline box.
-        txtValue.Text = txtValue.Text.Replace(vbCrLf, "")
     End Sub
 
     Private Sub txtValue_Validated(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtValue.Validated
