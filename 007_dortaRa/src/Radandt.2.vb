@@ -181,7 +181,7 @@ Public Class Radandt
                 mRepMan.WriteValue("ReportText", "HF = " & vessel.Dust.HF.ToString & "<br>%ReportText%")
 
                 mErrMan.IsRangeOK(vessel.Reliefs(0).Pstat, "<=", 0.1, "", 0, My.RadandtResources.cmRadandt.sCVA_HF_pstat, 0, Nothing)
-                mErrMan.IsRangeOK(vessel.Reliefs(0).Pstat, "<=", 9, "", 0, My.RadandtResources.cmRadandt.sCVA_HF_pmax, 0, Nothing)
+                mErrMan.IsRangeOK(vessel.Dust.Pmax, "<=", 9, "", 0, My.RadandtResources.cmRadandt.sCVA_HF_pmax, 0, Nothing)
 
                 If vessel.Dust.HF = 1 Then
                     mErrMan.IsRangeOK(0.1, "<=", predmax, "<=", 2, My.RadandtResources.cmRadandt.sCVA_HF0_pred, 0, Nothing)
@@ -315,6 +315,7 @@ Public Class Radandt
 
         mRepMan.WriteValue("ReportText", "l = " & Math.Round(FactorCorrectionl, 2).ToString() & " m<br>%ReportText%")
 
+        mErrMan.LastCalkOk = True
         mErrMan.IsRangeOK(0.1, "<=", vessel.Volume, "<=", 10000, My.VDI02Resources.cmVDI02.sCVDP_V, 0, Nothing)
         mErrMan.IsRangeOK(0.1, "<=", vessel.Reliefs(0).Pstat, "<=", 1, My.VDI02Resources.cmVDI02.sCVDP_pstat, 0, Nothing)
         mErrMan.IsRangeOK(10, "<=", vessel.Dust.KSt, "<=", 800, My.VDI02Resources.cmVDI02.sCVDP_KSt, 0, Nothing)
@@ -332,6 +333,7 @@ Public Class Radandt
         ' GetPPbar runs this method 1901 times.
         Dim Save1 As Boolean = mErrMan.EnableList
         Dim Save2 As Boolean = RepMan.Enabled
+        Dim SaveOk As Boolean = mErrMan.LastCalkOk
         mErrMan.LastCalkOk = True
         mErrMan.EnableList = False
         RepMan.Enabled = False
@@ -344,6 +346,7 @@ Public Class Radandt
 
         mErrMan.EnableList = Save1
         RepMan.Enabled = Save2
+        mErrMan.LastCalkOk = mErrMan.LastCalkOk AndAlso SaveOk
 
         'Case frei in der Halle, Kanallänge maximal 6 m.
 
