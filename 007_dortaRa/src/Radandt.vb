@@ -192,8 +192,8 @@ Public Class Radandt
                 mRepMan.WriteValue("ReportText", "HF = " + vessel.Dust.HF.ToString + "<br>%ReportText%")
                 'preliefstat <= 0.1 bar
                 mErrMan.IsRangeOK(vessel.Reliefs(0).Pstat, "<=", 0.1, "", 0, My.RadandtResources.cmRadandt.sCVA_HF_pstat, 0, Nothing)
-                'preliefstat <= 9.0 bar
-                mErrMan.IsRangeOK(vessel.Reliefs(0).Pstat, "<=", 9.0, "", 0, My.RadandtResources.cmRadandt.sCVA_HF_pmax, 0, Nothing)
+                'pmax <= 9.0 bar
+                mErrMan.IsRangeOK(vessel.Dust.Pmax, "<=", 9.0, "", 0, My.RadandtResources.cmRadandt.sCVA_HF_pmax, 0, Nothing)
                 'check the validity range
                 If vessel.Dust.HF = 1 Then
                     'predmax 0.1 bar - 2.0 bar
