@@ -167,17 +167,20 @@ Public Class VDI3673_Juli1995
                     mRepMan.WriteValue("ReportText", "A = " & Round(ventarea, 2).ToString & " m²<br>%ReportText%")
                 Else
                     Dim delventarea As Double
-                    ' Blocks on a modal prompt until L3 is positive. Text that CDec cannot
-                    ' convert, including an empty entry, throws and is discarded, and the prompt
-                    ' repeats.
+                    ' Blocks on a modal prompt until L3 is positive or the prompt is left empty
+                    ' or cancelled. Other text that CDec cannot convert throws and is discarded,
+                    ' and the prompt repeats.
                     Do
-                        If vessel.L3 = 0 Then
+                        If Not vessel.L3 > 0 Then
+                            Dim sL3 As String = InputBox(My.VDI95Resources.cmVDI95.sCVA_L3Missing, My.VDI95Resources.cmVDI95.sCVA_L3MissingTitle)
+                            If sL3 = "" Then Exit Do
                             Try
-                                vessel.L3 = CDec(InputBox(My.VDI95Resources.cmVDI95.sCVA_L3Missing, My.VDI95Resources.cmVDI95.sCVA_L3MissingTitle))
+                                vessel.L3 = CDec(sL3)
                             Catch
                             End Try
                         End If
                     Loop While Not vessel.L3 > 0
+                    mErrMan.IsRangeOK(0, "<", vessel.L3, "", 0, My.VDI95Resources.cmVDI95.sCVA_L3Missing)
                     mErrMan.IsRangeOK(5, "<=", vessel.Volume, "<=", 10000, My.VDI95Resources.cmVDI95.sCVA_inV)
                     mErrMan.IsRangeOK(0, "<", vessel.Reliefs(0).Pstat, "<=", 0.1, My.VDI95Resources.cmVDI95.sCVAin_Pstat)
                     mErrMan.IsRangeOK(0.1, "<=", predmax, "<=", 2, My.VDI95Resources.cmVDI95.sCVA_inPredMax)
@@ -555,7 +558,8 @@ Public Class VDI3673_Juli1995
     ''' <summary>
     ''' Finds the pressure whose vent area matches Ae. A computed area larger than Ae means the
     ''' pressure must rise. The step starts at 0.2 and halves at each change of direction, and the
-    ''' loop ends only when the areas agree within 0.0001 m². Each step runs the full CalcVentArea,
+    ''' loop ends when the areas agree within 0.0001 m², the area is not a number, or the step no
+    ''' longer changes the pressure. Each step runs the full CalcVentArea,
     ''' including its checks and report lines.
     ''' </summary>
     Public Function CalcPredFromAe(ByVal Ae As Double, ByVal Vessel As dortaRa.melnedorEnclosure, Optional ByVal pStart As Double = 0.1, Optional ByVal pEnd As Double = 2) As Double Implements ICalcMethod.CalcPredFromAe
@@ -566,6 +570,7 @@ Public Class VDI3673_Juli1995
         Do
             Ae_calc = CalcVentArea(Pred, Vessel)
             If Math.Abs(Ae_calc - Ae) < 0.0001 Then Exit Do
+            If Double.IsNaN(Ae_calc) Or Pred + PredDiv = Pred Then Exit Do
             If Ae_calc > Ae Then
                 Pred = Pred + PredDiv
                 If HigherWanted = False Then PredDiv /= 2
@@ -591,7 +596,8 @@ Public Class VDI3673_Juli1995
         Dim j As Integer = 0
         ' There are 101 points from ds to 5·ds in steps of 0.04·ds. At r = 4·ds the pressure is
         ' (1/4)^1.5 = 1/8 of pextmax.
-        For i As Double = ds To distancemax Step (distancemax - ds) / 100
+        For k As Integer = 0 To 100
+            Dim i As Double = ds + k * (distancemax - ds) / 100
             r(j) = i
             pextr(j) = pextmax * (ds / i) ^ 1.5
             j += 1
