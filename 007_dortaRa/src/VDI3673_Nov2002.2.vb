@@ -408,7 +408,7 @@ Public Class VDI3673_Nov2002
         ReDim pextr(100)
         nr = 0
         ' The step of (RF−Rs)/100 is meant to produce 101 points from Rs to 5·Rs.
-        For I = Rs To RF Step (RF - Rs) / 100
+        For I = Rs To RF + (RF - Rs) / 200 Step (RF - Rs) / 100
             r(nr) = I
             ' The pressure falls with (Rs/r)^1.5. At 5·Rs it is about 0.089 of Pmaxa.
             pextr(nr) = Pmaxa * (Rs / I) ^ 1.5
@@ -667,11 +667,12 @@ Public Class VDI3673_Nov2002
     ''' <summary>
     ''' Finds predmax for a given vent area by stepping up when the area is too large and down when
     ''' too small. The step halves at every change of direction. This relies on the area falling as
-    ''' predmax rises. The loop ends only when the area matches to within 0.0001 m².
+    ''' predmax rises. The loop ends when the area matches to within 0.0001 m², when the search
+    ''' leaves the range from pStart to pEnd, or when the step no longer changes predmax.
     ''' </summary>
     Public Function CalcPredFromAe(ByVal Ae As Double, ByVal Vessel As melnedorEnclosure, Optional ByVal pStart As Double = 0.1, Optional ByVal pEnd As Double = 2) As Double Implements ICalcMethod.CalcPredFromAe
 
-        Dim predStart As Double = 1.25616
+        Dim predStart As Double = Math.Min(Math.Max(1.25616, pStart), pEnd)
         Dim ist As Double = 0.2
         Dim aeAct As Double
         Dim ascending As Boolean = True
@@ -699,9 +700,9 @@ Public Class VDI3673_Nov2002
                 added = False
             End If
 
-        Loop
+        Loop Until predStart < pStart - 2 * ist Or predStart > pEnd + 2 * ist Or predStart + ist = predStart
 
-        mErrMan.IsRangeOK(0.1, "<=", predStart, "<=", 2, "", 0, Nothing)
+        mErrMan.IsRangeOK(pStart, "<=", predStart, "<=", pEnd, "", 0, Nothing)
 
         Return predStart
     End Function
