@@ -399,12 +399,12 @@ Public Class VDI3673_Nov2002
         ReDim pextr(0 To 100)
 
         i = 0
-        For R_ = R_d To R_max Step (R_max - R_d) / 100
+        For i = 0 To 100
+            R_ = R_d + i * (R_max - R_d) / 100
             r(i) = R_
             ' The pressure falls with distance to the power 1.5. At 5·R_d it is 5^-1.5 ≈ 0.089 of
             ' Pext_d.
             pextr(i) = Pext_d * (R_d / R_) ^ 1.5
-            i += 1
         Next
 
         Return 1
@@ -638,9 +638,9 @@ Public Class VDI3673_Nov2002
 
         Dim pDelta As Double = 0.2
 
-        ' The search starts at 1.25616 with a step of 0.2. The step halves on every change of
-        ' direction: 0.2, 0.1, 0.05 and so on.
-        Dim pExp As Double = 1.25616
+        ' The search starts at 1.25616, kept within pStart to pEnd, with a step of 0.2. The step
+        ' halves on every change of direction: 0.2, 0.1, 0.05 and so on.
+        Dim pExp As Double = Math.Min(Math.Max(1.25616, pStart), pEnd)
         Dim bLess As Boolean
         Dim calcArea As Double
 
@@ -650,14 +650,17 @@ Public Class VDI3673_Nov2002
             calcArea = CalcVentArea(pExp, Vessel)
             ' The tolerance is an absolute 0.0001 m².
             If Math.Abs(calcArea - Ae) < 0.0001 Then Exit Do
+            If pExp + pDelta = pExp Then Exit Do
 
             ' The vent area falls as pred rises, so an area that is too large means pred must go
             ' up.
             If calcArea > Ae Then
+                If pExp > pEnd Then Exit Do
                 pExp += pDelta
                 If bLess = False Then pDelta = pDelta / 2
                 bLess = True
             Else
+                If pExp < pStart Then Exit Do
                 pExp -= pDelta
                 If bLess = True Then pDelta = pDelta / 2
                 bLess = False
