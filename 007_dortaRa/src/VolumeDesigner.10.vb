@@ -94,6 +94,8 @@ Partial Public Class VolumeDesigner
                     gr.DrawString(sString, fontDraw, Brushes.Black, New Point(CInt(145 - Iwidth / 2), CInt(245 - Iheight / 2)))
 
                 End If
+                gr.Dispose()
+                fontDraw.Dispose()
 
 
             ' The cube and cylinder filters share picFilter but show different diagrams, so the
@@ -155,6 +157,8 @@ Partial Public Class VolumeDesigner
                 Iheight = gr.MeasureString(sString, fontDraw).Height
                 Iwidth = gr.MeasureString(sString, fontDraw).Width
                 gr.DrawString(sString, fontDraw, Brushes.Black, New Point(CInt(680 - Iwidth / 2), CInt(217 - Iheight / 2)))
+                gr.Dispose()
+                fontDraw.Dispose()
 
             ' The cylinder diagram uses one top diameter and one hopper diameter instead of the
             ' A/B side pairs used by the cube.
@@ -201,6 +205,8 @@ Partial Public Class VolumeDesigner
                 Iheight = gr.MeasureString(sString, fontDraw).Height
                 Iwidth = gr.MeasureString(sString, fontDraw).Width
                 gr.DrawString(sString, fontDraw, Brushes.Black, New Point(CInt(263 - Iwidth / 2), CInt(814 - Iheight / 2)))
+                gr.Dispose()
+                fontDraw.Dispose()
 
             ' Both cube vessel types share this block. The checks below add only the labels that
             ' belong to the venting variant actually selected.
@@ -279,6 +285,8 @@ Partial Public Class VolumeDesigner
                     gr.DrawString(sString, fontDraw, Brushes.Black, New Point(CInt(84 - Iwidth / 2), CInt(203 - Iheight / 2)))
 
                 End If
+                gr.Dispose()
+                fontDraw.Dispose()
 
 
             ' The cylinder vessel anchors differ from the cube vessel anchors even for the same
@@ -337,6 +345,8 @@ Partial Public Class VolumeDesigner
                     gr.DrawString(sString, fontDraw, Brushes.Black, New Point(CInt(646 - Iwidth / 2), CInt(257 - Iheight / 2)))
 
                 End If
+                gr.Dispose()
+                fontDraw.Dispose()
 
             Case enVolSegType.Room
                 ' The room is labelled on a new bitmap built from the shown image, not on the
@@ -433,8 +443,12 @@ Partial Public Class VolumeDesigner
                         gr.DrawString(sString, fontDraw, Brushes.Black, New Point(CInt(642 - Iwidth / 2), CInt(17 - Iheight / 2)))
 
                 End Select
+                gr.Dispose()
+                fontDraw.Dispose()
+                Dim oldImage = picRoom.Image
                 ' Until this assignment, the picture box still shows the unlabelled room image.
                 picRoom.Image = bmp
+                oldImage.Dispose()
         End Select
 
     End Sub
@@ -476,6 +490,11 @@ Partial Public Class VolumeDesigner
     ''' back so the display does not keep the labels.
     ''' </summary>
     Public Sub SaveGFX2File(sFileName As String)
+
+        Dim roomImage As Image = Nothing
+        If mVolumeSegments(0).SegmentType = enVolSegType.Room Then
+            roomImage = New Bitmap(picRoom.Image)
+        End If
 
         ' Drawing must come first, because the save below writes the picture box image, and that
         ' image holds the labels only after this call.
@@ -521,6 +540,11 @@ Partial Public Class VolumeDesigner
             picVessel.Image.Save(sFileName)
             ' Replace Image with resource one
             picVessel.Image = My.Resources.CylVesselSideVenting
+        ElseIf mVolumeSegments(0).SegmentType = enVolSegType.Room Then
+            picRoom.Image.Save(sFileName)
+            Dim labelledImage = picRoom.Image
+            picRoom.Image = roomImage
+            labelledImage.Dispose()
         End If
 
     End Sub
