@@ -27,7 +27,9 @@ Partial Public Class VolumeDesigner
         Dim graphic As Graphics = Me.CreateGraphics
         ' For Cube and Zylinder no branch matches, so this blank control-sized bitmap is encoded
         ' instead of Nothing.
-        Dim image As New Bitmap(Me.Width, Me.Height, graphic)
+        Dim blank As New Bitmap(Me.Width, Me.Height, graphic)
+        graphic.Dispose()
+        Dim image As Bitmap = blank
 
         ' mVolumeSegments must hold at least one segment; only the first segment's type chooses
         ' which picture is exported.
@@ -73,8 +75,11 @@ Partial Public Class VolumeDesigner
         If Not image Is Nothing Then
             Dim converter As ImageConverter = New ImageConverter()
             ' InsertLineBreaks breaks the Base64 text every 76 characters.
-            Return System.Convert.ToBase64String(converter.ConvertTo(image, GetType(Byte())), Base64FormattingOptions.InsertLineBreaks)
+            Dim result As String = System.Convert.ToBase64String(converter.ConvertTo(image, GetType(Byte())), Base64FormattingOptions.InsertLineBreaks)
+            blank.Dispose()
+            Return result
         Else
+            blank.Dispose()
             Return ""
         End If
     End Function
