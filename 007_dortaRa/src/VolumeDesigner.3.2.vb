@@ -82,7 +82,7 @@ Partial Public Class VolumeDesigner
             With VSeg
                 ' For a straight box (A0=A1=a, B0=B1=b) this reduces to 2ab + 2H(a+b). Example:
                 ' a=1, b=2, H=3 gives 22.
-                ptbSegmentSurface.Value = Math.Round(.A0 * .B0 + .A1 * .B1 + Math.Sqrt((.B0 - .B1) ^ 2 + 4 * .H ^ 2) * (.A0 + 0.5 * Math.Abs(.A0 - .A1)) + Math.Sqrt((.A0 - .A1) ^ 2 + 4 * .H ^ 2) * (.B0 + 0.5 * Math.Abs(.B0 - .B1)), 3)
+                ptbSegmentSurface.Value = Math.Round(.A0 * .B0 + .A1 * .B1 + Math.Sqrt((.B0 - .B1) ^ 2 + 4 * .H ^ 2) * ((.A0 + .A1) / 2) + Math.Sqrt((.A0 - .A1) ^ 2 + 4 * .H ^ 2) * ((.B0 + .B1) / 2), 3)
             End With
         Catch
         End Try
