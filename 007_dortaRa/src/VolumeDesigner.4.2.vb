@@ -404,12 +404,21 @@ Partial Public Class VolumeDesigner
 
         Catch ex As Exception
             ' Double division by zero yields Infinity or NaN rather than throwing, so a zero path
-            ' length alone does not reach this block. Only these four boxes are reset; the others
-            ' keep their last values.
+            ' length alone does not reach this block. All result boxes are reset.
             ptbVesselV.Value = 0
             ptbVesselD.Value = 0
             ptbVesselL.Value = 0
             ptbVesselHzuD.Value = 0
+            ptbVolume.Value = 0
+            ptbHzuD.Value = 0
+            ptbL.Value = 0
+            ptbDe.Value = 0
+            ptbLeff.Value = 0
+            ptbAeff.Value = 0
+            ptbDeff.Value = 0
+            ptbVeff.Value = 0
+            ptbVesselVeff.Value = 0
+            ptbVesselAeff.Value = 0
         End Try
         ' Runs after both a successful and a failed calculation.
         CreateSpecialVolSeg()
