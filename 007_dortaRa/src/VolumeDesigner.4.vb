@@ -77,7 +77,7 @@ Partial Public Class VolumeDesigner
                             ' Fewer bags than grid positions. Yes cancels leaving so the count can
                             ' be edited, and No accepts the partly filled top.
                             NG = My.Resources.sFilterTopNotFilled.Replace("$NANB$", (NA1 * NA2).ToString).Replace("$FC$", NF1.ToString)
-                            If MsgBoxResult.Yes = MsgBox(NG, MsgBoxStyle.YesNo Or MsgBoxStyle.Critical Or MsgBoxStyle.Question Or MsgBoxStyle.Defaultbutton1, My.Resources.sMsgTitleVolDesFilter) Then
+                            If MsgBoxResult.Yes = MsgBox(NG, MsgBoxStyle.YesNo Or MsgBoxStyle.Critical Or MsgBoxStyle.Defaultbutton1, My.Resources.sMsgTitleVolDesFilter) Then
                                 e.Cancel = True
                             End If
                         ElseIf NF1 > NA1 * NA2 Then
@@ -138,10 +138,10 @@ Partial Public Class VolumeDesigner
                         AddWarning(My.Resources.sFilterZylTopNotFilled, MsgBoxStyle.Information, My.Resources.sMsgTitleVolDesFilter)
                     End If
                 Catch e2
-                    ' Any exception in the checks above ends validation at once. The remaining
-                    ' warnings, the picture save and the grid refresh are skipped, and e.Cancel
+                    ' Any exception in the checks above ends them and is added as a warning. The
+                    ' checks below, the picture save and the grid refresh still run, and e.Cancel
                     ' keeps whatever was set so far.
-                    Exit Sub
+                    AddWarning(e2.Message, MsgBoxStyle.Critical, My.Resources.sMsgTitleVolDesFilter)
                 End Try
                 'Alle
                 If FBl > FHeight And FBl * FHeight <> 0 Then
