@@ -60,7 +60,7 @@ Partial Public Class VolumeDesigner
 
         If sender Is Nothing Then
             If rbFilterCube.Checked = True Then
-                If Distance < Radius Then
+                If Distance <= Radius Then
                     ptbL1.Visible = True
                     ptbL2.Visible = True
                     ptbEnvelopVolume.Visible = True
@@ -72,7 +72,7 @@ Partial Public Class VolumeDesigner
                     lblFullEnvelop.Visible = False
                 End If
             ElseIf rbFilterCylinder.Checked = True Then
-                If Distance < Radius Then
+                If Distance <= Radius Then
                     ptbRH.Visible = True
                     ptbEnvelopVolume.Visible = True
                     lblFullEnvelop.Visible = True
@@ -114,24 +114,24 @@ Partial Public Class VolumeDesigner
                 If nudFC1.Value * nudFC2.Value <> 0 Then
                     Count = nudFC2.Value * nudFC1.Value
                     If rbFilterBagsRound.Checked = True Then
-                        If sender Is nudFC1 Then
+                        If sender IsNot nudFC2 Then
                             ' Round bags use 2·Radius as the bag width. For example, 3 bags with
                             ' Radius 0.08 and Distance 0.05 give 3·0.16 + 2·0.05 = 0.58.
                             L1 = FC1 * Radius * 2 + (FC1 - 1) * Distance
                             ptbL1.Value = L1
                         End If
-                        If sender Is nudFC2 Then
+                        If sender IsNot nudFC1 Then
                             L2 = FC2 * Radius * 2 + (FC2 - 1) * Distance
                             ptbL2.Value = L2
                         End If
                     Else
-                        If sender Is nudFC1 Then
+                        If sender IsNot nudFC2 Then
                             ' Square bags use Radius as the full side length, which matches Ga =
                             ' Radius² per unit length. For example, 3·0.15 + 2·0.05 = 0.55.
                             L1 = FC1 * Radius + (FC1 - 1) * Distance
                             ptbL1.Value = L1
                         End If
-                        If sender Is nudFC2 Then
+                        If sender IsNot nudFC1 Then
                             L2 = FC2 * Radius + (FC2 - 1) * Distance
                             ptbL2.Value = L2
                         End If
@@ -174,6 +174,7 @@ Partial Public Class VolumeDesigner
                 If FilterWidthB - L2 < 0 Then
                     If nudFC1.Value + nudFC2.Value = 0 Then
                         AddWarning(My.Resources.sFilterHullBToLong, MsgBoxStyle.Critical, My.Resources.sVolSegTypeNameFilter)
+                        ptbL2.Value = L2
                     Else
                         AddWarning(My.Resources.sFilterHullBToLong, MsgBoxStyle.Critical, My.Resources.sVolSegTypeNameFilter)
                         If rbFilterBagsRound.Checked = True Then
@@ -183,7 +184,6 @@ Partial Public Class VolumeDesigner
                         End If
                         nudFC2.Value = FC2
                     End If
-                    ptbL2.Value = L2
                     Exit Sub
                 ElseIf FilterWidthB - L2 <= 2 * Radius And FilterWidthB <> L2 Then
                     AddWarning(My.Resources.sFilterFillUpB, MsgBoxStyle.Information, My.Resources.sVolSegTypeNameFilter)
@@ -218,7 +218,7 @@ Partial Public Class VolumeDesigner
                     ptbRH.Value = RH
                 End If
             End If
-            If Distance < Radius Then
+            If Distance <= Radius Then
                 ptbRH.Visible = True
                 ptbEnvelopVolume.Visible = True
                 lblFullEnvelop.Visible = True
@@ -467,6 +467,11 @@ Partial Public Class VolumeDesigner
             End If
         Catch ex As Exception
             Stop
+            FFilterL1 = 0
+            FFilterV1 = 0
+            FFilterZ1 = 0
+            RadiusF = 0
+            LD_effF = 0
         End Try
 
 
