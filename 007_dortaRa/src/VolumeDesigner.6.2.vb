@@ -247,7 +247,7 @@ Partial Public Class VolumeDesigner
 
                             ' Yes keeps the focus in the control so the count can be raised; No
                             ' accepts the partly filled top layer.
-                            If MsgBoxResult.Yes = MsgBox(msg, MsgBoxStyle.Critical + MsgBoxStyle.YesNo + MsgBoxStyle.Question, My.Resources.Resources.sMsgTitleVolDesFilter) Then
+                            If MsgBoxResult.Yes = MsgBox(msg, MsgBoxStyle.YesNo + MsgBoxStyle.Question, My.Resources.Resources.sMsgTitleVolDesFilter) Then
                                 e.Cancel = True
                             End If
 
@@ -360,10 +360,10 @@ Partial Public Class VolumeDesigner
                     End If
 
                 Catch ex As Exception
-                    ' Any exception in the checks above ends the handler here. The bag length and
-                    ' lid checks are then skipped, and the warning grid is not refilled. One such
+                    ' Any exception in the checks above is added as a warning. The bag length and
+                    ' lid checks still run, and the warning grid is refilled. One such
                     ' exception is an overflow when a computed count does not fit an Integer.
-                    Exit Sub
+                    AddWarning(ex.Message, MsgBoxStyle.Critical, My.Resources.Resources.sMsgTitleVolDesFilter)
                 End Try
 
                 'check bag Length(g)
