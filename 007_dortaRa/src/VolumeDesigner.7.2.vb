@@ -100,6 +100,8 @@ Partial Public Class VolumeDesigner
 					width = g.MeasureString(txt, f).Width
 					g.DrawString(txt, f, Brushes.Black, New Point(145 - width / 2, 245 - height / 2))
 				End If
+				f.Dispose()
+				g.Dispose()
 
 			' Cube and cylinder filters share one picture box, so the label positions below fit
 			' only the cube drawing.
@@ -160,6 +162,8 @@ Partial Public Class VolumeDesigner
 				height = g.MeasureString(txt, f).Height
 				width = g.MeasureString(txt, f).Width
 				g.DrawString(txt, f, Brushes.Black, New Point(680 - width / 2, 217 - height / 2))
+				f.Dispose()
+				g.Dispose()
 
 			Case enVolSegType.FilterZylinder  ' Filter Zylinder
 
@@ -204,6 +208,8 @@ Partial Public Class VolumeDesigner
 				height = g.MeasureString(txt, f).Height
 				width = g.MeasureString(txt, f).Width
 				g.DrawString(txt, f, Brushes.Black, New Point(263 - width / 2, 814 - height / 2))
+				f.Dispose()
+				g.Dispose()
 
 			' Both cube vessels share one drawing. Only the venting labels differ between top and
 			' side venting.
@@ -272,6 +278,8 @@ Partial Public Class VolumeDesigner
 					width = g.MeasureString(txt, f).Width
 					g.DrawString(txt, f, Brushes.Black, New Point(84 - width / 2, 203 - height / 2))
 				End If
+				f.Dispose()
+				g.Dispose()
 
 			Case enVolSegType.VesselZylinderTopVenting, enVolSegType.VesseZylinderSideVenting  ' Cylindric Vessel
 
@@ -320,6 +328,8 @@ Partial Public Class VolumeDesigner
 					width = g.MeasureString(txt, f).Width
 					g.DrawString(txt, f, Brushes.Black, New Point(646 - width / 2, 257 - height / 2))
 				End If
+				f.Dispose()
+				g.Dispose()
 
 		End Select
 
@@ -420,6 +430,8 @@ Partial Public Class VolumeDesigner
 		' Only kept when the segment type matches none of the cases below. The blank control-sized
 		' bitmap is then what gets encoded.
 		Dim pic As New Bitmap(Me.Width, Me.Height, graph)
+		graph.Dispose()
+		Dim placeholder As Bitmap = pic
 
 		If mVolumeSegments(0).SegmentType = enVolSegType.Cyclone Then
 			' pic keeps the labelled image because the picture box is given a different image
@@ -459,12 +471,14 @@ Partial Public Class VolumeDesigner
 			picVessel.Image = My.Resources.CylVesselSideVenting
 
 		End If
+		If pic IsNot placeholder Then placeholder.Dispose()
 
 		If pic IsNot Nothing Then
 			Dim conv As New ImageConverter
 			Dim picBytes() As Byte
 			' ImageConverter turns the image into a byte array.
 			picBytes = conv.ConvertTo(pic, GetType(Byte()))
+			If pic Is placeholder Then placeholder.Dispose()
 			' InsertLineBreaks splits the text into lines of 76 characters.
 			Return Convert.ToBase64String(picBytes, Base64FormattingOptions.InsertLineBreaks)
 		Else
