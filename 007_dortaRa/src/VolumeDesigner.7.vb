@@ -588,13 +588,27 @@ Partial Public Class VolumeDesigner
 
         Catch ex As Exception
 
-            ' On any exception only these four vessel fields are zeroed; room inputs, output
-            ' fields and the flame label keep their previous values and ValuesChanged is not
-            ' raised.
+            ' On any exception the vessel, room input and output fields are zeroed and
+            ' ValuesChanged is raised; the flame label keeps its previous value.
             ptbVesselV.Value = 0
             ptbVesselD.Value = 0
             ptbVesselL.Value = 0
             ptbVesselHzuD.Value = 0
+
+            ptbVolume.Value = 0
+            ptbHzuD.Value = 0
+            ptbL.Value = 0
+            ptbDe.Value = 0
+
+            ptbLeff.Value = 0
+            ptbAeff.Value = 0
+            ptbDeff.Value = 0
+            ptbVeff.Value = 0
+
+            ptbVesselVeff.Value = 0
+            ptbVesselAeff.Value = 0
+
+            RaiseEvent ValuesChanged()
 
         End Try
 
