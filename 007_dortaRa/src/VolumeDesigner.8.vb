@@ -115,6 +115,8 @@ Partial Public Class VolumeDesigner
                     Me.ptbL1.Enabled = False
                     Me.ptbL2.Enabled = False
                     Me.ptbFilterCount.Enabled = False
+                    fb1 = Me.nudFC1.Value
+                    fb2 = Me.nudFC2.Value
                     fc = Me.nudFC2.Value * Me.nudFC1.Value
                     If Me.rbFilterBagsRound.Checked Then
                         fl1 = fb1 * fr * 2 + (fb1 - 1) * fG
@@ -151,7 +153,7 @@ Partial Public Class VolumeDesigner
         ' on every run.
         If IsNothing(sender) Then
             If Me.rbFilterCube.Checked Then
-                If fG < fr Then
+                If fG <= fr Then
                     Me.ptbL1.Visible = True
                     Me.ptbL2.Visible = True
                     Me.ptbEnvelopVolume.Visible = True
@@ -163,7 +165,7 @@ Partial Public Class VolumeDesigner
                     Me.lblFullEnvelop.Visible = False
                 End If
             ElseIf Me.rbFilterCylinder.Checked Then
-                If fG < fr Then
+                If fG <= fr Then
                     Me.ptbRH.Visible = True
                     Me.ptbEnvelopVolume.Visible = True
                     Me.lblFullEnvelop.Visible = True
@@ -251,7 +253,7 @@ Partial Public Class VolumeDesigner
                     Me.ptbRH.Value = CDbl(fRHull)
                 End If
             End If
-            If (fG < fr) Then
+            If (fG <= fr) Then
                 Me.ptbRH.Visible = True
                 Me.ptbEnvelopVolume.Visible = True
                 Me.lblFullEnvelop.Visible = True
@@ -392,7 +394,7 @@ Partial Public Class VolumeDesigner
         ' NFPA mode: for B/A below 1.2 the effective diameter is √A. Otherwise it is
         ' 2·√(A·B/A)/(B/A+1); for A=2 and B/A=2 that gives 1.333. The other mode uses the circular
         ' equivalent √(4A/π); A=1 gives 1.128.
-        If Me._NFPA_Type And fh_t > 0 Then ' Begrenzung der Flammenbahn auf 1
+        If Me._NFPA_Type And fh_t > 0 And fFa > 0 Then ' Begrenzung der Flammenbahn auf 1
             fBa_t = fFb / fFa
             If fBa_t < 1.2 Then '1.2
                 fD_eff = CDec((Math.Sqrt(fh_t)))
@@ -400,7 +402,7 @@ Partial Public Class VolumeDesigner
                 fD_eff = CDec(2 * Math.Sqrt((fh_t * fBa_t)) / (fBa_t + 1))
             End If
         Else
-            fD_eff = CDec(Math.Sqrt(4 * fh_t / Math.PI))
+            fD_eff = CDec(Math.Sqrt(Math.Max(0, 4 * fh_t / Math.PI)))
         End If
 
         If fD_eff > 0 Then
@@ -423,7 +425,7 @@ Partial Public Class VolumeDesigner
             fh_t = fa_eff / fL_eff
         End If
 
-        If Me._NFPA_Type And fh_t > 0 Then ' Begrenzung der Flammenbahn auf 1
+        If Me._NFPA_Type And fh_t > 0 And fFa > 0 Then ' Begrenzung der Flammenbahn auf 1
             fBa_t = fFb / fFa
             If fBa_t < 1.2 Then '1.2
                 fD_eff = CDec((Math.Sqrt(fh_t)))
@@ -431,7 +433,7 @@ Partial Public Class VolumeDesigner
                 fD_eff = CDec(2 * Math.Sqrt((fh_t * fBa_t)) / (fBa_t + 1))
             End If
         Else
-            fD_eff = CDec(Math.Sqrt(4 * fh_t / Math.PI))
+            fD_eff = CDec(Math.Sqrt(Math.Max(0, 4 * fh_t / Math.PI)))
         End If
         If fD_eff > 0 Then
             fHzuD_eff = fL_eff / fD_eff
@@ -469,7 +471,7 @@ Partial Public Class VolumeDesigner
             fh_t = fa_eff / fL_eff
         End If
 
-        If Me._NFPA_Type And fh_t > 0 Then ' Begrenzung der Flammenbahn auf 1
+        If Me._NFPA_Type And fh_t > 0 And fFa > 0 Then ' Begrenzung der Flammenbahn auf 1
             fBa_t = fFb / fFa
             If fBa_t < 1.2 Then '1.2
                 fD_eff = CDec((Math.Sqrt(fh_t)))
@@ -477,7 +479,7 @@ Partial Public Class VolumeDesigner
                 fD_eff = CDec(2 * Math.Sqrt((fh_t * fBa_t)) / (fBa_t + 1))
             End If
         Else
-            fD_eff = CDec(Math.Sqrt(4 * fh_t / Math.PI))
+            fD_eff = CDec(Math.Sqrt(Math.Max(0, 4 * fh_t / Math.PI)))
         End If
         If fD_eff > 0 Then
             fHzuD_eff = fL_eff / fD_eff
@@ -526,7 +528,7 @@ Partial Public Class VolumeDesigner
                 fh_t = fa_eff / fL_eff
             End If
 
-            If Me._NFPA_Type And fh_t > 0 Then ' Begrenzung der Flammenbahn auf 1
+            If Me._NFPA_Type And fh_t > 0 And fFa > 0 Then ' Begrenzung der Flammenbahn auf 1
                 fBa_t = fFb / fFa
                 If fBa_t < 1.2 Then '1.2
                     fD_eff = CDec((Math.Sqrt(fh_t)))
@@ -534,14 +536,15 @@ Partial Public Class VolumeDesigner
                     fD_eff = CDec(2 * Math.Sqrt((fh_t * fBa_t)) / (fBa_t + 1))
                 End If
             Else
-                fD_eff = CDec(Math.Sqrt(4 * fh_t / Math.PI))
+                fD_eff = CDec(Math.Sqrt(Math.Max(0, 4 * fh_t / Math.PI)))
             End If
 
             If fD_eff > 0 Then
                 fHzuD_eff = fL_eff / fD_eff
             End If
         Catch ex As Exception
-            Stop
+            AddWarning(ex.Message, MsgBoxStyle.Critical, My.Resources.sVolSegTypeNameFilter)
+            Exit Sub
         End Try
         fpValsSpecial.Leff = CDbl(fL_eff)
         fpValsSpecial.Veff = CDbl(fa_eff)
