@@ -322,7 +322,7 @@ Partial Public Class VolumeDesigner
             ptbDeff.Value = Deff_room
 
         Catch ex As Exception
-
+            Exit Sub
         End Try
 
         'Update room proportion
@@ -347,8 +347,8 @@ Partial Public Class VolumeDesigner
         Next
 
 
-        ' These lines also run after a failed calculation and then show whatever the variables
-        ' hold. ValuesChanged is raised only after they are set.
+        ' These lines run only after a successful calculation. ValuesChanged is raised only after
+        ' they are set.
         ptbVolume.Value = Math.Round(RoomVolume, 2)
         ptbHzuD.Value = Math.Round(LDeff_room, 1)
         ptbL.Value = Math.Round(L_room, 2)
