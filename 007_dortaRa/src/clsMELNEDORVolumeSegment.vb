@@ -46,8 +46,8 @@ Public Class VolumeSegment
 
             If SegmentType = enVolSegType.Cube Then
                 ' This is a frustum of a rectangular pyramid with A0×B0 at one end and A1×B1 at
-                ' the other. For A0=B0=2, A1=B1=1 and H=3 it gives 1*(4+1+2)=7.
-                tmp = H / 3.0 * (A0 * B0 + A1 * B1 + Math.Sqrt(A0 * B0 * A1 * B1))
+                ' the other. For A0=B0=2, A1=B1=1 and H=3 it gives 0.5*(4+1+9)=7.
+                tmp = H / 6.0 * (A0 * B0 + A1 * B1 + (A0 + A1) * (B0 + B1))
             ElseIf SegmentType = enVolSegType.Zylinder Then
                 ' This is a cone frustum, with A0 and A1 as end diameters. For A0=A1=2 and H=1 it
                 ' gives pi/12*12=pi, the plain cylinder.
