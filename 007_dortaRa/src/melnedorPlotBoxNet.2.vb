@@ -289,9 +289,9 @@ Public Class melnedorPlotBoxNet
         ' This call is required by the Windows Form Designer.
         InitializeComponent()
 
-        PicTop = pic.Location.Y
-        PicLeft = pic.Location.X
-        PicRight = Me.Width - pic.Left - pic.Width
+        mPicTop = pic.Location.Y
+        mPicLeft = pic.Location.X
+        mPicRight = Me.Width - pic.Left - pic.Width
         PicBottom = Me.Height - pic.Top - pic.Height
         ' Add any initialization after the InitializeComponent() call.
         x0 = 0
@@ -421,6 +421,10 @@ Public Class melnedorPlotBoxNet
                 Y = ZoomRect.Y + ZoomRect.Height
                 H = -H
             End If
+            If W = 0 OrElse H = 0 Then
+                Me.Invalidate()
+                Exit Sub
+            End If
             ZoomRect.X = X
             ZoomRect.Y = Y
             ZoomRect.Width = W
@@ -462,6 +466,8 @@ Public Class melnedorPlotBoxNet
         yLast = e.Y
         ZoomRect.X = xLast
         ZoomRect.Y = yLast
+        ZoomRect.Width = 0
+        ZoomRect.Height = 0
         If e.Button = Windows.Forms.MouseButtons.Left Then
             bPanView = True
             If bZoomView Then
@@ -526,10 +532,11 @@ Public Class melnedorPlotBoxNet
     ''' </summary>
     Private Sub melnedorPlotBoxNet_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles Me.Paint
         ' Create an Image object.
-        Dim imgGraphic As New Bitmap(Me.Width, Me.Height)
-        pic.Visible = False
-        PaintOnBMP(imgGraphic)
-        e.Graphics.DrawImage(imgGraphic, 0, 0)
+        Using imgGraphic As New Bitmap(Me.Width, Me.Height)
+            pic.Visible = False
+            PaintOnBMP(imgGraphic)
+            e.Graphics.DrawImage(imgGraphic, 0, 0)
+        End Using
     End Sub
 
     ''' <summary>
@@ -544,8 +551,10 @@ Public Class melnedorPlotBoxNet
         ' bitmap.
         Try
             ' Clear the drawing surface.
-            Dim fnt As Font = New Font(Me.Font.FontFamily, 13)
-            pic.Font = fnt
+            If pic.Font.Size <> 13 OrElse pic.Font.Name <> Me.Font.Name Then
+                Dim fnt As Font = New Font(Me.Font.FontFamily, 13)
+                pic.Font = fnt
+            End If
             If bSW Then
                 grafx.Clear(Color.White)
             Else
@@ -595,16 +604,18 @@ Public Class melnedorPlotBoxNet
                             ' Overwrites each point's size with the current DrawSize, so a change
                             ' from the menu box applies to all points already added.
                             p.DrawSize = DrawSize
-                            grafx.DrawEllipse(New Pen(p.Color, p.DrawSize), pPoint.X - CInt(p.DrawSize / 2), pPoint.Y - CInt(p.DrawSize / 2), p.DrawSize, p.DrawSize)
-                            If ConnectPoints Then
-                                If i1 > 1 Then
-                                    ' The line runs back to the previous point (i0, j0) from the
-                                    ' last pass.
-                                    grafx.DrawLine(New Pen(p.Color, p.DrawSize), pPoint.X, pPoint.Y, i0, j0)
+                            Using pen As New Pen(p.Color, p.DrawSize)
+                                grafx.DrawEllipse(pen, pPoint.X - CInt(p.DrawSize / 2), pPoint.Y - CInt(p.DrawSize / 2), p.DrawSize, p.DrawSize)
+                                If ConnectPoints Then
+                                    If i1 > 1 Then
+                                        ' The line runs back to the previous point (i0, j0) from the
+                                        ' last pass.
+                                        grafx.DrawLine(pen, pPoint.X, pPoint.Y, i0, j0)
+                                    End If
+                                    i0 = pPoint.X
+                                    j0 = pPoint.Y
                                 End If
-                                i0 = pPoint.X
-                                j0 = pPoint.Y
-                            End If
+                            End Using
                         Next
                     End If
                 Next
@@ -697,7 +708,7 @@ Public Class melnedorPlotBoxNet
 
                         x = 0
                         y = pic.ClientRectangle.Width
-                        grafx.DrawLine(New Pen(Brushes.Black, 1), x + pic.Left, pyAx, pic.Left + y, pyAx)
+                        grafx.DrawLine(New Pen(Brushes.Black, 1), x + pic.Left, pic.Top + pyAx, pic.Left + y, pic.Top + pyAx)
                         x = 0
                         y = pic.ClientRectangle.Height
                         grafx.DrawLine(New Pen(Brushes.Black, 1), pxAx + pic.Left, pic.Top + x, pxAx + pic.Left, pic.Top + y)
@@ -705,7 +716,7 @@ Public Class melnedorPlotBoxNet
 
                         x = 0
                         y = pic.ClientRectangle.Width
-                        grafx.DrawLine(New Pen(Brushes.Black, 1), x + pic.Left, T(xAx, yAx).Y, y + pic.Left, T(xAx, yAx).Y)
+                        grafx.DrawLine(New Pen(Brushes.Black, 1), x + pic.Left, pic.Top + T(xAx, yAx).Y, y + pic.Left, pic.Top + T(xAx, yAx).Y)
                         x = 0
                         y = pic.ClientRectangle.Height
                         grafx.DrawLine(New Pen(Brushes.Black, 1), pic.Left + T(xAx, yAx).X, pic.Top + x, pic.Left + T(xAx, yAx).X, pic.Top + y)
@@ -729,15 +740,15 @@ Public Class melnedorPlotBoxNet
 
                         x = xScale * i * DevDiffX + px0
                         If ShowGrid Then grafx.DrawLine(New Pen(Brushes.Gray, 1), x + pic.Left, pic.Top, x + pic.Left, pic.Top + pic.Height)
-                        grafx.DrawLine(New Pen(Brushes.Black, 1), x + pic.Left, pyAx - 5, x + pic.Left, pyAx + 5)
-                        grafx.DrawString(CStr(i * DevDiffX * xPrefix), Me.Font, Brushes.Black, x + pic.Left, pyAx + 5)
+                        grafx.DrawLine(New Pen(Brushes.Black, 1), x + pic.Left, pic.Top + pyAx - 5, x + pic.Left, pic.Top + pyAx + 5)
+                        grafx.DrawString(CStr(i * DevDiffX * xPrefix), Me.Font, Brushes.Black, x + pic.Left, pic.Top + pyAx + 5)
                     Else
 
 
                         x = xScale * i * DevDiffX + px0
                         If ShowGrid Then grafx.DrawLine(New Pen(Brushes.Black, 1), x + pic.Left, pic.Top, x + pic.Left, pic.Top + pic.Height)
-                        grafx.DrawLine(New Pen(Brushes.Black, 1), x + pic.Left, T(xAx, yAx).Y - 5, x + pic.Left, T(xAx, yAx).Y + 5)
-                        grafx.DrawString(CStr(i * DevDiffX * xPrefix), Me.Font, Brushes.Black, x + pic.Left, T(xAx, yAx).Y + 5)
+                        grafx.DrawLine(New Pen(Brushes.Black, 1), x + pic.Left, pic.Top + T(xAx, yAx).Y - 5, x + pic.Left, pic.Top + T(xAx, yAx).Y + 5)
+                        grafx.DrawString(CStr(i * DevDiffX * xPrefix), Me.Font, Brushes.Black, x + pic.Left, pic.Top + T(xAx, yAx).Y + 5)
 
                     End If
                 Next
@@ -811,6 +822,8 @@ Public Class melnedorPlotBoxNet
             End If
 
         Catch ex As Exception
+        Finally
+            grafx.Dispose()
         End Try
     End Sub
 
@@ -842,6 +855,11 @@ Public Class melnedorPlotBoxNet
     ''' </summary>
     Public Sub Clear()
         Curves.Clear()
+        If PlotcheckBoxes IsNot Nothing Then
+            For Each cb As PlotChecker In PlotcheckBoxes
+                If cb IsNot Nothing Then cb.Dispose()
+            Next
+        End If
         ' Leaves one empty slot, which NewCurve fills at index 0.
         ReDim PlotcheckBoxes(0)
         Me.Controls.Clear()
@@ -930,6 +948,7 @@ Public Class melnedorPlotBoxNet
             If y < y0 Then
                 y0 = y
             End If
+            ZoomBox = New ZoomView
             ZoomBox.X0 = x0
             ZoomBox.Y0 = y0
             ZoomBox.X1 = x1
@@ -1321,25 +1340,31 @@ Public Class melnedorPlotBoxNet
     Public Sub SaveGFX2File(ByVal sFileName As String)
         Dim grafx As Graphics = Me.CreateGraphics
         Dim bmp As New Bitmap(Me.Width, Me.Height, grafx)
+        grafx.Dispose()
         PaintOnBMP(bmp)
         bmp.Save(sFileName, Imaging.ImageFormat.Jpeg)
+        bmp.Dispose()
     End Sub
 
     Public Sub SaveGFX2FileSW(ByVal sFileName As String)
         Dim tempImage As Image = Nothing
         Dim grafx As Graphics = Me.CreateGraphics
         Dim bmp As New Bitmap(Me.Width, Me.Height, grafx)
+        grafx.Dispose()
         PaintOnBMP(bmp, True)
         bmp.Save(sFileName, Imaging.ImageFormat.Jpeg)
+        bmp.Dispose()
     End Sub
 
     Public Function ImageToBase64() As String
         Dim grafx As Graphics = Me.CreateGraphics
         Dim bmp As Bitmap = New Bitmap(Me.Width, Me.Height, grafx)
+        grafx.Dispose()
         PaintOnBMP(bmp)
         If bmp Is Nothing = False Then
             Dim converter As New ImageConverter()
             Dim array As Byte() = CType(converter.ConvertTo(bmp, GetType(Byte())), Byte())
+            bmp.Dispose()
             ' InsertLineBreaks breaks the string every 76 characters.
             Dim base64String As String = Convert.ToBase64String(array, Base64FormattingOptions.InsertLineBreaks)
             Return base64String
@@ -1350,10 +1375,12 @@ Public Class melnedorPlotBoxNet
     Public Function ImageToBase64SW() As String
         Dim grafx As Graphics = Me.CreateGraphics
         Dim bmp As Bitmap = New Bitmap(Me.Width, Me.Height, grafx)
+        grafx.Dispose()
         PaintOnBMP(bmp, True)
         If bmp Is Nothing = False Then
             Dim converter As New ImageConverter()
             Dim array As Byte() = CType(converter.ConvertTo(bmp, GetType(Byte())), Byte())
+            bmp.Dispose()
             Dim base64String As String = Convert.ToBase64String(array, Base64FormattingOptions.InsertLineBreaks)
             Return base64String
         End If
@@ -1364,6 +1391,7 @@ Public Class melnedorPlotBoxNet
         Dim tempImage As Image = Nothing
         Dim grafx As Graphics = Me.CreateGraphics
         Dim bmp As New Bitmap(Me.Width, Me.Height, grafx)
+        grafx.Dispose()
         PaintOnBMP(bmp)
         Dim ms1 As New IO.MemoryStream
         Dim ms2 As New IO.MemoryStream
@@ -1395,6 +1423,7 @@ Public Class melnedorPlotBoxNet
         Dim tempImage As Image = Nothing
         Dim grafx As Graphics = Me.CreateGraphics
         Dim bmp As New Bitmap(Me.Width, Me.Height, grafx)
+        grafx.Dispose()
         PaintOnBMP(bmp, True)
         Dim ms1 As New IO.MemoryStream
         Dim ms2 As New IO.MemoryStream
