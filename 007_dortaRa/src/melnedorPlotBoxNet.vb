@@ -498,6 +498,7 @@ Public Class melnedorPlotBoxNet
         pic.Visible = False
         PaintOnBMP(bmp, False)
         e.Graphics.DrawImage(bmp, 0, 0)
+        bmp.Dispose()
     End Sub
 
     Private Sub PaintOnBMP(ByVal bmp As Bitmap, Optional ByVal bSW As Boolean = False)
@@ -509,8 +510,10 @@ Public Class melnedorPlotBoxNet
         ' white instead of the control and plot colours; curve colours are unchanged.
         Dim g As Graphics = Graphics.FromImage(bmp)
         Try
-            Dim f As New Font(Font.FontFamily, 13)
-            pic.Font = f
+            If pic.Font.Size <> 13 OrElse pic.Font.Name <> Font.Name Then
+                Dim f As New Font(Font.FontFamily, 13)
+                pic.Font = f
+            End If
             If Not bSW Then
                 g.Clear(Me.BackColor)
             Else
@@ -560,14 +563,16 @@ Public Class melnedorPlotBoxNet
                             p.DrawSize = DrawSize
                             ' The circle is centred on the point. CInt rounds half to even, so
                             ' DrawSize 1 gives an offset of 0 and DrawSize 3 an offset of 2.
-                            g.DrawEllipse(New Pen(p.Color, p.DrawSize), tp.X - CInt(p.DrawSize / 2), tp.Y - CInt(p.DrawSize / 2), p.DrawSize, p.DrawSize)
-                            If ConnectPoints Then
-                                If count > 1 Then
-                                    g.DrawLine(New Pen(p.Color, p.DrawSize), tp.X, tp.Y, px, py)
+                            Using pen As New Pen(p.Color, p.DrawSize)
+                                g.DrawEllipse(pen, tp.X - CInt(p.DrawSize / 2), tp.Y - CInt(p.DrawSize / 2), p.DrawSize, p.DrawSize)
+                                If ConnectPoints Then
+                                    If count > 1 Then
+                                        g.DrawLine(pen, tp.X, tp.Y, px, py)
+                                    End If
+                                    px = tp.X
+                                    py = tp.Y
                                 End If
-                                px = tp.X
-                                py = tp.Y
-                            End If
+                            End Using
                         Next
                     End If
                 Next
@@ -581,7 +586,8 @@ Public Class melnedorPlotBoxNet
             For Each ta As TextAnnotation In TextAnnotations
                 Dim p As New System.Drawing.Point
                 p = T(ta.xLocation, ta.yLocation)
-                p.X = p.X + (x0 + mPicLeft)
+                p.X = p.X + pic.Left
+                p.Y = p.Y + pic.Top
                 g.DrawString(ta.Text, Me.Font, New System.Drawing.SolidBrush(ta.Color), CSng(p.X), CSng(p.Y))
             Next
 
@@ -768,6 +774,8 @@ Public Class melnedorPlotBoxNet
                 g.DrawRectangle(System.Drawing.Pens.Black, px0, py0, px1, py1)
             End If
         Catch ex As Exception
+        Finally
+            g.Dispose()
         End Try
     End Sub
     ''' <summary>
@@ -831,9 +839,11 @@ Public Class melnedorPlotBoxNet
         Me.Controls.Clear()
     End Sub
     Friend Sub AddCurve(ByVal c As Curve)
-        ' Drawing and auto fit look up PlotcheckBoxes at each curve's index, and this method adds
-        ' no entry there.
+        ' Drawing and auto fit look up PlotcheckBoxes at each curve's index, so this method adds
+        ' a checked entry there.
         Curves.Add(c)
+        ReDim Preserve PlotcheckBoxes(Curves.Count - 1)
+        PlotcheckBoxes(Curves.Count - 1) = New PlotChecker With {.Checked = True}
     End Sub
     Public Sub NewCurve(ByVal Name As String)
         Dim c As New Curve()
@@ -1254,24 +1264,31 @@ Public Class melnedorPlotBoxNet
     Public Sub SaveGFX2File(ByVal sFileName As String)
         Dim g As Graphics = Me.CreateGraphics
         Dim bmp As New System.Drawing.Bitmap(Me.Width, Me.Height, g)
+        g.Dispose()
         Me.PaintOnBMP(bmp)
         ' Saved as JPEG whatever extension the file name has.
         bmp.Save(sFileName, System.Drawing.Imaging.ImageFormat.Jpeg)
+        bmp.Dispose()
     End Sub
     Public Sub SaveGFX2FileSW(ByVal sFileName As String)
         Dim g As Graphics = Me.CreateGraphics
         Dim bmp As New System.Drawing.Bitmap(Me.Width, Me.Height, g)
+        g.Dispose()
         Me.PaintOnBMP(bmp, True)
         bmp.Save(sFileName, System.Drawing.Imaging.ImageFormat.Jpeg)
+        bmp.Dispose()
     End Sub
     Public Function ImageToBase64() As String
         Dim g As Graphics = Me.CreateGraphics
         Dim bmp As New System.Drawing.Bitmap(Me.Width, Me.Height, g)
+        g.Dispose()
         Me.PaintOnBMP(bmp, False)
         If Not (bmp Is Nothing) Then
             Dim ImgC As New ImageConverter
             ' InsertLineBreaks breaks the Base64 text every 76 characters.
-            Return System.Convert.ToBase64String(ImgC.ConvertTo(bmp, GetType(Byte())), Base64FormattingOptions.InsertLineBreaks)
+            Dim s As String = System.Convert.ToBase64String(ImgC.ConvertTo(bmp, GetType(Byte())), Base64FormattingOptions.InsertLineBreaks)
+            bmp.Dispose()
+            Return s
         Else
             Return String.Empty
         End If
@@ -1279,10 +1296,13 @@ Public Class melnedorPlotBoxNet
     Public Function ImageToBase64SW() As String
         Dim g As Graphics = Me.CreateGraphics
         Dim bmp As New System.Drawing.Bitmap(Me.Width, Me.Height, g)
+        g.Dispose()
         Me.PaintOnBMP(bmp, True)
         If Not (bmp Is Nothing) Then
             Dim ImgC As New ImageConverter
-            Return System.Convert.ToBase64String(ImgC.ConvertTo(bmp, GetType(Byte())), Base64FormattingOptions.InsertLineBreaks)
+            Dim s As String = System.Convert.ToBase64String(ImgC.ConvertTo(bmp, GetType(Byte())), Base64FormattingOptions.InsertLineBreaks)
+            bmp.Dispose()
+            Return s
         Else
             Return String.Empty
         End If
@@ -1291,6 +1311,7 @@ Public Class melnedorPlotBoxNet
         'ByteArray mit Bitmap nur erst "Memory" und dann Stream
         Dim g As Graphics = Me.CreateGraphics
         Dim bmp As New System.Drawing.Bitmap(Me.Width, Me.Height, g)
+        g.Dispose()
         Me.PaintOnBMP(bmp)
         Dim msTemp As New System.IO.MemoryStream
         Dim ms As New System.IO.MemoryStream
@@ -1312,6 +1333,7 @@ Public Class melnedorPlotBoxNet
         'ByteArray mit Bitmap nur erst "Memory" und dann Stream
         Dim g As Graphics = Me.CreateGraphics
         Dim bmp As New System.Drawing.Bitmap(Me.Width, Me.Height, g)
+        g.Dispose()
         Me.PaintOnBMP(bmp, True)
         Dim msTemp As New System.IO.MemoryStream
         Dim ms As New System.IO.MemoryStream
