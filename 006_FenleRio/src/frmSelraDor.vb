@@ -385,7 +385,7 @@ Partial Public Class frmSelraDor
 
             Dim updateApp As clsApp = LinkedApps.Apps(0)
 
-            If CInt(updateApp.UpdateVersion.Replace(".", "")) > CInt(My.Application.Info.Version.ToString.Replace(".", "")) Then
+            If New Version(updateApp.UpdateVersion) > My.Application.Info.Version Then
                 sResult = "True"
             Else
                 sResult = "False"
