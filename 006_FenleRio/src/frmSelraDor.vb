@@ -315,8 +315,9 @@ Partial Public Class frmSelraDor
         Dim btnUpdateText As String = Me.btnUpdates.Text
         Me.btnUpdates.Text = "download"
         Application.DoEvents()
+        Dim Response As System.Net.HttpWebResponse = Nothing
+        Dim FStream As System.IO.FileStream = Nothing
         Try
-            Dim Response As System.Net.HttpWebResponse
             Dim Request As System.Net.HttpWebRequest = System.Net.WebRequest.Create(url)
 
 
@@ -337,7 +338,7 @@ Partial Public Class frmSelraDor
 
             Dim ReponseStream As System.IO.Stream = Response.GetResponseStream()
             Dim Reader As New System.IO.BinaryReader(ReponseStream)
-            Dim FStream As New System.IO.FileStream(filePath, System.IO.FileMode.Create)
+            FStream = New System.IO.FileStream(filePath, System.IO.FileMode.Create)
             Dim iCountBytes As Long
             For iCountBytes = 1 To Response.ContentLength
                 FStream.WriteByte(Reader.ReadByte)
@@ -345,8 +346,6 @@ Partial Public Class frmSelraDor
             Next
 
             FStream.Flush()
-            FStream.Close()
-            Response.Close()
 
         Catch expt As System.Net.WebException
 
@@ -359,6 +358,9 @@ Partial Public Class frmSelraDor
             Me.pbDownload.Visible = False
             MsgBox(ex.Message.ToString, MsgBoxStyle.Critical)
             Return ex.Message.ToString
+        Finally
+            If FStream IsNot Nothing Then FStream.Close()
+            If Response IsNot Nothing Then Response.Close()
         End Try
 
         Me.btnUpdates.Text = btnUpdateText
