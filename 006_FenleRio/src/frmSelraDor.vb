@@ -339,6 +339,7 @@ Partial Public Class frmSelraDor
             Dim ReponseStream As System.IO.Stream = Response.GetResponseStream()
             Dim Reader As New System.IO.BinaryReader(ReponseStream)
             FStream = New System.IO.FileStream(filePath, System.IO.FileMode.Create)
+            If Response.ContentLength < 0 Then ReponseStream.CopyTo(FStream)
             Dim iCountBytes As Long
             For iCountBytes = 1 To Response.ContentLength
                 FStream.WriteByte(Reader.ReadByte)
