@@ -383,8 +383,11 @@ Partial Public Class frmSelraDor
             ' Xml Datei einlesen
             Dim reader As New StreamReader(sTempUpdtFile)
             Dim x As New XmlSerializer(GetType(clsApps))
-            LinkedApps = CType(x.Deserialize(reader), clsApps)
-            reader.Close()
+            Try
+                LinkedApps = CType(x.Deserialize(reader), clsApps)
+            Finally
+                reader.Close()
+            End Try
 
             Dim updateApp As clsApp = LinkedApps.Apps(0)
 
