@@ -136,9 +136,11 @@ Public Class frmBEVent
         Dim FileStream As New System.IO.StreamReader(fName)
 
         Dim XmlDoc As New System.Xml.Serialization.XmlSerializer(Doc.GetType)
-        Doc = XmlDoc.Deserialize(FileStream)
-
-        FileStream.Close()
+        Try
+            Doc = XmlDoc.Deserialize(FileStream)
+        Finally
+            FileStream.Close()
+        End Try
         ShowDocument(Doc)
         ' Reset after ShowDocument, whose value changes marked the document dirty.
         DocDirty = False
