@@ -72,8 +72,11 @@ Partial Public Class frmSellafen
         Dim mySerializer As New System.Xml.Serialization.XmlSerializer(objImport.GetType)
         ' Deserialize returns a new object. The instance created above is needed only for its
         ' type.
-        objImport = mySerializer.Deserialize(xReader)
-        xReader.Close()
+        Try
+            objImport = mySerializer.Deserialize(xReader)
+        Finally
+            xReader.Close()
+        End Try
 
         'Mindes de Dokuments entfernen
         objImport.Enclosure.Reliefs.RemoveRange(0, 1)
