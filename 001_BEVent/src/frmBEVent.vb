@@ -98,9 +98,10 @@ Public Class frmBEVent
     ''' <param name="e"></param>
     ''' <remarks></remarks>
     Private Sub btnNewDocument_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnNewDocument.Click
-        ' The reset below runs even if the save dialog is cancelled.
+        ' If the save dialog is cancelled, the current document is kept.
         If DocDirty = True AndAlso MsgBoxResult.Yes = MsgBox(My.Resources.sSaveFileQuest, vbYesNo Or vbQuestion) Then
             btnSaveDocument_Click(sender, e)
+            If DocDirty Then Exit Sub
         End If
         Dim Doc As New BeVentDocument
         ' ShowDocument changes the inputs, and that sets DocDirty through VentingChanged. It is
