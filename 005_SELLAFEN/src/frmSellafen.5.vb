@@ -645,6 +645,7 @@ EndOpen:
             ' Answering No discards the unsaved changes.
             If vbYes = MsgBox(My.Resources.sSaveFileQuest, MsgBoxStyle.YesNo Or MsgBoxStyle.Question) Then
                 SaveDocument(sender, e)
+                If DocDirty Then Exit Sub
             End If
         End If
 
