@@ -982,6 +982,7 @@ Public Class frmBEVent
                 ' Site.BeVentReport.html gets Site.BeVentReport_Plot.jpg.
                 Dim FileName As String = My.Computer.FileSystem.GetName(SaveFileDialog.FileName).Replace(".html", "")
                 Dim TempFolder As String = My.Computer.FileSystem.SpecialDirectories.Temp
+                Dim ReportText As String = Report.Text
                 If chkImageAsBase64.Checked = False Then
                     ' The image reference is renamed before saving, and the temp image is copied
                     ' alongside. This way the saved report finds its plot.
@@ -993,6 +994,7 @@ Public Class frmBEVent
 
                 Report.FileName = SaveFileDialog.FileName
                 Report.SaveFile()
+                Report.Text = ReportText
             End If
 
         End With
