@@ -229,6 +229,17 @@ Public Class VentJobTests
     End Sub
 
     <Fact>
+    Public Sub NewProjectKeepsTheUnsavedOneWhenItsSaveIsCancelled()
+        OnVent(Sub(frm)
+                   frm.ptbPstat.Value = 0.2
+                   GetType(frmVent).GetProperty("DocDirty", BindingFlags.NonPublic Or BindingFlags.Instance).SetValue(frm, True)
+                   AnsweringInTurn(Sub() Member(frm, "btnNewDocument_Click", frm.btnNewDocument, EventArgs.Empty), DialogResult.Yes, DialogResult.Cancel)
+                   Assert.Equal(0.2, frm.ptbPstat.Value)
+                   Assert.True(CBool(Member(frm, "DocDirty")))
+               End Sub)
+    End Sub
+
+    <Fact>
     Public Sub OptionsSaveCancelAndTemplateExport()
         Dim template As String = Path.Combine(Path.GetTempPath(), "Vent_Report_Temp.html")
         Dim settings As Vent.My.MySettings = Vent.My.MySettings.Default
