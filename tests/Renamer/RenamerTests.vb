@@ -32,6 +32,16 @@ Public Class RenamerTests
     End Sub
 
     <Fact>
+    Public Sub RenameGivesTheNewResourceDllItsNameWhenThereIsNoOldOne()
+        Dim folder As String = TempFolderWithUpdaters()
+        Directory.CreateDirectory(Path.Combine(folder, "en"))
+        File.WriteAllText(Path.Combine(folder, "en", "New_SelraDorUpdater.resources.dll"), "new")
+        Dim frm As Form = NewRenamerIn(folder)
+        frm.GetType().GetMethod("Rename", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(frm, Nothing)
+        Assert.Equal("new", File.ReadAllText(Path.Combine(folder, "en", "SelraDorUpdater.resources.dll")))
+    End Sub
+
+    <Fact>
     Public Sub TickWithoutRunningUpdaterLeavesFilesAndKeepsPolling()
         Dim folder As String = TempFolderWithUpdaters()
         Dim frm As Form = NewRenamerIn(folder)
