@@ -50,8 +50,8 @@ Public Class UpdaterTests
     End Function
 
     ''' <summary>Serves the folder on 127.0.0.1:port as the README says; returns once it answers.</summary>
-    Private Sub Serve(folder As String, port As Integer)
-        Dim p As Process = Process.Start(New ProcessStartInfo("python3", $"-m http.server {port} --bind 127.0.0.1 --directory ""{folder}""") With {.UseShellExecute = False, .RedirectStandardOutput = True, .RedirectStandardError = True})
+    Private Sub Serve(folder As String, port As Integer, Optional args As String = "-m http.server")
+        Dim p As Process = Process.Start(New ProcessStartInfo("python3", $"{args} {port} --bind 127.0.0.1 --directory ""{folder}""") With {.UseShellExecute = False, .RedirectStandardOutput = True, .RedirectStandardError = True})
         servers.Add(p)
         For i As Integer = 1 To 100
             Try
@@ -257,5 +257,17 @@ Public Class UpdaterTests
         f.btnStartUpdate.PerformClick()
         Assert.Equal(Res.sUpdateFinishedOK, f.lblUpdateInfo.Text)
         Assert.True(File.Exists(Path.Combine(Application.StartupPath, "New_SelraDorUpdater.exe")))
+    End Sub
+
+    <Fact>
+    Public Sub DownloadWithoutContentLengthWritesTheWholeFile()
+        Dim port As Integer = FreePort()
+        ' the stand-in served without the Content-Length header
+        Serve(Path.Combine(Root, "stubs", "updateserver"), port, "-c ""import http.server as h, sys, functools; s = h.SimpleHTTPRequestHandler; f = s.send_header; s.send_header = lambda r, k, v: k == 'Content-Length' or f(r, k, v); h.test(functools.partial(s, directory=sys.argv[5]), port=int(sys.argv[1]), bind=sys.argv[3])""")
+        Dim f As frmUpdater = StartUpdater("http://127.0.0.1:" & port)
+        Row(f, "SelraDorUpdater").Checked = False
+        Row(f, "SelraDorUpdater").Checked = True
+        f.btnStartUpdate.PerformClick()
+        Assert.Equal(File.ReadAllText(Path.Combine(Root, "stubs", "updateserver", "SelraDorUpdater.exe.dnl")), File.ReadAllText(Path.Combine(Application.StartupPath, "New_SelraDorUpdater.exe")))
     End Sub
 End Class
