@@ -386,9 +386,9 @@ Public Class EN14491
             A_normal = K_Z * Vessel.Ai * predmax ^ -0.5
             RepMan.WriteValue("ReportText", "A = " + Math.Round(A_normal, 2).ToString + " m² <br>%ReportText%")
 
-            ' Only an Ef below 1 enlarges the room area. It is reported as a percentage, so Ef 0.8
-            ' shows as 80%.
-            If Vessel.Reliefs(0).Ef < 1.0 Then
+            ' Only an Ef below 1 enlarges the room area; an Ef of 0 is skipped, as for a vessel. It
+            ' is reported as a percentage, so Ef 0.8 shows as 80%.
+            If Vessel.Reliefs(0).Ef < 1.0 And Vessel.Reliefs(0).Ef <> 0 Then
                 Dim ef As String
                 ef = "E<sub>f</sub> = %EF%%"
                 ef = ef.Replace("%EF%", (Vessel.Reliefs(0).Ef * 100).ToString)
