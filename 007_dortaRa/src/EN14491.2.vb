@@ -650,11 +650,10 @@ Public Class EN14491
         ReDim r(100)
         ReDim pextr(100)
 
-        Dim i As Integer = 0
-        For temp = R_s To R_e Step (R_e - R_s) / 100
+        For i As Integer = 0 To 100
+            temp = R_s + i * (R_e - R_s) / 100
             r(i) = temp
             pextr(i) = P_extmax * (R_s / temp) ^ 1.5
-            i += 1
         Next
 
         mErrMan.IsRangeOK(0.1, "<=", Vessel.Volume, "<=", 250, My.EN14491Resources.cmEN14491.sCPE_V, 0, Nothing)
