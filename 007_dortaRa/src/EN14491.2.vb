@@ -763,9 +763,10 @@ Public Class EN14491
     ''' </remarks>
     Public Function CalcPredFromAe(ByVal Ae As Double, ByVal Vessel As melnedorEnclosure, Optional ByVal pStart As Double = 0.1, Optional ByVal pEnd As Double = 2.0) As Double Implements ICalcMethod.CalcPredFromAe
         ' pred goes up while the computed area exceeds Ae and down otherwise, and the step halves
-        ' at each reversal; this relies on the area falling as pred rises. The loop ends only when
-        ' the area is within 0.0001 m² of Ae. Each trial writes to the report and error lists as
-        ' far as the caller left them enabled.
+        ' at each reversal; this relies on the area falling as pred rises. The loop ends when the
+        ' area is within 0.0001 m² of Ae, when pred has left pStart to pEnd, or when the step no
+        ' longer changes pred. Each trial writes to the report and error lists as far as the
+        ' caller left them enabled.
         Dim pPred As Double = 1.25616
         Dim pStep As Double = 0.2
         Dim pArea As Double
@@ -777,12 +778,14 @@ Public Class EN14491
                 Exit Do
             Else
                 If (pArea > Ae) Then
+                    If pPred > pEnd Or pPred + pStep = pPred Then Exit Do
                     pPred += pStep
                     If bUp = False Then
                         pStep = pStep / 2
                     End If
                     bUp = True
                 Else
+                    If pPred < pStart Or pPred - pStep = pPred Then Exit Do
                     pPred -= pStep
                     If bUp = True Then
                         pStep = pStep / 2
