@@ -765,13 +765,19 @@ Public Class EN14491
         ' pred goes up while the computed area exceeds Ae and down otherwise, and the step halves
         ' at each reversal; this relies on the area falling as pred rises. The loop ends when the
         ' area is within 0.0001 m² of Ae, when pred has left pStart to pEnd, or when the step no
-        ' longer changes pred. Each trial writes to the report and error lists as far as the
-        ' caller left them enabled.
+        ' longer changes pred. The trials write neither report lines nor errors; only the range
+        ' check of the result does.
         Dim pPred As Double = 1.25616
         Dim pStep As Double = 0.2
         Dim pArea As Double
         Dim bUp As Boolean = True
+        Dim EnableListLastState As Boolean
+        EnableListLastState = mErrMan.EnableList()
+        Dim EnableReportLastState As Boolean
+        EnableReportLastState = RepMan.Enabled
 
+        mErrMan.EnableList = False
+        RepMan.Enabled = False
         Do
             pArea = CalcVentArea(pPred, Vessel)
             If (Math.Abs(pArea - Ae) < 0.0001) Then
@@ -794,6 +800,8 @@ Public Class EN14491
                 End If
             End If
         Loop
+        mErrMan.EnableList = EnableListLastState
+        RepMan.Enabled = EnableReportLastState
         mErrMan.IsRangeOK(0.1, "<=", pPred, "<=", 2.0, "", 0, Nothing)
         Return pPred
     End Function
