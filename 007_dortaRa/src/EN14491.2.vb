@@ -1005,6 +1005,7 @@ Public Class EN14491
         End If
         RepMan.WriteValue("ReportText", "l = " & Math.Round(l, 2) & " m<br>%ReportText%")
 
+        mErrMan.LastCalkOk = True
         mErrMan.IsRangeOK(0.1, "<=", vessel.Volume, "<=", 10000, My.EN14491Resources.cmEN14491.sCVDP_V, 0, Nothing)
         mErrMan.IsRangeOK(0.1, "<=", vessel.Reliefs(0).Pstat, "<=", 1, My.EN14491Resources.cmEN14491.sCVDP_pstat, 0, Nothing)
         mErrMan.IsRangeOK(10, "<=", vessel.Dust.KSt, "<=", 400, My.EN14491Resources.cmEN14491.sCVDP_KSt, 0, Nothing)
@@ -1019,12 +1020,13 @@ Public Class EN14491
         EnableListLastState = mErrMan.EnableList()
         Dim EnableReportLastState As Boolean
         EnableReportLastState = RepMan.Enabled
-        mErrMan.LastCalkOk = True
+        Dim CalkOkLastState As Boolean = mErrMan.LastCalkOk
         mErrMan.EnableList = False
         RepMan.Enabled = False
         p_bar = predmax * (1 + 17.3 * (CalcVentArea(predmax, vessel) * vessel.Volume ^ (-0.753)) ^ 1.6 * l)
         mErrMan.EnableList = EnableListLastState
         RepMan.Enabled = EnableReportLastState
+        mErrMan.LastCalkOk = mErrMan.LastCalkOk And CalkOkLastState
         ' vent duct len can be set before this function is called
         vessel.Reliefs(0).VentDuct.Length = tempDuctLen
 
