@@ -328,7 +328,7 @@ Public Class EN14994
         mErrMan.IsRangeOK(1.0, "<=", Vessel.HzuD, "<", 2.0, My.EN14994Resources.cmEN14994.sCFL_HzuD)
 
         mRepMan.WriteValue("ReportText", "L<sub>F</sub> = 10·V<sup>1/3</sup><br>%ReportText%")
-        LF = 5 * (Vessel.Volume) ^ (1 / 3)
+        LF = 10 * (Vessel.Volume) ^ (1 / 3)
         mRepMan.WriteValue("ReportText", "L<sub>F</sub> = " & Math.Round(LF, 2).ToString & " m<br>%ReportText%")
 
         Return LF
