@@ -195,17 +195,20 @@ Public Class VDI3673_Juli1995
 
                 Else 'Elongated Vessel
 
-                    ' Cancel returns an empty string and CDec then throws. Cancel or non-numeric
-                    ' input therefore leaves L3 at zero, and the loop only ends once L3 is
-                    ' positive.
+                    ' The prompt repeats until L3 is positive. Cancel or an empty entry ends it
+                    ' with L3 not positive, which is recorded as an error; other text that CDec
+                    ' cannot convert throws and is discarded.
                     Do
-                        If vessel.L3 = 0 Then
+                        If Not vessel.L3 > 0 Then
+                            Dim sL3 As String = InputBox(My.VDI95Resources.cmVDI95.sCVA_L3Missing, My.VDI95Resources.cmVDI95.sCVA_L3MissingTitle)
+                            If sL3 = "" Then Exit Do
                             Try
-                                vessel.L3 = CDec(InputBox(My.VDI95Resources.cmVDI95.sCVA_L3Missing, My.VDI95Resources.cmVDI95.sCVA_L3MissingTitle))
+                                vessel.L3 = CDec(sL3)
                             Catch
                             End Try
                         End If
                     Loop Until vessel.L3 > 0
+                    mErrMan.IsRangeOK(0, "<", vessel.L3, "", 0, My.VDI95Resources.cmVDI95.sCVA_L3Missing)
                     mErrMan.IsRangeOK(5, "<=", vessel.Volume, "<=", 10000, My.VDI95Resources.cmVDI95.sCVA_inV)
                     mErrMan.IsRangeOK(0, "<", vessel.Reliefs(0).Pstat, "<=", 0.1, My.VDI95Resources.cmVDI95.sCVAin_Pstat)
                     mErrMan.IsRangeOK(0.1, "<=", predmax, "<=", 2, My.VDI95Resources.cmVDI95.sCVA_inPredMax)
