@@ -680,7 +680,8 @@ Public Class VDI3673_Juli1995
     Public Function CalcPredFromAe(ByVal Ae As Double, ByVal Vessel As dortaRa.melnedorEnclosure, Optional ByVal pStart As Double = 0.1, Optional ByVal pEnd As Double = 2) As Double Implements ICalcMethod.CalcPredFromAe
         ' This is a step search with no iteration cap. Because a larger area means a lower
         ' predmax, predmax is raised when the computed area is too big. The step halves on every
-        ' change of direction, and the loop ends only when the area matches within 0.0001 m².
+        ' change of direction, and the loop ends when the area matches within 0.0001 m², when
+        ' predmax has left pStart to pEnd, or when the step no longer changes predmax.
         Dim pPredMax As Double = 1.25616
         Dim pInc As Double = 0.2
         Dim pAe As Double
@@ -692,12 +693,14 @@ Public Class VDI3673_Juli1995
             If System.Math.Abs(pAe - Ae) < 0.0001 Then
                 Exit Do
             ElseIf pAe > Ae Then
+                If pPredMax > pEnd Or pPredMax + pInc = pPredMax Then Exit Do
                 pPredMax += pInc
                 If Not pIncUp Then
                     pInc = pInc / 2
                 End If
                 pIncUp = True
             Else
+                If pPredMax < pStart Or pPredMax - pInc = pPredMax Then Exit Do
                 pPredMax -= pInc
                 If pIncUp Then
                     pInc = pInc / 2
