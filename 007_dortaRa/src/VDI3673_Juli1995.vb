@@ -686,9 +686,12 @@ Public Class VDI3673_Juli1995
         Dim pInc As Double = 0.2
         Dim pAe As Double
         Dim pIncUp As Boolean = True
+        Dim pIsList As Boolean = mErrMan.EnableList
+        Dim pIsWriteProt As Boolean = RepMan.Enabled
+        ' The iterations write no range errors or report lines; only the result is checked below.
+        mErrMan.EnableList = False
+        RepMan.Enabled = False
         Do
-            ' Every iteration runs CalcVentArea's range checks and report writes with the flags as
-            ' the caller left them.
             pAe = CalcVentArea(pPredMax, Vessel)
             If System.Math.Abs(pAe - Ae) < 0.0001 Then
                 Exit Do
@@ -708,6 +711,8 @@ Public Class VDI3673_Juli1995
                 pIncUp = False
             End If
         Loop
+        mErrMan.EnableList = pIsList
+        RepMan.Enabled = pIsWriteProt
         mErrMan.IsRangeOK(0.1, "<=", pPredMax, "<=", 2, "", 0, Nothing)
         Return pPredMax
     End Function
