@@ -741,13 +741,12 @@ Public Class VDI3673_Juli1995
         ' The arrays have 101 slots for the points from dR to 5·dR in 100 steps.
         ReDim r(100)
         ReDim pextr(100)
-        pCounter = 0
-        For r1 As Double = dR To dRmax Step (dRmax - dR) / 100
+        For pCounter = 0 To 100
+            Dim r1 As Double = dR + pCounter * (dRmax - dR) / 100
             r(pCounter) = r1
             ' At r = dR the pressure equals Pext,max. At 5·dR it falls to (1/5)^1.5 ≈ 8.9 % of it.
             pextr(pCounter) = dPextMax * (dR / r1) ^ 1.5
-            pCounter += 1
-        Next r1
+        Next pCounter
         Return 1
     End Function
     ''' <summary>
