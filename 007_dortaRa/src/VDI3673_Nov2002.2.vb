@@ -668,7 +668,8 @@ Public Class VDI3673_Nov2002
     ''' Finds predmax for a given vent area by stepping up when the area is too large and down when
     ''' too small. The step halves at every change of direction. This relies on the area falling as
     ''' predmax rises. The loop ends when the area matches to within 0.0001 m², when the search
-    ''' leaves the range from pStart to pEnd, or when the step no longer changes predmax.
+    ''' leaves the range from pStart to pEnd, or when the step no longer changes predmax. The
+    ''' trials write no report lines or errors; only the range check of the result does.
     ''' </summary>
     Public Function CalcPredFromAe(ByVal Ae As Double, ByVal Vessel As melnedorEnclosure, Optional ByVal pStart As Double = 0.1, Optional ByVal pEnd As Double = 2) As Double Implements ICalcMethod.CalcPredFromAe
 
@@ -677,6 +678,10 @@ Public Class VDI3673_Nov2002
         Dim aeAct As Double
         Dim ascending As Boolean = True
         Dim added As Boolean = True
+        Dim bStoreErrorList As Boolean = mErrMan.EnableList
+        Dim bStoreReportEnable As Boolean = RepMan.Enabled
+        mErrMan.EnableList = False
+        RepMan.Enabled = False
 
         Do
 
@@ -702,6 +707,8 @@ Public Class VDI3673_Nov2002
 
         Loop Until predStart < pStart - 2 * ist Or predStart > pEnd + 2 * ist Or predStart + ist = predStart
 
+        mErrMan.EnableList = bStoreErrorList
+        RepMan.Enabled = bStoreReportEnable
         mErrMan.IsRangeOK(pStart, "<=", predStart, "<=", pEnd, "", 0, Nothing)
 
         Return predStart
