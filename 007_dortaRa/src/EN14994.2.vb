@@ -284,7 +284,7 @@ Public Class EN14994
             End If
 
         Else
-
+            mErrMan.IsRangeOK(2, "<", Vessel.HzuD, "<=", 10, cmEN14994.sCVA_HzuD)
         End If
 
         Return va
