@@ -421,17 +421,20 @@ Public Class EN14994
 
         ' Vent area falls as pred rises, so an area above Ae pushes pred up, and the step halves
         ' at each change of direction. The loop exits when the area comes within 0.0001 m² of
-        ' Ae, or when pred is no longer positive.
+        ' Ae, when pred is no longer positive or has left pStart to pEnd, or when the step no
+        ' longer changes pred.
         Do While pred > 0
             area = CalcVentArea(pred, Vessel)
             If System.Math.Abs(area - Ae) < 0.0001 Then
                 Exit Do
             End If
             If area > Ae Then
+                If pred > pEnd Or pred + delta = pred Then Exit Do
                 pred += delta
                 If Not lastUp Then delta /= 2
                 lastUp = True
             Else
+                If pred < pStart Or pred - delta = pred Then Exit Do
                 pred -= delta
                 If lastUp Then delta /= 2
                 lastUp = False
