@@ -418,6 +418,12 @@ Public Class EN14994
         Dim delta As Double = 0.2
         Dim area As Double
         Dim lastUp As Boolean = True
+        Dim enMeld As Boolean = mErrMan.EnableList
+        Dim enRM As Boolean = RepMan.Enabled
+
+        ' The trials write no errors or report lines; only the result is checked below.
+        mErrMan.EnableList = False
+        RepMan.Enabled = False
 
         ' Vent area falls as pred rises, so an area above Ae pushes pred up, and the step halves
         ' at each change of direction. The loop exits when the area comes within 0.0001 m² of
@@ -441,6 +447,8 @@ Public Class EN14994
             End If
         Loop
 
+        mErrMan.EnableList = enMeld
+        RepMan.Enabled = enRM
         mErrMan.IsRangeOK(0.1, "<=", pred, "<=", 2, "")
         Return pred
     End Function
