@@ -386,7 +386,8 @@ Public Class EN14994
         i = 0
         ' temp is 0 here, so r runs from 0 to 30 in 100 steps of 0.3, and the arrays hold 101
         ' entries.
-        For r_temp As Double = temp To pred_max Step ((pred_max - temp) / 100)
+        For i = 0 To 100
+            Dim r_temp As Double = temp + i * (pred_max - temp) / 100
             r(i) = r_temp
             ' The formula divides by r, so r = 0 takes predmax itself.
             If r_temp = 0 Then
@@ -396,7 +397,6 @@ Public Class EN14994
                 ' Raising w lowers every value, and w 56 halves them.
                 pextr(i) = 1.24 * predmax * System.Math.Pow(System.Math.Sqrt(ve_area / r_temp), 1.35) / (1 + (w / 56) ^ 2)
             End If
-            i += 1
         Next
 
         ' The checks run after the curve is filled, so the arrays hold values even when a limit is
