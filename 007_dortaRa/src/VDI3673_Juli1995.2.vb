@@ -558,9 +558,9 @@ Public Class VDI3673_Juli1995
     ''' <summary>
     ''' Finds the pressure whose vent area matches Ae. A computed area larger than Ae means the
     ''' pressure must rise. The step starts at 0.2 and halves at each change of direction, and the
-    ''' loop ends when the areas agree within 0.0001 m², the area is not a number, or the step no
-    ''' longer changes the pressure. Each step runs the full CalcVentArea,
-    ''' including its checks and report lines.
+    ''' loop ends when the areas agree within 0.0001 m², the area is not a number, the pressure has
+    ''' left pStart to pEnd, or the step no longer changes the pressure. Each step runs the full
+    ''' CalcVentArea, including its checks and report lines.
     ''' </summary>
     Public Function CalcPredFromAe(ByVal Ae As Double, ByVal Vessel As dortaRa.melnedorEnclosure, Optional ByVal pStart As Double = 0.1, Optional ByVal pEnd As Double = 2) As Double Implements ICalcMethod.CalcPredFromAe
         Dim Ae_calc As Double
@@ -572,10 +572,12 @@ Public Class VDI3673_Juli1995
             If Math.Abs(Ae_calc - Ae) < 0.0001 Then Exit Do
             If Double.IsNaN(Ae_calc) Or Pred + PredDiv = Pred Then Exit Do
             If Ae_calc > Ae Then
+                If Pred > pEnd Then Exit Do
                 Pred = Pred + PredDiv
                 If HigherWanted = False Then PredDiv /= 2
                 HigherWanted = True
             Else
+                If Pred < pStart Then Exit Do
                 Pred = Pred - PredDiv
                 If HigherWanted = True Then PredDiv /= 2
                 HigherWanted = False
