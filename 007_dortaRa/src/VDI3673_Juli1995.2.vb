@@ -559,14 +559,18 @@ Public Class VDI3673_Juli1995
     ''' Finds the pressure whose vent area matches Ae. A computed area larger than Ae means the
     ''' pressure must rise. The step starts at 0.2 and halves at each change of direction, and the
     ''' loop ends when the areas agree within 0.0001 m², the area is not a number, the pressure has
-    ''' left pStart to pEnd, or the step no longer changes the pressure. Each step runs the full
-    ''' CalcVentArea, including its checks and report lines.
+    ''' left pStart to pEnd, or the step no longer changes the pressure. The steps write no
+    ''' errors or report lines; only the range check of the result does.
     ''' </summary>
     Public Function CalcPredFromAe(ByVal Ae As Double, ByVal Vessel As dortaRa.melnedorEnclosure, Optional ByVal pStart As Double = 0.1, Optional ByVal pEnd As Double = 2) As Double Implements ICalcMethod.CalcPredFromAe
         Dim Ae_calc As Double
         Dim Pred As Double = 1.25616 'first guess to not disturb the calculation in this procedure
         Dim PredDiv As Double = 0.2 'first guess
         Dim HigherWanted As Boolean = True
+        Dim _EnableList As Boolean = mErrMan.EnableList
+        Dim _Enablerep As Boolean = RepMan.Enabled
+        mErrMan.EnableList = False
+        RepMan.Enabled = False
         Do
             Ae_calc = CalcVentArea(Pred, Vessel)
             If Math.Abs(Ae_calc - Ae) < 0.0001 Then Exit Do
@@ -583,6 +587,8 @@ Public Class VDI3673_Juli1995
                 HigherWanted = False
             End If
         Loop
+        mErrMan.EnableList = _EnableList
+        RepMan.Enabled = _Enablerep
         ' The range is checked only after the search has ended.
         mErrMan.IsRangeOK(0.1, "<=", Pred, "<=", 2, "") 'checks whether it's in the range and gives the user a message if not
         Return Pred
