@@ -645,6 +645,11 @@ Public Class VDI3673_Nov2002
         Dim calcArea As Double
 
         bLess = True
+        ' The trials write no errors or report lines; only the result is checked below.
+        Dim b As Boolean = mErrMan.EnableList
+        Dim b1 As Boolean = RepMan.Enabled
+        mErrMan.EnableList = False
+        RepMan.Enabled = False
 
         Do
             calcArea = CalcVentArea(pExp, Vessel)
@@ -666,6 +671,8 @@ Public Class VDI3673_Nov2002
                 bLess = False
             End If
         Loop
+        mErrMan.EnableList = b
+        RepMan.Enabled = b1
         ' The result is checked against 0.1 to 2 bar only after the search ends.
         mErrMan.IsRangeOK(0.1, "<=", pExp, "<=", 2, "")
         Return pExp
