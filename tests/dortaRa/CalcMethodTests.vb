@@ -66,6 +66,14 @@ Public Class CalcMethodTests
         AssertValid(calc, RunAsVent(calc, v), 1.3636, "Compact enclosure (L/D &le; 2)", "A = 1.36 m²")
     End Sub
 
+    ' L_F = 10·V^(1/3), as the report line states: V 8 m³ gives 20 m.
+    <Fact>
+    Public Sub EN14994_FlameLength()
+        Dim v = NewVessel()
+        v.Volume = 8
+        Assert.Equal(20, New EN14994().CalcFlameLength(0.5, v), 6)
+    End Sub
+
     ' Elongated: A = 0.4935 m² plus ΔA = A·(-4.305·log 0.5 + 0.758)·log 3 gives 0.9772 m².
     <Fact>
     Public Sub VDI3673_1995_ElongatedVessel()
@@ -74,6 +82,24 @@ Public Class CalcMethodTests
         v.HzuD = 3
         AssertValid(calc, RunAsVent(calc, v), 0.9772, "Elongated vessel (L/D &ge; 2)", "A = 0.49 m²<br>&Delta;A<sub>H</sub> = 0.48 m²")
         Assert.DoesNotContain("%dAh%", calc.RepMan.Text)
+    End Sub
+
+    ' An inhomogeneous cloud in an elongated vessel without L3 asks for L3; Cancel ends the
+    ' calculation with an error. The timer stops a prompt that keeps coming back.
+    <Fact>
+    Public Sub VDI3673_1995_CancelledL3PromptIsAnError()
+        Dim calc As New VDI3673_Juli1995
+        Dim v = NewVessel()
+        v.HzuD = 3
+        v.Dust.DustCloudType = enDustCloudType.pneumTangent
+        Dim stopper As New Timer With {.Interval = 3000}
+        AddHandler stopper.Tick, Sub() v.L3 = 6
+        stopper.Start()
+        Dim seen = Answering(Sub() RunAsVent(calc, v), DialogResult.Cancel)
+        stopper.Stop()
+        Assert.Single(seen)
+        Assert.False(calc.ErrMan.LastCalkOk)
+        Assert.Contains("The length L3 of the elongated vessel is missing. Please enter L3 in m:", calc.ErrMan.Errors.Select(Function(e) e.Description))
     End Sub
 
     ' A = 0.4935 m² times 1 + (-4.305·log 0.5 + 0.758)·log 2 gives 0.7987 m².
@@ -142,11 +168,24 @@ Public Class CalcMethodTests
         Assert.DoesNotContain("%PredmaxOrg%", calc.RepMan.Text)
     End Sub
 
+    ' A duct of 10 m lies outside the duct formula (p'red,max 1.5 bar): the area is not valid.
+    <Fact>
+    Public Sub EN14491_VentDuctOf10mIsNotValid()
+        Dim calc As New EN14491
+        Dim v = NewVessel()
+        v.Reliefs(0).VentDuct.Length = 10
+        v.Reliefs(0).VentDuct.Diameter = 0.8
+        RunAsVent(calc, v, 1.5)
+        Assert.False(calc.ErrMan.LastCalkOk)
+        Assert.Contains("Vent duct: the vent duct length must be below 10 m.", calc.ErrMan.Errors.Select(Function(e) e.Description))
+    End Sub
+
     Public Shared ReadOnly Property OutOfRange As IEnumerable(Of Object())
         Get
             Return {
                 New Object() {New EN14491, "KSt", 900.0, "Vent area: KSt must lie between 10 and 800 bar·m/s."},
                 New Object() {New EN14994, "Volume", 2000.0, "Vent area: V must not exceed 1000 m³."},
+                New Object() {New EN14994, "HzuD", 12.0, "Vent area: L/D must be above 2 and at most 10."},
                 New Object() {New VDI3673_Juli1995, "Pmax", 11.0, "Vent area: pmax must lie between 5 and 10 bar."},
                 New Object() {New VDI3673_Nov2002, "HzuD", 25.0, "Vent area: L/D must lie between 1 and 20."},
                 New Object() {New NFPA68, "Pmax", 13.0, "Vent area: pmax must lie between 5 and 12 bar."},
@@ -172,6 +211,20 @@ Public Class CalcMethodTests
         RunAsVent(calc, v)
         Assert.False(calc.ErrMan.LastCalkOk)
         Assert.Contains(message, calc.ErrMan.Errors.Select(Function(e) e.Description))
+    End Sub
+
+    ' The pressure curve ends at its last distance: V 8 m³ gives RS = 4 m, so 50·RS for EN 14491
+    ' (vertical venting) and 5·RS for VDI 3673 (1995).
+    <Fact>
+    Public Sub PextCurveEndsAtItsLastDistance()
+        Dim v = NewVessel()
+        v.Volume = 8
+        v.Reliefs(0).VentingDirection = enVentingDirection.vertical
+        Dim r(0), pext(0) As Double
+        Call New EN14491().CalcPextR(0.5, v, r, pext)
+        Assert.Equal(200, r(100), 6)
+        Call New VDI3673_Juli1995().CalcPextR(0.5, v, r, pext)
+        Assert.Equal(20, r(100), 6)
     End Sub
 
     ' Results that need the vent area report once that the area is not valid.
