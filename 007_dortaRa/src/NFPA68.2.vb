@@ -395,7 +395,12 @@ Public Class NFPA68
         ' This is a step search for P_red. A computed area above Ae moves f up and one below moves
         ' it down, and each change of direction halves the step, which starts at 0.2 bar from
         ' 1.25616 bar. The search stops once the area is within 0.0001 m² of Ae, once f has passed
-        ' pStart or pEnd, or once the step no longer changes f.
+        ' pStart or pEnd, or once the step no longer changes f. Report and range list are off
+        ' during the search, so its trial steps stay out of the report.
+        Dim org_EnableList As Boolean = mErrMan.EnableList
+        Dim org_Enabled As Boolean = RepMan.Enabled
+        mErrMan.EnableList = False
+        RepMan.Enabled = False
         Do
             ae0 = CalcVentArea(f, Vessel)
 
@@ -415,6 +420,8 @@ Public Class NFPA68
                 dir = False
             End If
         Loop Until f + fs = f And f - fs = f
+        mErrMan.EnableList = org_EnableList
+        RepMan.Enabled = org_Enabled
 
         ' The found P_red must lie from 0.1 to 2 bar; this check has no message text.
         mErrMan.IsRangeOK(0.1, "<=", f, "<=", 2, "")
