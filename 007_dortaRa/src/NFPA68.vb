@@ -210,9 +210,9 @@ Public Class NFPA68
 
             Else
                 mRepMan.WriteValue("ReportText", "D<sub>v</sub>= 2(A<sub>v</sub>/&pi;)<sup>&frac12;</sup> = %Dv% m<br>%ReportText%")
-                mRepMan.WriteValue("ReportText", "L<sub>s</sub>=3.764 · P<sub>red</sub><sup>-0.3742</sup><br>%ReportText%")
+                mRepMan.WriteValue("ReportText", "L<sub>s</sub>=3.764 · P<sub>red</sub><sup>-0.3724</sup><br>%ReportText%")
 
-                Dim Ls As Double = 3.764 * predmax ^ -0.3742
+                Dim Ls As Double = 3.764 * predmax ^ -0.3724
                 mRepMan.WriteValue("ReportText", "L<sub>s</sub> = " & Round(Ls, 2).ToString & " m<br>%ReportText%")
 
                 If vessel.Reliefs(0).VentDuct.Length > Ls Then
