@@ -339,7 +339,7 @@ Public Class NFPA68
     ''' Steps pred by 0.2 bar from 1.25616 and halves the step at each change of direction, until
     ''' the area is within 0.0001 m² of Ae, the estimate moves further beyond pStart or pEnd, or the
     ''' step no longer changes it. Raising pred when the area is too large assumes the area
-    ''' falls as pred rises.
+    ''' falls as pred rises. Report and error list are off during the search.
     ''' </summary>
     Public Function CalcPredFromAe(Ae As Double, Vessel As melnedorEnclosure, Optional pStart As Double = 0.1, Optional pEnd As Double = 2.0) As Double Implements ICalcMethod.CalcPredFromAe
         ' Set estimated pred value
@@ -347,6 +347,9 @@ Public Class NFPA68
         Dim predOffset As Double = 0.2
         Dim tmpAv As Double
         Dim predGPVA As Boolean = True
+        Dim oldEnable As Boolean = mErrMan.EnableList
+        Dim oldEnableRepMan As Boolean = RepMan.Enabled
+        mErrMan.EnableList = False : RepMan.Enabled = False
 
         ' Run interval halving by comparing the area
         Do
@@ -369,6 +372,8 @@ Public Class NFPA68
                 predGPVA = False
             End If
         Loop Until predEst + predOffset = predEst And predEst - predOffset = predEst
+        ' Set back to reset values
+        mErrMan.EnableList = oldEnable : RepMan.Enabled = oldEnableRepMan
 
         mErrMan.IsRangeOK(0.1, "<=", predEst, "<=", 2)
 
