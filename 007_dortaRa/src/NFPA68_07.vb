@@ -247,10 +247,15 @@ Public Class NFPA68_07
                     S = My.NFPA68_07Resources.cmNFPA68_07.sCVA_C2
                     S = S.Replace("%GasName%", vessel.Dust.Name)
                     Do
-                        ' Asks again until a positive burning velocity is entered. It is stored on
+                        ' Asks again until a positive burning velocity is entered; an empty answer
+                        ' or Cancel stops asking and records an error. It is stored on
                         ' the dust, so later calls take the branch above without asking.
-                        vessel.Dust.BurnVelocity = Convert.ToDouble(CDec(InputBox(S & vbCrLf & " Su / (cm/s) = ", My.NFPA68_07Resources.cmNFPA68_07.sCVA_CTitle)))
+                        Dim sSu As String = InputBox(S & vbCrLf & " Su / (cm/s) = ", My.NFPA68_07Resources.cmNFPA68_07.sCVA_CTitle)
+                        If sSu = "" Then Exit Do
+                        Dim dSu As Decimal
+                        If Decimal.TryParse(sSu, dSu) Then vessel.Dust.BurnVelocity = dSu
                     Loop Until vessel.Dust.BurnVelocity > 0
+                    mErrMan.IsRangeOK(vessel.Dust.BurnVelocity, ">", 0.0, , , S)
                     vessel.Dust.C = 0.0000157 * vessel.Dust.BurnVelocity ^ 2 + 0.000157 * vessel.Dust.BurnVelocity + 0.0109
 
                     S = My.NFPA68_07Resources.cmNFPA68_07.sCVA_C
