@@ -166,13 +166,13 @@ Public Class NFPA68_07
         Dim repState As Boolean = Me.RepMan.Enabled
         mErrMan.LastCalkOk = True
         Dim a As Double = 100
-        ' n is written to the report as DLF. The force above uses only a, predmax and the area.
+        ' n is written to the report as DLF.
         n = vessel.Reliefs(0).DLF
 
         mErrMan.EnableList = False 'Disable the error list
         Me.RepMan.Enabled = False  'Disable the reportlist
         'Calculate
-        RecoilForce = a * predmax * CalcVentArea(predmax, vessel) 'bar in N/m2, multiply by area to get newton
+        RecoilForce = a * n * predmax * CalcVentArea(predmax, vessel) 'bar in N/m2, multiply by area to get newton
         'NOTE: Dynamic load factor equaut to 2 only for positive reaction
         mErrMan.EnableList = listState
         Me.RepMan.Enabled = repState
