@@ -449,7 +449,7 @@ Public Class NFPA68_07
             'Case 2: Panel Inertia lower or equal than 40
 
             '6.5.4 Panel Inertia
-            mRepMan.WriteValue("ReportText", My.NFPA68_07Resources.cmNFPA68_07.sCVA_PanelInertiaMInfo & Math.Round(vessel.Reliefs(0).Inertia, 2) & " kg/m² &le; 40 kg/m² <br>%ReportText%")
+            mRepMan.WriteValue("ReportText", My.NFPA68_07Resources.cmNFPA68_07.sCVA_PanelInertiaMInfo & Math.Round(vessel.Reliefs(0).Inertia, 2) & If(vessel.Reliefs(0).Inertia <= 40, " kg/m² &le; 40 kg/m² <br>%ReportText%", " kg/m² &gt; 40 kg/m² <br>%ReportText%"))
             If vessel.Reliefs(0).Inertia <= 40 Then    'M limitation in kg/m2
                 mRepMan.WriteValue("ReportText", My.NFPA68_07Resources.cmNFPA68_07.sCVA_PanelInertiaTestInfo & "<br>%ReportText%")
                 Dim M0 As Double = (6.67 * predmax ^ 0.2 * vessel.ReliefCount ^ 0.3 * (vessel.Volume / Math.Sqrt(vessel.Dust.KSt))) ^ 1.67
