@@ -790,7 +790,7 @@ Public Class NFPA68_13
             End If
 
             'InertiaEffect
-            mRepMan.WriteValue("ReportText", My.NFPA68_13Resources.cmNFPA68_13.sCVA_PanelInertiaMInfo + Math.Round(vessel.Reliefs(0).Inertia, 2).ToString + " kg/m² &le; 40 kg/m² <br>%ReportText%")
+            mRepMan.WriteValue("ReportText", My.NFPA68_13Resources.cmNFPA68_13.sCVA_PanelInertiaMInfo + Math.Round(vessel.Reliefs(0).Inertia, 2).ToString + If(vessel.Reliefs(0).Inertia <= 40, " kg/m² &le; 40 kg/m² <br>%ReportText%", " kg/m² &gt; 40 kg/m² <br>%ReportText%"))
             If vessel.Reliefs(0).Inertia <= 40 Then
                 mRepMan.WriteValue("ReportText", My.NFPA68_13Resources.cmNFPA68_13.sCVA_PanelInertiaTestInfo + "<br>%ReportText%")
                 '40kg
