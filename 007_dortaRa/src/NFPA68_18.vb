@@ -838,7 +838,7 @@ Public Class NFPA68_18
             End If
 
             'InertiaEffect
-            mRepMan.WriteValue("ReportText", My.NFPA68_18Resources.cmNFPA68_18.sCVA_PanelInertiaMInfo + Math.Round(vessel.Reliefs(0).Inertia, 2).ToString + " kg/m² &le; 40 kg/m² <br>%ReportText%")
+            mRepMan.WriteValue("ReportText", My.NFPA68_18Resources.cmNFPA68_18.sCVA_PanelInertiaMInfo + Math.Round(vessel.Reliefs(0).Inertia, 2).ToString + If(vessel.Reliefs(0).Inertia <= 40, " kg/m² &le; 40 kg/m² <br>%ReportText%", " kg/m² &gt; 40 kg/m² <br>%ReportText%"))
             If vessel.Reliefs(0).Inertia <= 40 Then
                 mRepMan.WriteValue("ReportText", My.NFPA68_18Resources.cmNFPA68_18.sCVA_PanelInertiaTestInfo + "<br>%ReportText%")
                 '40kg
