@@ -895,7 +895,7 @@ Public Class NFPA68_23
                 Me.mRepMan.WriteValue("ReportText", " A<sub>v2</sub> = " + CStr(Math.Round(Av2, 2)) + " m² <br>%ReportText%")
             End If
 
-            Me.mRepMan.WriteValue("ReportText", My.NFPA68_23Resources.cmNFPA68_23.sCVA_PanelInertiaMInfo & CStr(Math.Round(vessel.Reliefs(0).Inertia, 2)) + " kg/m² &le; 40 kg/m² <br>%ReportText%")
+            Me.mRepMan.WriteValue("ReportText", My.NFPA68_23Resources.cmNFPA68_23.sCVA_PanelInertiaMInfo & CStr(Math.Round(vessel.Reliefs(0).Inertia, 2)) + If(vessel.Reliefs(0).Inertia <= 40.0, " kg/m² &le; 40 kg/m² <br>%ReportText%", " kg/m² &gt; 40 kg/m² <br>%ReportText%"))
             If vessel.Reliefs(0).Inertia <= 40.0 Then
 
                 ' with m 0-40kg /m²
