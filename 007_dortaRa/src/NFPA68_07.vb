@@ -582,19 +582,21 @@ Public Class NFPA68_07
             ' Each pass runs the full area calculation with the report and error list as the
             ' caller left them.
             Av = CalcVentArea(pred, Vessel)
-            ' The loop has no iteration limit. It ends only when the area matches Ae within
-            ' 0.0001.
+            ' The loop ends when the area matches Ae within 0.0001, when pred has passed pStart
+            ' or pEnd, or when the step no longer changes pred.
             If Math.Abs(Av - Ae) < 0.0001 Then Exit Do 'Endbedingung hohe Anzahl an Iterationen verhindert große Rechenzeiten
             If Av > Ae Then
+                If pred > pEnd Then Exit Do
                 pred += dA
                 If Increment = False Then dA = dA / 2
                 Increment = True
             Else
+                If pred < pStart Then Exit Do
                 pred -= dA
                 If Increment = True Then dA = dA / 2
                 Increment = False
             End If
-        Loop
+        Loop Until pred + dA = pred And pred - dA = pred
         ' Records an error if the matched pred lies outside 0.1 to 2.
         mErrMan.IsRangeOK(0.1, "<=", pred, "<=", 2, "")
         Return pred
