@@ -578,9 +578,11 @@ Public Class NFPA68_07
         Dim Increment As Boolean = True
         ' Step search on pred. Too much area (Av > Ae) raises pred, too little lowers it, and the
         ' 0.2 step halves each time the direction turns.
+        Dim listState As Boolean = mErrMan.EnableList
+        Dim repState As Boolean = Me.RepMan.Enabled
+        mErrMan.EnableList = False 'Disable the error list
+        Me.RepMan.Enabled = False  'Disable the reportlist
         Do
-            ' Each pass runs the full area calculation with the report and error list as the
-            ' caller left them.
             Av = CalcVentArea(pred, Vessel)
             ' The loop ends when the area matches Ae within 0.0001, when pred has passed pStart
             ' or pEnd, or when the step no longer changes pred.
@@ -597,6 +599,8 @@ Public Class NFPA68_07
                 Increment = False
             End If
         Loop Until pred + dA = pred And pred - dA = pred
+        mErrMan.EnableList = listState
+        Me.RepMan.Enabled = repState
         ' Records an error if the matched pred lies outside 0.1 to 2.
         mErrMan.IsRangeOK(0.1, "<=", pred, "<=", 2, "")
         Return pred
