@@ -1056,12 +1056,16 @@ Public Class NFPA68_23
         ' The loop searches for the P at which CalcVentArea matches Ae within 0.0001 m², assuming
         ' the area falls as pred rises. Too large an area moves P up and too small moves it down,
         ' and the 0.2 step is halved at each reversal. It also stops when P would move further
-        ' beyond pStart or pEnd, or when the step no longer changes P. Every trial writes to the
-        ' report and the error list with the current flags.
+        ' beyond pStart or pEnd, or when the step no longer changes P. Report and error list are
+        ' off during the search.
         Dim P As Double = 1.25616
         Dim N As Double = 0.2
         Dim Ac As Double
         Dim inc As Boolean = True
+        Dim savList As Boolean = Me.mErrMan.EnableList
+        Dim repsav As Boolean = RepMan.Enabled
+        Me.mErrMan.EnableList = False
+        RepMan.Enabled = False
         Do
             Ac = CalcVentArea(P, Vessel)
             If Math.Abs(Ac - Ae) < 0.0001 Then Exit Do
@@ -1077,6 +1081,8 @@ Public Class NFPA68_23
                 inc = False
             End If
         Loop Until P + N = P And P - N = P
+        Me.mErrMan.EnableList = savList
+        RepMan.Enabled = repsav
         ' The message is empty; this only flags a converged P outside 0.1..2 bar.
         Me.mErrMan.IsRangeOK(0.1, "<=", P, "<=", 2.0, "", 0.0, Nothing)
         Return P
