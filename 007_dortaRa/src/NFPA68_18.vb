@@ -974,7 +974,8 @@ Weiter:
     ''' <summary>
     ''' Finds predmax for a given area by stepping. A computed area above Ae raises predmax, one
     ''' below lowers it, and the 0.2 bar step is halved each time the direction reverses. It starts
-    ''' at 1.25616 bar and stops when the area is within 0.0001 m² of Ae; there is no step limit.
+    ''' at 1.25616 bar and stops when the area is within 0.0001 m² of Ae, when predmax would move
+    ''' further beyond pStart or pEnd, or when the step no longer changes it.
     ''' The result is checked against 0.1 to 2 bar only afterwards.
     ''' </summary>
     Public Function CalcPredFromAe(ByVal Ae As Double, ByVal Vessel As melnedorEnclosure, Optional ByVal pStart As Double = 0.1, Optional ByVal pEnd As Double = 2.0) As Double Implements ICalcMethod.CalcPredFromAe
@@ -988,17 +989,19 @@ Weiter:
             ActArea = Me.CalcVentArea(GuessPred, Vessel)
             If Math.Abs(ActArea - Ae) < 0.0001 Then Exit Do
             If ActArea > Ae Then
+                If GuessPred > pEnd Then Exit Do
                 GuessPred = GuessPred + GuessDelta
                 ' Sign holds the previous direction, True meaning raised. CBool(0) is False and
                 ' CBool(1) is True, so the step halves only when the direction flips.
                 If CBool(Sign) = CBool(0) Then GuessDelta = GuessDelta / 2
                 Sign = True
             Else
+                If GuessPred < pStart Then Exit Do
                 GuessPred = GuessPred - GuessDelta
                 If CBool(Sign) = CBool(1) Then GuessDelta = GuessDelta / 2
                 Sign = False
             End If
-        Loop Until CBool(Math.Abs(ActArea - Ae) < 0.0001)
+        Loop Until GuessPred + GuessDelta = GuessPred And GuessPred - GuessDelta = GuessPred
         mErrMan.IsRangeOK(0.1, "<=", GuessPred, "<=", 2.0)
         Return GuessPred
     End Function
