@@ -975,8 +975,8 @@ Weiter:
     ''' Finds predmax for a given area by stepping. A computed area above Ae raises predmax, one
     ''' below lowers it, and the 0.2 bar step is halved each time the direction reverses. It starts
     ''' at 1.25616 bar and stops when the area is within 0.0001 m² of Ae, when predmax would move
-    ''' further beyond pStart or pEnd, or when the step no longer changes it.
-    ''' The result is checked against 0.1 to 2 bar only afterwards.
+    ''' further beyond pStart or pEnd, or when the step no longer changes it. Report and error list
+    ''' are off during the search. The result is checked against 0.1 to 2 bar only afterwards.
     ''' </summary>
     Public Function CalcPredFromAe(ByVal Ae As Double, ByVal Vessel As melnedorEnclosure, Optional ByVal pStart As Double = 0.1, Optional ByVal pEnd As Double = 2.0) As Double Implements ICalcMethod.CalcPredFromAe
 
@@ -984,6 +984,10 @@ Weiter:
         Dim GuessDelta As Double = 0.2
         Dim ActArea As Double
         Dim Sign As Boolean = True
+        Dim ListVal As Boolean = mErrMan.EnableList
+        Dim RepVal As Boolean = RepMan.Enabled
+        mErrMan.EnableList = False
+        RepMan.Enabled = False
 
         Do
             ActArea = Me.CalcVentArea(GuessPred, Vessel)
@@ -1002,6 +1006,8 @@ Weiter:
                 Sign = False
             End If
         Loop Until GuessPred + GuessDelta = GuessPred And GuessPred - GuessDelta = GuessPred
+        mErrMan.EnableList = ListVal
+        RepMan.Enabled = RepVal
         mErrMan.IsRangeOK(0.1, "<=", GuessPred, "<=", 2.0)
         Return GuessPred
     End Function
