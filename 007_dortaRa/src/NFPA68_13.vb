@@ -213,9 +213,8 @@ Public Class NFPA68_13
         'Report aus
         RepMan.Enabled = False
 
-        mErrMan.IsRangeOK(vessel.Reliefs(0).VentDuct.Length, "=", 0, , , My.NFPA68_13Resources.cmNFPA68_13.sCFR_NoVentDuct)
-
         erg = alpha * DLF * predmax * Me.CalcVentArea(predmax, vessel)
+        mErrMan.IsRangeOK(vessel.Reliefs(0).VentDuct.Length, "=", 0, , , My.NFPA68_13Resources.cmNFPA68_13.sCFR_NoVentDuct)
         mErrMan.EnableList = ReportVal
         RepMan.Enabled = ErrManval
         '//////////////////////////////////////////////////////////////////////////////////////////////////////   
