@@ -243,9 +243,8 @@ Public Class NFPA68_18
         'Report aus
         RepMan.Enabled = False
 
-        mErrMan.IsRangeOK(vessel.Reliefs(0).VentDuct.Length, "=", 0, , , My.NFPA68_18Resources.cmNFPA68_18.sCFR_NoVentDuct)
-
         erg = alpha * DLF * predmax * Me.CalcVentArea(predmax, vessel)
+        mErrMan.IsRangeOK(vessel.Reliefs(0).VentDuct.Length, "=", 0, , , My.NFPA68_18Resources.cmNFPA68_18.sCFR_NoVentDuct)
         mErrMan.EnableList = ReportVal
         RepMan.Enabled = ErrManval
         '//////////////////////////////////////////////////////////////////////////////////////////////////////   
