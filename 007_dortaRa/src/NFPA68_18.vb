@@ -599,6 +599,8 @@ Public Class NFPA68_18
                     ' the relief.
                     Av2 = Av1 * fsh * (1 + 0.05 * ((vessel.Reliefs(0).Inertia) ^ 0.6) * Math.Sqrt(Ws * lambda) / ((vessel.ReliefCount) ^ 0.3) / (vessel.Volume) / ((predmax) ^ 0.2))
                 End If
+            Else
+                Av2 = Av1
             End If
 
             mRepMan.WriteValue("ReportText", " A<sub>v2</sub> = " + System.Math.Round(Av2, 2).ToString + " m² <br>%ReportText%")
@@ -866,6 +868,7 @@ Public Class NFPA68_18
             Else 'Falls InertiaEff > 40
                 mRepMan.WriteValue("ReportText", My.NFPA68_18Resources.cmNFPA68_18.sCVA_PanelInertiaToHighInfo + "<br> A<sub>v3</sub> = A<sub>v2</sub> <br>%ReportText%")
                 mErrMan.IsRangeOK(1, "<", 0, , , My.NFPA68_18Resources.cmNFPA68_18.sCVA_PanelInertiaToHighInfo)
+                Av3 = Av2
                 mRepMan.WriteValue("ReportText", " A<sub>v4</sub> = " + System.Math.Round(Av4, 2).ToString + " m² <br>%ReportText%")
             End If
 
