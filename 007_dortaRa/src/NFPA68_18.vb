@@ -119,6 +119,7 @@ Public Class NFPA68_18
         ReportVal = mErrMan.EnableList
         ErrManval = RepMan.Enabled
         mRepMan.Enabled = False
+        mErrMan.LastCalkOk = True
         Ber = Me.CalcFlameLength(predmax, Vessel)
         mErrMan.EnableList = ReportVal
         RepMan.Enabled = ErrManval
