@@ -382,6 +382,7 @@ Public Class Radandt
 
         mRepMan.WriteValue("ReportText", "l = " + Round(l, 2).ToString + " m<br>%ReportText%")
 
+        mErrMan.LastCalkOk = True
         'v 0.1 - 10000 m3
         mErrMan.IsRangeOK(0.1, "<=", vessel.Volume, "<=", 10000, My.VDI02Resources.cmVDI02.sCVDP_V, 0, Nothing)
         'pstat 0.1 - 1 bar
@@ -402,6 +403,7 @@ Public Class Radandt
         ' its own setting after the nested call.
         rep_enable = mErrMan.EnableList
         check_enable = RepMan.Enabled
+        Dim ok_checks As Boolean = mErrMan.LastCalkOk
 
         mErrMan.LastCalkOk = True
         mErrMan.EnableList = False
@@ -415,6 +417,7 @@ Public Class Radandt
 
         mErrMan.EnableList = rep_enable
         RepMan.Enabled = check_enable
+        mErrMan.LastCalkOk = mErrMan.LastCalkOk AndAlso ok_checks
 
 
         'hzud 1-6
