@@ -239,4 +239,77 @@ Public Class CalcMethodTests
         Assert.False(calc.ErrMan.LastCalkOk)
         Assert.Equal("Recoil force: the vent area is not valid, so FR,max is not valid either.", calc.ErrMan.LastError.Description)
     End Sub
+
+    ' Vertical venting has no flame length, so the outside-pressure curve has no distances.
+    <Fact>
+    Public Sub NFPA68_VerticalVentingCompletesTheResults()
+        Dim calc As New NFPA68
+        Dim v = NewVessel()
+        v.Reliefs(0).VentingDirection = enVentingDirection.vertical
+        AssertValid(calc, RunAsVent(calc, v), 0.465)
+    End Sub
+
+    ' Gas room with no venting constant C: the prompt is cancelled.
+    <Fact>
+    Public Sub NFPA68_CancelledVentingConstantIsReported()
+        Dim calc As New NFPA68
+        Dim v = NewVessel()
+        v.EnclosureType = enEnclosureType.Room
+        v.Dust.IsGas = True
+        v.Ai = 100
+        v.Reliefs(0).Pstat = 0
+        Dim area As Double
+        ModalAnswer.Answering(Sub() area = RunAsVent(calc, v, 0.05), DialogResult.Cancel)
+        Assert.Equal(0, area)
+        Assert.False(calc.ErrMan.LastCalkOk)
+        Assert.Equal("Enter the venting constant C in bar½ for Test dust.", calc.ErrMan.LastError.Description)
+    End Sub
+
+    ' F_R = 100 · DLF · pred,max · Av with the relief's DLF of 1.2.
+    <Fact>
+    Public Sub NFPA68_2007_RecoilForceTakesTheDynamicLoadFactor()
+        Dim calc As New NFPA68_07
+        Assert.Equal(100 * 1.2 * 0.5 * 0.4969, calc.CalcRecoilForce(0.5, NewVessel()), 2)
+    End Sub
+
+    ' A panel over 40 kg/m² is outside the method, which keeps Av3 = Av2 and records an error.
+    <Fact>
+    Public Sub NFPA68_2018_HeavyPanelKeepsTheArea()
+        Dim calc As New NFPA68_18
+        Dim v = NewVessel()
+        v.Reliefs(0).Inertia = 50
+        Assert.Equal(0.4969, RunAsVent(calc, v), 4)
+        Assert.Contains("Vent area: the panel mass M is above 40 kg/m²; the method does not cover it.", calc.ErrMan.Errors.Select(Function(e) e.Description))
+    End Sub
+
+    ' Gas: a panel over 40 kg/m² gets no inertia correction, so the area is the light panel's.
+    <Fact>
+    Public Sub NFPA68_2013_GasHeavyPanelKeepsTheArea()
+        Dim calc As New NFPA68_13
+        Dim v = NewVessel()
+        v.Dust.IsGas = True
+        v.Dust.BurnVelocity = 46
+        v.Dust.gammab = 7.5
+        v.Ai = 30
+        Dim light, heavy As Double
+        ModalAnswer.Answering(Sub()
+                                  light = RunAsVent(calc, v)
+                                  v.Reliefs(0).Inertia = 50
+                                  heavy = RunAsVent(calc, v)
+                              End Sub, DialogResult.Yes)
+        Assert.True(light > 0, light.ToString)
+        Assert.Equal(light, heavy, 4)
+    End Sub
+
+    ' The HF formula holds up to pmax 9 bar.
+    <Fact>
+    Public Sub Radandt_HFFormulaChecksPmax()
+        Dim calc As New Radandt
+        Dim v = NewVessel()
+        v.Dust.HF = 1
+        v.Dust.Pmax = 9.5
+        RunAsVent(calc, v)
+        Assert.False(calc.ErrMan.LastCalkOk)
+        Assert.Contains("Vent area, HF formula: pmax must not exceed 9 bar.", calc.ErrMan.Errors.Select(Function(e) e.Description))
+    End Sub
 End Class
