@@ -804,7 +804,7 @@ Partial Class VolumeDesigner
         Me.Help.SetShowHelp(Me.ptbL, CType(resources.GetObject("ptbL.ShowHelp"), Boolean))
         Me.ptbL.TabStop = False
         Me.ptbL.TextBorderStyle = System.Windows.Forms.BorderStyle.Fixed3D
-        Me.ptbL.TextUnit = "m³"
+        Me.ptbL.TextUnit = "m"
         Me.ptbL.TextValue = "0"
         Me.ptbL.TextWidth = 40
         Me.ptbL.UnitWidth = 20
@@ -819,7 +819,7 @@ Partial Class VolumeDesigner
         Me.Help.SetShowHelp(Me.ptbHzuD, CType(resources.GetObject("ptbHzuD.ShowHelp"), Boolean))
         Me.ptbHzuD.TabStop = False
         Me.ptbHzuD.TextBorderStyle = System.Windows.Forms.BorderStyle.Fixed3D
-        Me.ptbHzuD.TextUnit = "m³"
+        Me.ptbHzuD.TextUnit = ""
         Me.ptbHzuD.TextValue = "0"
         Me.ptbHzuD.TextWidth = 40
         Me.ptbHzuD.UnitWidth = 20
@@ -849,7 +849,7 @@ Partial Class VolumeDesigner
         Me.Help.SetShowHelp(Me.ptbDe, CType(resources.GetObject("ptbDe.ShowHelp"), Boolean))
         Me.ptbDe.TabStop = False
         Me.ptbDe.TextBorderStyle = System.Windows.Forms.BorderStyle.Fixed3D
-        Me.ptbDe.TextUnit = "m³"
+        Me.ptbDe.TextUnit = "m"
         Me.ptbDe.TextValue = "0"
         Me.ptbDe.TextWidth = 40
         Me.ptbDe.UnitWidth = 20
