@@ -554,9 +554,8 @@ Partial Public Class VolumeDesigner
 
     Private Function GetRectFrustumVolume(ByVal a0 As Decimal, ByVal b0 As Decimal, ByVal a1 As Decimal,
                                           ByVal b1 As Decimal, ByVal h As Decimal) As Decimal
-        ' This is the pyramid-frustum formula. It is exact when the top is a scaled copy of the
-        ' bottom.
-        GetRectFrustumVolume = h / 3 * (a0 * b0 + a1 * b1 + Math.Sqrt(a0 * a1 * b0 * b1))
+        ' Frustum with the rectangular ends a0 x b0 and a1 x b1, also when they are not similar.
+        GetRectFrustumVolume = h / 6 * (a0 * b0 + a1 * b1 + (a0 + a1) * (b0 + b1))
     End Function
 
     Private Function GetZylFrustumSurface(ByVal D0 As Decimal, ByVal D1 As Decimal,

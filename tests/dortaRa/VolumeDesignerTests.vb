@@ -146,8 +146,8 @@ Public Class VolumeDesignerTests
         Assert.Equal(enVolSegType.VesselCubeSideVenting, opened.GetVolumeSegments().Single().SegmentType)
         Assert.Equal({vd.Volume, vd.HzuD, vd.Leff, vd.Veff}, {opened.Volume, opened.HzuD, opened.Leff, opened.Veff})
         Assert.Equal(1.5, opened.GetVolumeSegments().Single().P12)
-        ' body 2 x 3 x 4 plus the hopper frustum 1/3 * (1 + 6 + sqrt 6)
-        Assert.Equal(27.15, opened.Volume)
+        ' body 2 x 3 x 4 plus the hopper frustum 1/6 * (1 + 6 + 3 * 4)
+        Assert.Equal(27.17, opened.Volume)
     End Sub
 
     <Fact>
