@@ -706,6 +706,15 @@ Partial Public Class VolumeDesigner
             Me.ptbCycloneV.Value = 0
             Me.ptbCycloneL.Value = 0
             Me.ptbCycloneHzuD.Value = 0
+            Me.ptbVolume.Value = 0
+            Me.ptbHzuD.Value = 0
+            Me.ptbL.Value = 0
+            Me.ptbDe.Value = 0
+            Me.ptbLeff.Value = 0
+            Me.ptbAeff.Value = 0
+            Me.ptbDeff.Value = 0
+            Me.ptbVeff.Value = 0
+            RaiseEvent ValuesChanged()
         End Try
         CreateSpecialVolSeg()
     End Sub
