@@ -110,6 +110,36 @@ Public Class VolumeDesignerTests
     End Sub
 
     <Fact>
+    Public Sub NfpaTypeTakesARoundFilter()
+        Dim vd As VolumeDesigner = Hosted()
+        vd.NFPA_Type = True
+        SelectTab(vd, "tabFilter")
+        Enter(vd, "ptbFilterTopDiam", 2, "ptbFilterBodyHeight", 3, "ptbFilterHopperDiam", 0.5, "ptbFilterHopperHeight", 1,
+              "ptbFilterVentHeight", 0.5, "ptbFilterVentToTop", 0.2, "ptbFilterRadius", 0.1, "ptbFilterLength", 2,
+              "ptbFilterCount", 10, "ptbFilterDistance", 0.3)
+        ' a round housing has no side A, so its paths take the circle equivalent
+        Assert.Equal(2.1, vd.HzuD)
+    End Sub
+
+    <Fact>
+    Public Sub FirstBagCountSetsTheSecondRowToo()
+        Dim vd As VolumeDesigner = Hosted()
+        SelectTab(vd, "tabFilter")
+        Find(Of RadioButton)(vd, "rbFilterCube").Checked = True
+        Enter(vd, "ptbFilterRadius", 0.1, "ptbFilterDistance", 0.3)
+        Find(Of NumericUpDown)(vd, "nudFC1").Value = 3
+        ' three round bags of 0.2 with gaps of 0.3 by one bag
+        Assert.Equal({1.2, 0.2}, {Find(Of PhysTextBox)(vd, "ptbL1").Value, Find(Of PhysTextBox)(vd, "ptbL2").Value})
+    End Sub
+
+    <Fact>
+    Public Sub BoxSegmentWithDissimilarEndsHasTheFrustumVolume()
+        ' 2 x 1 below, 1 x 2 on top, H 3: 3/6 * (2 + 2 + 3 * 3)
+        Dim seg As New VolumeSegment With {.SegmentType = enVolSegType.Cube, .A0 = 2, .B0 = 1, .A1 = 1, .B1 = 2, .H = 3}
+        Assert.Equal(6.5, seg.Volume, 10)
+    End Sub
+
+    <Fact>
     Public Sub CycloneVentedThroughItsOutletTubeGivesTheDuct()
         Dim vd As VolumeDesigner = Hosted()
         SelectTab(vd, "tabCyclone")
@@ -130,6 +160,19 @@ Public Class VolumeDesignerTests
         Assert.Equal(80.0, vd.Volume)
         Assert.Equal(112.0, vd.Ai)
         Assert.Equal({4.0, 4.0, 5.0}, {vd.RoomL1, vd.RoomL2, vd.RoomL3})
+    End Sub
+
+    <Fact>
+    Public Sub RoomPictureIsWritten()
+        Dim vd As VolumeDesigner = Hosted(isRoom:=True)
+        Enter(vd, "ptbRoomFront", 4, "ptbRoomSide", 5, "ptbRoomHeight", 3)
+        Find(Of CheckBox)(vd, "chkRoomVentTop").Checked = False
+        Dim jpg As String = Path.Combine(Path.GetTempPath(), Path.GetRandomFileName() & ".jpg")
+        vd.SaveGFX2File(jpg)
+        Using img As Image = Image.FromFile(jpg)
+            Assert.Equal(vd.GetImageSize(), img.Size)
+        End Using
+        File.Delete(jpg)
     End Sub
 
     <Fact>
