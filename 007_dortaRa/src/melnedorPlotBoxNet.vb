@@ -259,11 +259,11 @@ Public Class melnedorPlotBoxNet
     Private mPicBottom As Integer
     Public Sub New()
         InitializeComponent()
-        ' The margins come from pic's designer layout. Each setter runs the resize handler while
-        ' later margins are still 0; the last call leaves the final layout.
-        PicTop = pic.Location.Y
-        PicLeft = pic.Location.X
-        PicRight = Me.Width - pic.Left - pic.Width
+        ' The margins come from pic's designer layout. They are all read before the last setter
+        ' runs the resize handler.
+        mPicTop = pic.Location.Y
+        mPicLeft = pic.Location.X
+        mPicRight = Me.Width - pic.Left - pic.Width
         PicBottom = Me.Height - pic.Top - pic.Height
         ' Both spans start at zero, so BoundChanged returns early until data or a zoom sets real
         ' bounds.
@@ -388,6 +388,10 @@ Public Class melnedorPlotBoxNet
                 py0 = ZoomRect.Y + ZoomRect.Height
                 py1 = 0 - py1
             End If
+            If px1 = 0 OrElse py1 = 0 Then
+                Me.Invalidate()
+                Exit Sub
+            End If
             ZoomRect.X = px0
             ZoomRect.Y = py0
             ZoomRect.Width = px1
@@ -426,6 +430,8 @@ Public Class melnedorPlotBoxNet
         yLast = e.Y
         ZoomRect.X = xLast
         ZoomRect.Y = yLast
+        ZoomRect.Width = 0
+        ZoomRect.Height = 0
         If e.Button = MouseButtons.Left Then
             bPanView = True
             If bZoomView Then
@@ -665,14 +671,14 @@ Public Class melnedorPlotBoxNet
                     If FixAxesOnScreen Then
                         px0 = 0
                         px1 = pic.ClientRectangle.Width
-                        g.DrawLine(New Pen(System.Drawing.Brushes.Black, 1), px0 + pic.Left, CInt(pyAx), CInt(pic.Left + px1), CInt(pyAx))
+                        g.DrawLine(New Pen(System.Drawing.Brushes.Black, 1), px0 + pic.Left, CInt(pic.Top + pyAx), CInt(pic.Left + px1), CInt(pic.Top + pyAx))
                         py0 = 0
                         py1 = pic.ClientRectangle.Height
                         g.DrawLine(New Pen(System.Drawing.Brushes.Black, 1), CInt(pxAx + pic.Left), CInt(pic.Top + py0), CInt(pxAx + pic.Left), CInt(pic.Top + py1))
                     Else
                         px0 = 0
                         px1 = pic.ClientRectangle.Width
-                        g.DrawLine(New Pen(Brushes.Black, 1), px0 + pic.Left, CInt(T(xAx, yAx).Y), CInt(px1 + pic.Left), CInt(T(xAx, yAx).Y))
+                        g.DrawLine(New Pen(Brushes.Black, 1), px0 + pic.Left, CInt(pic.Top + T(xAx, yAx).Y), CInt(px1 + pic.Left), CInt(pic.Top + T(xAx, yAx).Y))
                         py0 = 0
                         py1 = pic.ClientRectangle.Height
                         g.DrawLine(New Pen(Brushes.Black, 1), CInt(pic.Left + T(xAx, yAx).X), CInt(pic.Top + py0), CInt(pic.Left + T(xAx, yAx).X), CInt(pic.Top + py1))
@@ -697,15 +703,15 @@ Public Class melnedorPlotBoxNet
                         If ShowGrid Then
                             g.DrawLine(New Pen(System.Drawing.Brushes.Gray, 1), px + pic.Left, CInt(pic.Top), CInt(px + pic.Left), CInt(pic.Top + pic.Height))
                         End If
-                        g.DrawLine(New Pen(System.Drawing.Brushes.Black, 1), px + pic.Left, CInt(pyAx - 5), CInt(px + pic.Left), CInt(pyAx + 5))
-                        g.DrawString(CStr(i * dx * xPrefix), Me.Font, System.Drawing.Brushes.Black, CSng(px + pic.Left), CSng(pyAx + 5))
+                        g.DrawLine(New Pen(System.Drawing.Brushes.Black, 1), px + pic.Left, CInt(pic.Top + pyAx - 5), CInt(px + pic.Left), CInt(pic.Top + pyAx + 5))
+                        g.DrawString(CStr(i * dx * xPrefix), Me.Font, System.Drawing.Brushes.Black, CSng(px + pic.Left), CSng(pic.Top + pyAx + 5))
                     Else
                         px = CInt(xScale * i * dx + px0)
                         If ShowGrid Then
                             g.DrawLine(New Pen(System.Drawing.Brushes.Black, 1), px + pic.Left, CInt(pic.Top), CInt(px + pic.Left), CInt(pic.Top + pic.Height))
                         End If
-                        g.DrawLine(New Pen(Brushes.Black, 1), CInt(px + pic.Left), CInt(T(xAx, yAx).Y - 5), CInt(px + pic.Left), CInt(T(xAx, yAx).Y + 5))
-                        g.DrawString(CStr(i * dx * xPrefix), Me.Font, Brushes.Black, CInt(px + pic.Left), CInt(T(xAx, yAx).Y + 5))
+                        g.DrawLine(New Pen(Brushes.Black, 1), CInt(px + pic.Left), CInt(pic.Top + T(xAx, yAx).Y - 5), CInt(px + pic.Left), CInt(pic.Top + T(xAx, yAx).Y + 5))
+                        g.DrawString(CStr(i * dx * xPrefix), Me.Font, Brushes.Black, CInt(px + pic.Left), CInt(pic.Top + T(xAx, yAx).Y + 5))
                     End If
                 Next
 
@@ -831,6 +837,11 @@ Public Class melnedorPlotBoxNet
     Public Sub Clear()
         TextAnnotations.Clear()
         Curves.Clear()
+        If PlotcheckBoxes IsNot Nothing Then
+            For Each cb As PlotChecker In PlotcheckBoxes
+                If cb IsNot Nothing Then cb.Dispose()
+            Next
+        End If
         ' The one-slot array holds Nothing, and the next NewCurve overwrites slot 0 through ReDim
         ' Preserve.
         ReDim PlotcheckBoxes(0)
@@ -913,6 +924,7 @@ Public Class melnedorPlotBoxNet
             If x < x0 Then x0 = x
             If y > y1 Then y1 = y
             If y < y0 Then y0 = y
+            ZoomBox = New ZoomView
             ZoomBox.X0 = x0
             ZoomBox.Y0 = y0
             ZoomBox.X1 = x1
