@@ -867,6 +867,8 @@ Public Class melnedorPlotBoxNet
 
     Friend Sub AddCurve(ByVal c As Curve)
         Curves.Add(c)
+        ReDim Preserve PlotcheckBoxes(Curves.Count - 1)
+        PlotcheckBoxes(Curves.Count - 1) = New PlotChecker With {.Checked = True}
     End Sub
 
     Public Sub NewCurve(ByVal Name As String)
