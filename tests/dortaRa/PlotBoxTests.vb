@@ -75,4 +75,38 @@ Public Class PlotBoxTests
         Assert.Equal(1000.0, plot.xPrefix, 6)
         plot.FindForm().Close()
     End Sub
+
+    Private Shared Sub Mouse(plot As dortaRa.melnedorPlotBoxNet, handler As String, x As Integer, y As Integer)
+        plot.GetType().GetMethod(handler, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(plot, {plot, New MouseEventArgs(MouseButtons.Left, 1, x, y, 0)})
+    End Sub
+
+    Private Shared Sub ShiftDrag(plot As dortaRa.melnedorPlotBoxNet, x0 As Integer, y0 As Integer, x1 As Integer, y1 As Integer)
+        plot.GetType().GetMethod("melnedorPlotBoxNet_KeyDown", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(plot, {plot, New KeyEventArgs(Keys.ShiftKey)})
+        Mouse(plot, "pic_MouseDown", x0, y0)
+        If x1 <> x0 Then Mouse(plot, "pic_MouseMove", x1, y1)
+        Mouse(plot, "pic_MouseUp", x1, y1)
+    End Sub
+
+    <Fact>
+    Public Sub ShiftClickWithoutDraggingKeepsTheView()
+        Dim plot As dortaRa.melnedorPlotBoxNet = PlotWithCurve()
+        ShiftDrag(plot, 75, 150, 300, 295)
+        Dim zoomed As String = plot.ImageToBase64()
+        ShiftDrag(plot, 100, 100, 100, 100)
+        Assert.Equal(zoomed, plot.ImageToBase64())
+        plot.FindForm().Close()
+    End Sub
+
+    <Fact>
+    Public Sub ZoomForwardAfterAddingAPointGoesBackToTheZoomedView()
+        Dim plot As dortaRa.melnedorPlotBoxNet = PlotWithCurve()
+        ShiftDrag(plot, 75, 150, 300, 295)
+        Dim view = Function() String.Join(" ", {"x0", "x1", "y0", "y1"}.Select(Function(f) plot.GetType().GetField(f, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(plot)))
+        Dim zoomed As String = view()
+        plot.AddPoint(11, 121)
+        Assert.NotEqual(zoomed, view())
+        plot.GetType().GetMethod("mnuZoomForward_Click", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(plot, {plot, EventArgs.Empty})
+        Assert.Equal(zoomed, view())
+        plot.FindForm().Close()
+    End Sub
 End Class
