@@ -55,4 +55,12 @@ Public Class PhysTextBoxTests
                    Assert.Equal(1, count)
                End Sub)
     End Sub
+
+    <Fact>
+    Public Sub ValueBeyondTheDecimalRangeReadsBackAsShown()
+        OnForm(Sub(ptb, other)
+                   ptb.Value = 1.0E+30
+                   Assert.Equal(1.0E+30, ptb.Value)
+               End Sub)
+    End Sub
 End Class
