@@ -75,9 +75,9 @@ Partial Public Class frmSellafen
 
         ' Initialization of variables (mass of air inside enclosure and expelled air)
         Dim Pd As Double = 1.72 * KSt / Volume ^ (1 / 3) * PAmbient / Pmax
-        ' The curve PAmbient·exp(-½((t − 1.5·m0)/Sigma)²) peaks at PAmbient = Predmax when t =
-        ' 1.5·m0. Example: KSt 200, Volume 8, PAmbient 0.5, Pmax 9 give Pd ≈ 9.56, m0 ≈ 0.078, a
-        ' peak at ≈ 0.118 and Sigma ≈ 0.033.
+        ' The curve PAmbient·exp(-½((t − 1.75·m0)/Sigma)²) peaks at PAmbient = Predmax when t =
+        ' 1.75·m0. Example: KSt 200, Volume 8, PAmbient 0.5, Pmax 9 give Pd ≈ 9.56, m0 ≈ 0.078, a
+        ' peak at ≈ 0.137 and Sigma ≈ 0.033.
         Dim m0 As Double = 1.5 * PAmbient / Pd
         Dim Sigma As Double = 0.637 * PAmbient / Pd
 
@@ -131,7 +131,7 @@ Partial Public Class frmSellafen
             ' Finds the first step at which the pressure curve reaches Pstat, both in the same
             ' unit (no ×10^5 here). If this has not happened once cii passes 20, the method
             ' returns without plotting or recolouring anything.
-            If PAmbient * Math.Exp(-1 / 2 * ((Math.Abs(cii - 3 / 2 * m0) / Sigma) ^ 2)) >= RStat Then
+            If PAmbient * Math.Exp(-1 / 2 * ((Math.Abs(cii - 7 / 4 * m0) / Sigma) ^ 2)) >= RStat Then
                 Exit Do
             End If
             Speicher += 1
@@ -153,7 +153,7 @@ Partial Public Class frmSellafen
             C3 = cWD * ptbAirDensity.Value * AD / (2 * mR)
             ' Time keeps counting from Speicher, on the same axis as the search above.
             cii = (Speicher + c) * Cdst
-            hp = PAmbient * Math.Exp(-1 / 2 * ((Math.Abs(cii - 3 / 2 * m0) / Sigma) ^ 2)) * 10 ^ 5
+            hp = PAmbient * Math.Exp(-1 / 2 * ((Math.Abs(cii - 7 / 4 * m0) / Sigma) ^ 2)) * 10 ^ 5
             ' br latches, so once the pressure has exceeded Pstat the lid keeps moving even after
             ' the pressure falls below it. Before that, the step reuses the previous mD values,
             ' which start at 0.
@@ -217,7 +217,7 @@ Partial Public Class frmSellafen
                 mD = (Pkr * C7 + FFD * C8 - C4 - C5 - C6) * (Cdst ^ 2 / 2)
 
                 ' Pressure at T=t+dt/2
-                hp1 = PAmbient * Math.Exp(-1 / 2 * ((Math.Abs(cii + Cdst / 2 - 3 / 2 * m0) / Sigma) ^ 2)) * 10 ^ 5
+                hp1 = PAmbient * Math.Exp(-1 / 2 * ((Math.Abs(cii + Cdst / 2 - 7 / 4 * m0) / Sigma) ^ 2)) * 10 ^ 5
 
                 ' Open Area function of stroke and length of lip (t+dt/2)
                 If vessel.Reliefs(0).ReliefType = enReliefType.roundLid Then
@@ -279,7 +279,7 @@ Partial Public Class frmSellafen
                 mD1It2 = (Pkr1 * C12 + FFD1 * C13 - C9 - C15 - C11) * (Cdst ^ 2 / 2)
 
                 ' Pressure at T=t+dt
-                hp2 = PAmbient * Math.Exp(-1 / 2 * ((Math.Abs(cii + Cdst - 3 / 2 * m0) / Sigma) ^ 2)) * 10 ^ 5
+                hp2 = PAmbient * Math.Exp(-1 / 2 * ((Math.Abs(cii + Cdst - 7 / 4 * m0) / Sigma) ^ 2)) * 10 ^ 5
 
                 ' Open Area function of stroke and length of lip
                 If vessel.Reliefs(0).ReliefType = enReliefType.roundLid Then
@@ -432,7 +432,7 @@ Partial Public Class frmSellafen
             ' i·vStep)·Cdst and stays in the unit of PAmbient.
             time(i) = i * vStep * Cdst
             w(i) = weg(CType(i * vStep, Integer))
-            Press(i) = PAmbient * Math.Exp(-1 / 2 * ((Math.Abs((Speicher + i * vStep) * Cdst - 3 / 2 * m0) / Sigma) ^ 2))
+            Press(i) = PAmbient * Math.Exp(-1 / 2 * ((Math.Abs((Speicher + i * vStep) * Cdst - 7 / 4 * m0) / Sigma) ^ 2))
             Kraft(i) = Kraefte(CType(i * vStep, Integer))
             ' Druckmax is the largest rope force among the 301 samples only.
             If Kraft(i) >= Druckmax Then
