@@ -87,12 +87,12 @@ Partial Public Class frmSellafen
             ' velocity change of acceleration times dt.
             lx = 1 / 6 * (kx + 2 * a5x + 2 * a6x + ax2)
             ly = 1 / 6 * (ky + 2 * a5y + 2 * a6y + ay2)
-            vx0 = vx0 + 2 * lx / dt
-            vht0 = vht0 + 2 * ly / dt
-            ' Reads vx0 and vht0 after they were updated above, so swapping these lines with 77-78
-            ' changes every result.
+            ' The position update uses vx0 and vht0 from the start of the step, so it comes before
+            ' their update.
             xt = xt + (vx0 * dt) + ax1
             xht0 = xht0 + (vht0 * dt) + ay1
+            vx0 = vx0 + 2 * lx / dt
+            vht0 = vht0 + 2 * ly / dt
             ' Exits before storing, so the last plotted point is the final step still above
             ' ground. A downward launch from height 0 stops at i = 0 with nothing stored and a
             ' distance of 0.
