@@ -442,6 +442,16 @@ Public Class SellafenTests
     End Sub
 
     <Fact>
+    Public Sub SmallVesselGetsItsVentArea()
+        ' 10 m³ at L/D 1: the search starts from the EN 14491 area, as the vent-area tab starts it,
+        ' and ends below it
+        Dim vessel As New dortaRa.melnedorEnclosure With {.Volume = 10, .HzuD = 1, .ReliefCount = 1, .Ae = 0.37}
+        Dim area As Double
+        Assert.Empty(ModalAnswer.Answering(Sub() area = New cmSELLAFEN().CalcVentArea(0.5, vessel), DialogResult.OK))
+        Assert.InRange(area, 0.3, 0.37)
+    End Sub
+
+    <Fact>
     Public Sub NewProjectClearsTheHingeSizes()
         Using frm As frmSellafen = StartedForm()
             frm.ptxHingeA.Value = 10
