@@ -261,7 +261,10 @@ Public Class SellafenTests
             Click(frm.btnTrajectory)
             Dim low As Double = frm.ptbFlyDistance.Value
             Assert.True(low > 0)
-            Assert.Equal(2 * low, frm.ptbFlySaveDistance.Value, 2)
+            ' both are rounded from the furthest point of the plotted trajectory
+            Dim furthest As Double = VentRuleTests.Points(frm.plotTrajectory).Max(Function(p) p.X)
+            Assert.Equal(Math.Round(furthest, 2), low, 2)
+            Assert.Equal(Math.Round(2 * furthest, 2), frm.ptbFlySaveDistance.Value, 2)
             frm.tabSteps.SelectedTab = frm.tabFly
             Enter(frm.ptbFlyStartHeight, 10)
             Assert.True(frm.ptbFlyDistance.Value > low)

@@ -16,7 +16,7 @@ Public Class VentRuleTests
         GetType(PhysTextBox).GetMethod("txtValue_KeyDown", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(ptb, {ptb.txtValue, New KeyEventArgs(Keys.Enter)})
     End Sub
 
-    Private Shared Function Points(plot As melnedorPlotBoxNet) As PlotPoint()
+    Friend Shared Function Points(plot As melnedorPlotBoxNet) As PlotPoint()
         Dim curves = CType(GetType(melnedorPlotBoxNet).GetField("Curves", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(plot), IList)
         Return CType(curves(curves.Count - 1), Object).Points
     End Function
