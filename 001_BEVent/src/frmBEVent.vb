@@ -98,9 +98,10 @@ Public Class frmBEVent
     ''' <param name="e"></param>
     ''' <remarks></remarks>
     Private Sub btnNewDocument_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnNewDocument.Click
-        ' The reset below runs even if the save dialog is cancelled.
+        ' If the save dialog is cancelled, the current document is kept.
         If DocDirty = True AndAlso MsgBoxResult.Yes = MsgBox(My.Resources.sSaveFileQuest, vbYesNo Or vbQuestion) Then
             btnSaveDocument_Click(sender, e)
+            If DocDirty Then Exit Sub
         End If
         Dim Doc As New BeVentDocument
         ' ShowDocument changes the inputs, and that sets DocDirty through VentingChanged. It is
@@ -136,9 +137,11 @@ Public Class frmBEVent
         Dim FileStream As New System.IO.StreamReader(fName)
 
         Dim XmlDoc As New System.Xml.Serialization.XmlSerializer(Doc.GetType)
-        Doc = XmlDoc.Deserialize(FileStream)
-
-        FileStream.Close()
+        Try
+            Doc = XmlDoc.Deserialize(FileStream)
+        Finally
+            FileStream.Close()
+        End Try
         ShowDocument(Doc)
         ' Reset after ShowDocument, whose value changes marked the document dirty.
         DocDirty = False
@@ -979,6 +982,7 @@ Public Class frmBEVent
                 ' Site.BeVentReport.html gets Site.BeVentReport_Plot.jpg.
                 Dim FileName As String = My.Computer.FileSystem.GetName(SaveFileDialog.FileName).Replace(".html", "")
                 Dim TempFolder As String = My.Computer.FileSystem.SpecialDirectories.Temp
+                Dim ReportText As String = Report.Text
                 If chkImageAsBase64.Checked = False Then
                     ' The image reference is renamed before saving, and the temp image is copied
                     ' alongside. This way the saved report finds its plot.
@@ -990,6 +994,7 @@ Public Class frmBEVent
 
                 Report.FileName = SaveFileDialog.FileName
                 Report.SaveFile()
+                Report.Text = ReportText
             End If
 
         End With

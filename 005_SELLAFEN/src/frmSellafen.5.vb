@@ -75,9 +75,9 @@ Partial Public Class frmSellafen
 
         ' Initialization of variables (mass of air inside enclosure and expelled air)
         Dim Pd As Double = 1.72 * KSt / Volume ^ (1 / 3) * PAmbient / Pmax
-        ' The curve PAmbient·exp(-½((t − 1.5·m0)/Sigma)²) peaks at PAmbient = Predmax when t =
-        ' 1.5·m0. Example: KSt 200, Volume 8, PAmbient 0.5, Pmax 9 give Pd ≈ 9.56, m0 ≈ 0.078, a
-        ' peak at ≈ 0.118 and Sigma ≈ 0.033.
+        ' The curve PAmbient·exp(-½((t − 1.75·m0)/Sigma)²) peaks at PAmbient = Predmax when t =
+        ' 1.75·m0. Example: KSt 200, Volume 8, PAmbient 0.5, Pmax 9 give Pd ≈ 9.56, m0 ≈ 0.078, a
+        ' peak at ≈ 0.137 and Sigma ≈ 0.033.
         Dim m0 As Double = 1.5 * PAmbient / Pd
         Dim Sigma As Double = 0.637 * PAmbient / Pd
 
@@ -131,7 +131,7 @@ Partial Public Class frmSellafen
             ' Finds the first step at which the pressure curve reaches Pstat, both in the same
             ' unit (no ×10^5 here). If this has not happened once cii passes 20, the method
             ' returns without plotting or recolouring anything.
-            If PAmbient * Math.Exp(-1 / 2 * ((Math.Abs(cii - 3 / 2 * m0) / Sigma) ^ 2)) >= RStat Then
+            If PAmbient * Math.Exp(-1 / 2 * ((Math.Abs(cii - 7 / 4 * m0) / Sigma) ^ 2)) >= RStat Then
                 Exit Do
             End If
             Speicher += 1
@@ -153,7 +153,7 @@ Partial Public Class frmSellafen
             C3 = cWD * ptbAirDensity.Value * AD / (2 * mR)
             ' Time keeps counting from Speicher, on the same axis as the search above.
             cii = (Speicher + c) * Cdst
-            hp = PAmbient * Math.Exp(-1 / 2 * ((Math.Abs(cii - 3 / 2 * m0) / Sigma) ^ 2)) * 10 ^ 5
+            hp = PAmbient * Math.Exp(-1 / 2 * ((Math.Abs(cii - 7 / 4 * m0) / Sigma) ^ 2)) * 10 ^ 5
             ' br latches, so once the pressure has exceeded Pstat the lid keeps moving even after
             ' the pressure falls below it. Before that, the step reuses the previous mD values,
             ' which start at 0.
@@ -217,7 +217,7 @@ Partial Public Class frmSellafen
                 mD = (Pkr * C7 + FFD * C8 - C4 - C5 - C6) * (Cdst ^ 2 / 2)
 
                 ' Pressure at T=t+dt/2
-                hp1 = PAmbient * Math.Exp(-1 / 2 * ((Math.Abs(cii + Cdst / 2 - 3 / 2 * m0) / Sigma) ^ 2)) * 10 ^ 5
+                hp1 = PAmbient * Math.Exp(-1 / 2 * ((Math.Abs(cii + Cdst / 2 - 7 / 4 * m0) / Sigma) ^ 2)) * 10 ^ 5
 
                 ' Open Area function of stroke and length of lip (t+dt/2)
                 If vessel.Reliefs(0).ReliefType = enReliefType.roundLid Then
@@ -279,7 +279,7 @@ Partial Public Class frmSellafen
                 mD1It2 = (Pkr1 * C12 + FFD1 * C13 - C9 - C15 - C11) * (Cdst ^ 2 / 2)
 
                 ' Pressure at T=t+dt
-                hp2 = PAmbient * Math.Exp(-1 / 2 * ((Math.Abs(cii + Cdst - 3 / 2 * m0) / Sigma) ^ 2)) * 10 ^ 5
+                hp2 = PAmbient * Math.Exp(-1 / 2 * ((Math.Abs(cii + Cdst - 7 / 4 * m0) / Sigma) ^ 2)) * 10 ^ 5
 
                 ' Open Area function of stroke and length of lip
                 If vessel.Reliefs(0).ReliefType = enReliefType.roundLid Then
@@ -308,7 +308,7 @@ Partial Public Class frmSellafen
                 ' Fluid force acting on the lid
                 FFD3 = C1 * cWD * rop2 * AD * VD2 ^ 2
                 C16 = C2
-                C17 = C3 * Geschwindigkeit1 ^ 2
+                C17 = C3 * (Geschwindigkeit1 + 2 * mD1It2 / Cdst) ^ 2
                 If Geschwindigkeit1 < 0 Then
                     C17 = -C17
                 End If
@@ -328,10 +328,10 @@ Partial Public Class frmSellafen
             ' Each mD is a·dt²/2, so 2·Geschwindigkeit2/Cdst added next equals dt/6·(a1 + 2a2 +
             ' 2a3 + a4), and mDSum equals dt²/6·(a1 + a2 + a3).
             Geschwindigkeit2 = 1 / 6 * (mD + 2 * mD1 + 2 * mD1It2 + mD2)
-            ' The position update below uses this new velocity, so swapping the two lines changes
-            ' the result.
-            Geschwindigkeit1 = Geschwindigkeit1 + 2 * Geschwindigkeit2 / Cdst
+            ' The position update uses the start-of-step velocity, so it comes before the velocity
+            ' update.
             StartWeg = StartWeg + Geschwindigkeit1 * Cdst + mDSum
+            Geschwindigkeit1 = Geschwindigkeit1 + 2 * Geschwindigkeit2 / Cdst
 
             ' Mass flow expelled during full travel
             mpSum = (mp + mp1 + mp2) / 3
@@ -432,7 +432,7 @@ Partial Public Class frmSellafen
             ' i·vStep)·Cdst and stays in the unit of PAmbient.
             time(i) = i * vStep * Cdst
             w(i) = weg(CType(i * vStep, Integer))
-            Press(i) = PAmbient * Math.Exp(-1 / 2 * ((Math.Abs((Speicher + i * vStep) * Cdst - 3 / 2 * m0) / Sigma) ^ 2))
+            Press(i) = PAmbient * Math.Exp(-1 / 2 * ((Math.Abs((Speicher + i * vStep) * Cdst - 7 / 4 * m0) / Sigma) ^ 2))
             Kraft(i) = Kraefte(CType(i * vStep, Integer))
             ' Druckmax is the largest rope force among the 301 samples only.
             If Kraft(i) >= Druckmax Then
@@ -595,6 +595,7 @@ EndOpen:
                 txtTemplateReportFile.Text = CType(.FileName, String)
 
             End If
+            .CheckFileExists = False
 
         End With
     End Sub
@@ -644,6 +645,7 @@ EndOpen:
             ' Answering No discards the unsaved changes.
             If vbYes = MsgBox(My.Resources.sSaveFileQuest, MsgBoxStyle.YesNo Or MsgBoxStyle.Question) Then
                 SaveDocument(sender, e)
+                If DocDirty Then Exit Sub
             End If
         End If
 
@@ -791,7 +793,7 @@ EndOpen:
                 ' page.
                 If .VolumeSegments.Count > 0 AndAlso .VolumeSegments(0).Volume > 0 Then
                     VolumeDesigner1.SetVolumeSegments(.VolumeSegments)
-                    tabSteps.TabPages.Add(tabVolDesigner)
+                    If Not tabSteps.TabPages.Contains(tabVolDesigner) Then tabSteps.TabPages.Add(tabVolDesigner)
                 End If
             Else
                 tabSteps.TabPages.Remove(tabVolDesigner)

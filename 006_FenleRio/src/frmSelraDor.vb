@@ -315,8 +315,9 @@ Partial Public Class frmSelraDor
         Dim btnUpdateText As String = Me.btnUpdates.Text
         Me.btnUpdates.Text = "download"
         Application.DoEvents()
+        Dim Response As System.Net.HttpWebResponse = Nothing
+        Dim FStream As System.IO.FileStream = Nothing
         Try
-            Dim Response As System.Net.HttpWebResponse
             Dim Request As System.Net.HttpWebRequest = System.Net.WebRequest.Create(url)
 
 
@@ -337,7 +338,8 @@ Partial Public Class frmSelraDor
 
             Dim ReponseStream As System.IO.Stream = Response.GetResponseStream()
             Dim Reader As New System.IO.BinaryReader(ReponseStream)
-            Dim FStream As New System.IO.FileStream(filePath, System.IO.FileMode.Create)
+            FStream = New System.IO.FileStream(filePath, System.IO.FileMode.Create)
+            If Response.ContentLength < 0 Then ReponseStream.CopyTo(FStream)
             Dim iCountBytes As Long
             For iCountBytes = 1 To Response.ContentLength
                 FStream.WriteByte(Reader.ReadByte)
@@ -345,8 +347,6 @@ Partial Public Class frmSelraDor
             Next
 
             FStream.Flush()
-            FStream.Close()
-            Response.Close()
 
         Catch expt As System.Net.WebException
 
@@ -359,6 +359,9 @@ Partial Public Class frmSelraDor
             Me.pbDownload.Visible = False
             MsgBox(ex.Message.ToString, MsgBoxStyle.Critical)
             Return ex.Message.ToString
+        Finally
+            If FStream IsNot Nothing Then FStream.Close()
+            If Response IsNot Nothing Then Response.Close()
         End Try
 
         Me.btnUpdates.Text = btnUpdateText
@@ -380,12 +383,15 @@ Partial Public Class frmSelraDor
             ' Xml Datei einlesen
             Dim reader As New StreamReader(sTempUpdtFile)
             Dim x As New XmlSerializer(GetType(clsApps))
-            LinkedApps = CType(x.Deserialize(reader), clsApps)
-            reader.Close()
+            Try
+                LinkedApps = CType(x.Deserialize(reader), clsApps)
+            Finally
+                reader.Close()
+            End Try
 
             Dim updateApp As clsApp = LinkedApps.Apps(0)
 
-            If CInt(updateApp.UpdateVersion.Replace(".", "")) > CInt(My.Application.Info.Version.ToString.Replace(".", "")) Then
+            If New Version(updateApp.UpdateVersion) > My.Application.Info.Version Then
                 sResult = "True"
             Else
                 sResult = "False"

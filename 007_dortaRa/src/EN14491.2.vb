@@ -386,9 +386,9 @@ Public Class EN14491
             A_normal = K_Z * Vessel.Ai * predmax ^ -0.5
             RepMan.WriteValue("ReportText", "A = " + Math.Round(A_normal, 2).ToString + " m² <br>%ReportText%")
 
-            ' Only an Ef below 1 enlarges the room area. It is reported as a percentage, so Ef 0.8
-            ' shows as 80%.
-            If Vessel.Reliefs(0).Ef < 1.0 Then
+            ' Only an Ef below 1 enlarges the room area; an Ef of 0 is skipped, as for a vessel. It
+            ' is reported as a percentage, so Ef 0.8 shows as 80%.
+            If Vessel.Reliefs(0).Ef < 1.0 And Vessel.Reliefs(0).Ef <> 0 Then
                 Dim ef As String
                 ef = "E<sub>f</sub> = %EF%%"
                 ef = ef.Replace("%EF%", (Vessel.Reliefs(0).Ef * 100).ToString)
@@ -650,11 +650,10 @@ Public Class EN14491
         ReDim r(100)
         ReDim pextr(100)
 
-        Dim i As Integer = 0
-        For temp = R_s To R_e Step (R_e - R_s) / 100
+        For i As Integer = 0 To 100
+            temp = R_s + i * (R_e - R_s) / 100
             r(i) = temp
             pextr(i) = P_extmax * (R_s / temp) ^ 1.5
-            i += 1
         Next
 
         mErrMan.IsRangeOK(0.1, "<=", Vessel.Volume, "<=", 250, My.EN14491Resources.cmEN14491.sCPE_V, 0, Nothing)
@@ -764,26 +763,35 @@ Public Class EN14491
     ''' </remarks>
     Public Function CalcPredFromAe(ByVal Ae As Double, ByVal Vessel As melnedorEnclosure, Optional ByVal pStart As Double = 0.1, Optional ByVal pEnd As Double = 2.0) As Double Implements ICalcMethod.CalcPredFromAe
         ' pred goes up while the computed area exceeds Ae and down otherwise, and the step halves
-        ' at each reversal; this relies on the area falling as pred rises. The loop ends only when
-        ' the area is within 0.0001 m² of Ae. Each trial writes to the report and error lists as
-        ' far as the caller left them enabled.
+        ' at each reversal; this relies on the area falling as pred rises. The loop ends when the
+        ' area is within 0.0001 m² of Ae, when pred has left pStart to pEnd, or when the step no
+        ' longer changes pred. The trials write neither report lines nor errors; only the range
+        ' check of the result does.
         Dim pPred As Double = 1.25616
         Dim pStep As Double = 0.2
         Dim pArea As Double
         Dim bUp As Boolean = True
+        Dim EnableListLastState As Boolean
+        EnableListLastState = mErrMan.EnableList()
+        Dim EnableReportLastState As Boolean
+        EnableReportLastState = RepMan.Enabled
 
+        mErrMan.EnableList = False
+        RepMan.Enabled = False
         Do
             pArea = CalcVentArea(pPred, Vessel)
             If (Math.Abs(pArea - Ae) < 0.0001) Then
                 Exit Do
             Else
                 If (pArea > Ae) Then
+                    If pPred > pEnd Or pPred + pStep = pPred Then Exit Do
                     pPred += pStep
                     If bUp = False Then
                         pStep = pStep / 2
                     End If
                     bUp = True
                 Else
+                    If pPred < pStart Or pPred - pStep = pPred Then Exit Do
                     pPred -= pStep
                     If bUp = True Then
                         pStep = pStep / 2
@@ -792,6 +800,8 @@ Public Class EN14491
                 End If
             End If
         Loop
+        mErrMan.EnableList = EnableListLastState
+        RepMan.Enabled = EnableReportLastState
         mErrMan.IsRangeOK(0.1, "<=", pPred, "<=", 2.0, "", 0, Nothing)
         Return pPred
     End Function
@@ -995,6 +1005,7 @@ Public Class EN14491
         End If
         RepMan.WriteValue("ReportText", "l = " & Math.Round(l, 2) & " m<br>%ReportText%")
 
+        mErrMan.LastCalkOk = True
         mErrMan.IsRangeOK(0.1, "<=", vessel.Volume, "<=", 10000, My.EN14491Resources.cmEN14491.sCVDP_V, 0, Nothing)
         mErrMan.IsRangeOK(0.1, "<=", vessel.Reliefs(0).Pstat, "<=", 1, My.EN14491Resources.cmEN14491.sCVDP_pstat, 0, Nothing)
         mErrMan.IsRangeOK(10, "<=", vessel.Dust.KSt, "<=", 400, My.EN14491Resources.cmEN14491.sCVDP_KSt, 0, Nothing)
@@ -1009,12 +1020,13 @@ Public Class EN14491
         EnableListLastState = mErrMan.EnableList()
         Dim EnableReportLastState As Boolean
         EnableReportLastState = RepMan.Enabled
-        mErrMan.LastCalkOk = True
+        Dim CalkOkLastState As Boolean = mErrMan.LastCalkOk
         mErrMan.EnableList = False
         RepMan.Enabled = False
         p_bar = predmax * (1 + 17.3 * (CalcVentArea(predmax, vessel) * vessel.Volume ^ (-0.753)) ^ 1.6 * l)
         mErrMan.EnableList = EnableListLastState
         RepMan.Enabled = EnableReportLastState
+        mErrMan.LastCalkOk = mErrMan.LastCalkOk And CalkOkLastState
         ' vent duct len can be set before this function is called
         vessel.Reliefs(0).VentDuct.Length = tempDuctLen
 

@@ -284,7 +284,7 @@ Public Class EN14994
             End If
 
         Else
-
+            mErrMan.IsRangeOK(2, "<", Vessel.HzuD, "<=", 10, cmEN14994.sCVA_HzuD)
         End If
 
         Return va
@@ -303,7 +303,7 @@ Public Class EN14994
 
         mRepMan.WriteValue("ReportText", "L<sub>F</sub> = 10·V<sup>1/3</sup><br>%ReportText%")
 
-        temp = 5 * System.Math.Pow(Vessel.Volume, 1 / 3)
+        temp = 10 * System.Math.Pow(Vessel.Volume, 1 / 3)
         mRepMan.WriteValue("ReportText", "L<sub>F</sub> = " & System.Math.Round(temp, 2).ToString & " m<br>%ReportText%")
         Return temp
     End Function
@@ -386,7 +386,8 @@ Public Class EN14994
         i = 0
         ' temp is 0 here, so r runs from 0 to 30 in 100 steps of 0.3, and the arrays hold 101
         ' entries.
-        For r_temp As Double = temp To pred_max Step ((pred_max - temp) / 100)
+        For i = 0 To 100
+            Dim r_temp As Double = temp + i * (pred_max - temp) / 100
             r(i) = r_temp
             ' The formula divides by r, so r = 0 takes predmax itself.
             If r_temp = 0 Then
@@ -396,7 +397,6 @@ Public Class EN14994
                 ' Raising w lowers every value, and w 56 halves them.
                 pextr(i) = 1.24 * predmax * System.Math.Pow(System.Math.Sqrt(ve_area / r_temp), 1.35) / (1 + (w / 56) ^ 2)
             End If
-            i += 1
         Next
 
         ' The checks run after the curve is filled, so the arrays hold values even when a limit is
@@ -418,26 +418,37 @@ Public Class EN14994
         Dim delta As Double = 0.2
         Dim area As Double
         Dim lastUp As Boolean = True
+        Dim enMeld As Boolean = mErrMan.EnableList
+        Dim enRM As Boolean = RepMan.Enabled
+
+        ' The trials write no errors or report lines; only the result is checked below.
+        mErrMan.EnableList = False
+        RepMan.Enabled = False
 
         ' Vent area falls as pred rises, so an area above Ae pushes pred up, and the step halves
-        ' at each change of direction. The loop exits only when the area comes within 0.0001 m² of
-        ' Ae.
-        Do
+        ' at each change of direction. The loop exits when the area comes within 0.0001 m² of
+        ' Ae, when pred is no longer positive or has left pStart to pEnd, or when the step no
+        ' longer changes pred.
+        Do While pred > 0
             area = CalcVentArea(pred, Vessel)
             If System.Math.Abs(area - Ae) < 0.0001 Then
                 Exit Do
             End If
             If area > Ae Then
+                If pred > pEnd Or pred + delta = pred Then Exit Do
                 pred += delta
                 If Not lastUp Then delta /= 2
                 lastUp = True
             Else
+                If pred < pStart Or pred - delta = pred Then Exit Do
                 pred -= delta
                 If lastUp Then delta /= 2
                 lastUp = False
             End If
         Loop
 
+        mErrMan.EnableList = enMeld
+        RepMan.Enabled = enRM
         mErrMan.IsRangeOK(0.1, "<=", pred, "<=", 2, "")
         Return pred
     End Function

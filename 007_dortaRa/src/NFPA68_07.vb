@@ -166,13 +166,13 @@ Public Class NFPA68_07
         Dim repState As Boolean = Me.RepMan.Enabled
         mErrMan.LastCalkOk = True
         Dim a As Double = 100
-        ' n is written to the report as DLF. The force above uses only a, predmax and the area.
+        ' n is written to the report as DLF.
         n = vessel.Reliefs(0).DLF
 
         mErrMan.EnableList = False 'Disable the error list
         Me.RepMan.Enabled = False  'Disable the reportlist
         'Calculate
-        RecoilForce = a * predmax * CalcVentArea(predmax, vessel) 'bar in N/m2, multiply by area to get newton
+        RecoilForce = a * n * predmax * CalcVentArea(predmax, vessel) 'bar in N/m2, multiply by area to get newton
         'NOTE: Dynamic load factor equaut to 2 only for positive reaction
         mErrMan.EnableList = listState
         Me.RepMan.Enabled = repState
@@ -247,10 +247,15 @@ Public Class NFPA68_07
                     S = My.NFPA68_07Resources.cmNFPA68_07.sCVA_C2
                     S = S.Replace("%GasName%", vessel.Dust.Name)
                     Do
-                        ' Asks again until a positive burning velocity is entered. It is stored on
+                        ' Asks again until a positive burning velocity is entered; an empty answer
+                        ' or Cancel stops asking and records an error. It is stored on
                         ' the dust, so later calls take the branch above without asking.
-                        vessel.Dust.BurnVelocity = Convert.ToDouble(CDec(InputBox(S & vbCrLf & " Su / (cm/s) = ", My.NFPA68_07Resources.cmNFPA68_07.sCVA_CTitle)))
+                        Dim sSu As String = InputBox(S & vbCrLf & " Su / (cm/s) = ", My.NFPA68_07Resources.cmNFPA68_07.sCVA_CTitle)
+                        If sSu = "" Then Exit Do
+                        Dim dSu As Decimal
+                        If Decimal.TryParse(sSu, dSu) Then vessel.Dust.BurnVelocity = dSu
                     Loop Until vessel.Dust.BurnVelocity > 0
+                    mErrMan.IsRangeOK(vessel.Dust.BurnVelocity, ">", 0.0, , , S)
                     vessel.Dust.C = 0.0000157 * vessel.Dust.BurnVelocity ^ 2 + 0.000157 * vessel.Dust.BurnVelocity + 0.0109
 
                     S = My.NFPA68_07Resources.cmNFPA68_07.sCVA_C
@@ -444,7 +449,7 @@ Public Class NFPA68_07
             'Case 2: Panel Inertia lower or equal than 40
 
             '6.5.4 Panel Inertia
-            mRepMan.WriteValue("ReportText", My.NFPA68_07Resources.cmNFPA68_07.sCVA_PanelInertiaMInfo & Math.Round(vessel.Reliefs(0).Inertia, 2) & " kg/m² &le; 40 kg/m² <br>%ReportText%")
+            mRepMan.WriteValue("ReportText", My.NFPA68_07Resources.cmNFPA68_07.sCVA_PanelInertiaMInfo & Math.Round(vessel.Reliefs(0).Inertia, 2) & If(vessel.Reliefs(0).Inertia <= 40, " kg/m² &le; 40 kg/m² <br>%ReportText%", " kg/m² &gt; 40 kg/m² <br>%ReportText%"))
             If vessel.Reliefs(0).Inertia <= 40 Then    'M limitation in kg/m2
                 mRepMan.WriteValue("ReportText", My.NFPA68_07Resources.cmNFPA68_07.sCVA_PanelInertiaTestInfo & "<br>%ReportText%")
                 Dim M0 As Double = (6.67 * predmax ^ 0.2 * vessel.ReliefCount ^ 0.3 * (vessel.Volume / Math.Sqrt(vessel.Dust.KSt))) ^ 1.67
@@ -573,23 +578,29 @@ Public Class NFPA68_07
         Dim Increment As Boolean = True
         ' Step search on pred. Too much area (Av > Ae) raises pred, too little lowers it, and the
         ' 0.2 step halves each time the direction turns.
+        Dim listState As Boolean = mErrMan.EnableList
+        Dim repState As Boolean = Me.RepMan.Enabled
+        mErrMan.EnableList = False 'Disable the error list
+        Me.RepMan.Enabled = False  'Disable the reportlist
         Do
-            ' Each pass runs the full area calculation with the report and error list as the
-            ' caller left them.
             Av = CalcVentArea(pred, Vessel)
-            ' The loop has no iteration limit. It ends only when the area matches Ae within
-            ' 0.0001.
+            ' The loop ends when the area matches Ae within 0.0001, when pred has passed pStart
+            ' or pEnd, or when the step no longer changes pred.
             If Math.Abs(Av - Ae) < 0.0001 Then Exit Do 'Endbedingung hohe Anzahl an Iterationen verhindert große Rechenzeiten
             If Av > Ae Then
+                If pred > pEnd Then Exit Do
                 pred += dA
                 If Increment = False Then dA = dA / 2
                 Increment = True
             Else
+                If pred < pStart Then Exit Do
                 pred -= dA
                 If Increment = True Then dA = dA / 2
                 Increment = False
             End If
-        Loop
+        Loop Until pred + dA = pred And pred - dA = pred
+        mErrMan.EnableList = listState
+        Me.RepMan.Enabled = repState
         ' Records an error if the matched pred lies outside 0.1 to 2.
         mErrMan.IsRangeOK(0.1, "<=", pred, "<=", 2, "")
         Return pred

@@ -119,6 +119,7 @@ Public Class NFPA68_18
         ReportVal = mErrMan.EnableList
         ErrManval = RepMan.Enabled
         mRepMan.Enabled = False
+        mErrMan.LastCalkOk = True
         Ber = Me.CalcFlameLength(predmax, Vessel)
         mErrMan.EnableList = ReportVal
         RepMan.Enabled = ErrManval
@@ -243,9 +244,8 @@ Public Class NFPA68_18
         'Report aus
         RepMan.Enabled = False
 
-        mErrMan.IsRangeOK(vessel.Reliefs(0).VentDuct.Length, "=", 0, , , My.NFPA68_18Resources.cmNFPA68_18.sCFR_NoVentDuct)
-
         erg = alpha * DLF * predmax * Me.CalcVentArea(predmax, vessel)
+        mErrMan.IsRangeOK(vessel.Reliefs(0).VentDuct.Length, "=", 0, , , My.NFPA68_18Resources.cmNFPA68_18.sCFR_NoVentDuct)
         mErrMan.EnableList = ReportVal
         RepMan.Enabled = ErrManval
         '//////////////////////////////////////////////////////////////////////////////////////////////////////   
@@ -600,6 +600,8 @@ Public Class NFPA68_18
                     ' the relief.
                     Av2 = Av1 * fsh * (1 + 0.05 * ((vessel.Reliefs(0).Inertia) ^ 0.6) * Math.Sqrt(Ws * lambda) / ((vessel.ReliefCount) ^ 0.3) / (vessel.Volume) / ((predmax) ^ 0.2))
                 End If
+            Else
+                Av2 = Av1
             End If
 
             mRepMan.WriteValue("ReportText", " A<sub>v2</sub> = " + System.Math.Round(Av2, 2).ToString + " m² <br>%ReportText%")
@@ -838,7 +840,7 @@ Public Class NFPA68_18
             End If
 
             'InertiaEffect
-            mRepMan.WriteValue("ReportText", My.NFPA68_18Resources.cmNFPA68_18.sCVA_PanelInertiaMInfo + Math.Round(vessel.Reliefs(0).Inertia, 2).ToString + " kg/m² &le; 40 kg/m² <br>%ReportText%")
+            mRepMan.WriteValue("ReportText", My.NFPA68_18Resources.cmNFPA68_18.sCVA_PanelInertiaMInfo + Math.Round(vessel.Reliefs(0).Inertia, 2).ToString + If(vessel.Reliefs(0).Inertia <= 40, " kg/m² &le; 40 kg/m² <br>%ReportText%", " kg/m² &gt; 40 kg/m² <br>%ReportText%"))
             If vessel.Reliefs(0).Inertia <= 40 Then
                 mRepMan.WriteValue("ReportText", My.NFPA68_18Resources.cmNFPA68_18.sCVA_PanelInertiaTestInfo + "<br>%ReportText%")
                 '40kg
@@ -867,6 +869,7 @@ Public Class NFPA68_18
             Else 'Falls InertiaEff > 40
                 mRepMan.WriteValue("ReportText", My.NFPA68_18Resources.cmNFPA68_18.sCVA_PanelInertiaToHighInfo + "<br> A<sub>v3</sub> = A<sub>v2</sub> <br>%ReportText%")
                 mErrMan.IsRangeOK(1, "<", 0, , , My.NFPA68_18Resources.cmNFPA68_18.sCVA_PanelInertiaToHighInfo)
+                Av3 = Av2
                 mRepMan.WriteValue("ReportText", " A<sub>v4</sub> = " + System.Math.Round(Av4, 2).ToString + " m² <br>%ReportText%")
             End If
 
@@ -974,8 +977,9 @@ Weiter:
     ''' <summary>
     ''' Finds predmax for a given area by stepping. A computed area above Ae raises predmax, one
     ''' below lowers it, and the 0.2 bar step is halved each time the direction reverses. It starts
-    ''' at 1.25616 bar and stops when the area is within 0.0001 m² of Ae; there is no step limit.
-    ''' The result is checked against 0.1 to 2 bar only afterwards.
+    ''' at 1.25616 bar and stops when the area is within 0.0001 m² of Ae, when predmax would move
+    ''' further beyond pStart or pEnd, or when the step no longer changes it. Report and error list
+    ''' are off during the search. The result is checked against 0.1 to 2 bar only afterwards.
     ''' </summary>
     Public Function CalcPredFromAe(ByVal Ae As Double, ByVal Vessel As melnedorEnclosure, Optional ByVal pStart As Double = 0.1, Optional ByVal pEnd As Double = 2.0) As Double Implements ICalcMethod.CalcPredFromAe
 
@@ -983,22 +987,30 @@ Weiter:
         Dim GuessDelta As Double = 0.2
         Dim ActArea As Double
         Dim Sign As Boolean = True
+        Dim ListVal As Boolean = mErrMan.EnableList
+        Dim RepVal As Boolean = RepMan.Enabled
+        mErrMan.EnableList = False
+        RepMan.Enabled = False
 
         Do
             ActArea = Me.CalcVentArea(GuessPred, Vessel)
             If Math.Abs(ActArea - Ae) < 0.0001 Then Exit Do
             If ActArea > Ae Then
+                If GuessPred > pEnd Then Exit Do
                 GuessPred = GuessPred + GuessDelta
                 ' Sign holds the previous direction, True meaning raised. CBool(0) is False and
                 ' CBool(1) is True, so the step halves only when the direction flips.
                 If CBool(Sign) = CBool(0) Then GuessDelta = GuessDelta / 2
                 Sign = True
             Else
+                If GuessPred < pStart Then Exit Do
                 GuessPred = GuessPred - GuessDelta
                 If CBool(Sign) = CBool(1) Then GuessDelta = GuessDelta / 2
                 Sign = False
             End If
-        Loop Until CBool(Math.Abs(ActArea - Ae) < 0.0001)
+        Loop Until GuessPred + GuessDelta = GuessPred And GuessPred - GuessDelta = GuessPred
+        mErrMan.EnableList = ListVal
+        RepMan.Enabled = RepVal
         mErrMan.IsRangeOK(0.1, "<=", GuessPred, "<=", 2.0)
         Return GuessPred
     End Function

@@ -195,17 +195,20 @@ Public Class VDI3673_Juli1995
 
                 Else 'Elongated Vessel
 
-                    ' Cancel returns an empty string and CDec then throws. Cancel or non-numeric
-                    ' input therefore leaves L3 at zero, and the loop only ends once L3 is
-                    ' positive.
+                    ' The prompt repeats until L3 is positive. Cancel or an empty entry ends it
+                    ' with L3 not positive, which is recorded as an error; other text that CDec
+                    ' cannot convert throws and is discarded.
                     Do
-                        If vessel.L3 = 0 Then
+                        If Not vessel.L3 > 0 Then
+                            Dim sL3 As String = InputBox(My.VDI95Resources.cmVDI95.sCVA_L3Missing, My.VDI95Resources.cmVDI95.sCVA_L3MissingTitle)
+                            If sL3 = "" Then Exit Do
                             Try
-                                vessel.L3 = CDec(InputBox(My.VDI95Resources.cmVDI95.sCVA_L3Missing, My.VDI95Resources.cmVDI95.sCVA_L3MissingTitle))
+                                vessel.L3 = CDec(sL3)
                             Catch
                             End Try
                         End If
                     Loop Until vessel.L3 > 0
+                    mErrMan.IsRangeOK(0, "<", vessel.L3, "", 0, My.VDI95Resources.cmVDI95.sCVA_L3Missing)
                     mErrMan.IsRangeOK(5, "<=", vessel.Volume, "<=", 10000, My.VDI95Resources.cmVDI95.sCVA_inV)
                     mErrMan.IsRangeOK(0, "<", vessel.Reliefs(0).Pstat, "<=", 0.1, My.VDI95Resources.cmVDI95.sCVAin_Pstat)
                     mErrMan.IsRangeOK(0.1, "<=", predmax, "<=", 2, My.VDI95Resources.cmVDI95.sCVA_inPredMax)
@@ -677,24 +680,30 @@ Public Class VDI3673_Juli1995
     Public Function CalcPredFromAe(ByVal Ae As Double, ByVal Vessel As dortaRa.melnedorEnclosure, Optional ByVal pStart As Double = 0.1, Optional ByVal pEnd As Double = 2) As Double Implements ICalcMethod.CalcPredFromAe
         ' This is a step search with no iteration cap. Because a larger area means a lower
         ' predmax, predmax is raised when the computed area is too big. The step halves on every
-        ' change of direction, and the loop ends only when the area matches within 0.0001 m².
+        ' change of direction, and the loop ends when the area matches within 0.0001 m², when
+        ' predmax has left pStart to pEnd, or when the step no longer changes predmax.
         Dim pPredMax As Double = 1.25616
         Dim pInc As Double = 0.2
         Dim pAe As Double
         Dim pIncUp As Boolean = True
+        Dim pIsList As Boolean = mErrMan.EnableList
+        Dim pIsWriteProt As Boolean = RepMan.Enabled
+        ' The iterations write no range errors or report lines; only the result is checked below.
+        mErrMan.EnableList = False
+        RepMan.Enabled = False
         Do
-            ' Every iteration runs CalcVentArea's range checks and report writes with the flags as
-            ' the caller left them.
             pAe = CalcVentArea(pPredMax, Vessel)
             If System.Math.Abs(pAe - Ae) < 0.0001 Then
                 Exit Do
             ElseIf pAe > Ae Then
+                If pPredMax > pEnd Or pPredMax + pInc = pPredMax Then Exit Do
                 pPredMax += pInc
                 If Not pIncUp Then
                     pInc = pInc / 2
                 End If
                 pIncUp = True
             Else
+                If pPredMax < pStart Or pPredMax - pInc = pPredMax Then Exit Do
                 pPredMax -= pInc
                 If pIncUp Then
                     pInc = pInc / 2
@@ -702,6 +711,8 @@ Public Class VDI3673_Juli1995
                 pIncUp = False
             End If
         Loop
+        mErrMan.EnableList = pIsList
+        RepMan.Enabled = pIsWriteProt
         mErrMan.IsRangeOK(0.1, "<=", pPredMax, "<=", 2, "", 0, Nothing)
         Return pPredMax
     End Function
@@ -730,13 +741,12 @@ Public Class VDI3673_Juli1995
         ' The arrays have 101 slots for the points from dR to 5·dR in 100 steps.
         ReDim r(100)
         ReDim pextr(100)
-        pCounter = 0
-        For r1 As Double = dR To dRmax Step (dRmax - dR) / 100
+        For pCounter = 0 To 100
+            Dim r1 As Double = dR + pCounter * (dRmax - dR) / 100
             r(pCounter) = r1
             ' At r = dR the pressure equals Pext,max. At 5·dR it falls to (1/5)^1.5 ≈ 8.9 % of it.
             pextr(pCounter) = dPextMax * (dR / r1) ^ 1.5
-            pCounter += 1
-        Next r1
+        Next pCounter
         Return 1
     End Function
     ''' <summary>

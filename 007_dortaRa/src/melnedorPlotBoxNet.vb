@@ -259,11 +259,11 @@ Public Class melnedorPlotBoxNet
     Private mPicBottom As Integer
     Public Sub New()
         InitializeComponent()
-        ' The margins come from pic's designer layout. Each setter runs the resize handler while
-        ' later margins are still 0; the last call leaves the final layout.
-        PicTop = pic.Location.Y
-        PicLeft = pic.Location.X
-        PicRight = Me.Width - pic.Left - pic.Width
+        ' The margins come from pic's designer layout. They are all read before the last setter
+        ' runs the resize handler.
+        mPicTop = pic.Location.Y
+        mPicLeft = pic.Location.X
+        mPicRight = Me.Width - pic.Left - pic.Width
         PicBottom = Me.Height - pic.Top - pic.Height
         ' Both spans start at zero, so BoundChanged returns early until data or a zoom sets real
         ' bounds.
@@ -388,6 +388,10 @@ Public Class melnedorPlotBoxNet
                 py0 = ZoomRect.Y + ZoomRect.Height
                 py1 = 0 - py1
             End If
+            If px1 = 0 OrElse py1 = 0 Then
+                Me.Invalidate()
+                Exit Sub
+            End If
             ZoomRect.X = px0
             ZoomRect.Y = py0
             ZoomRect.Width = px1
@@ -426,6 +430,8 @@ Public Class melnedorPlotBoxNet
         yLast = e.Y
         ZoomRect.X = xLast
         ZoomRect.Y = yLast
+        ZoomRect.Width = 0
+        ZoomRect.Height = 0
         If e.Button = MouseButtons.Left Then
             bPanView = True
             If bZoomView Then
@@ -498,6 +504,7 @@ Public Class melnedorPlotBoxNet
         pic.Visible = False
         PaintOnBMP(bmp, False)
         e.Graphics.DrawImage(bmp, 0, 0)
+        bmp.Dispose()
     End Sub
 
     Private Sub PaintOnBMP(ByVal bmp As Bitmap, Optional ByVal bSW As Boolean = False)
@@ -509,8 +516,10 @@ Public Class melnedorPlotBoxNet
         ' white instead of the control and plot colours; curve colours are unchanged.
         Dim g As Graphics = Graphics.FromImage(bmp)
         Try
-            Dim f As New Font(Font.FontFamily, 13)
-            pic.Font = f
+            If pic.Font.Size <> 13 OrElse pic.Font.Name <> Font.Name Then
+                Dim f As New Font(Font.FontFamily, 13)
+                pic.Font = f
+            End If
             If Not bSW Then
                 g.Clear(Me.BackColor)
             Else
@@ -560,14 +569,16 @@ Public Class melnedorPlotBoxNet
                             p.DrawSize = DrawSize
                             ' The circle is centred on the point. CInt rounds half to even, so
                             ' DrawSize 1 gives an offset of 0 and DrawSize 3 an offset of 2.
-                            g.DrawEllipse(New Pen(p.Color, p.DrawSize), tp.X - CInt(p.DrawSize / 2), tp.Y - CInt(p.DrawSize / 2), p.DrawSize, p.DrawSize)
-                            If ConnectPoints Then
-                                If count > 1 Then
-                                    g.DrawLine(New Pen(p.Color, p.DrawSize), tp.X, tp.Y, px, py)
+                            Using pen As New Pen(p.Color, p.DrawSize)
+                                g.DrawEllipse(pen, tp.X - CInt(p.DrawSize / 2), tp.Y - CInt(p.DrawSize / 2), p.DrawSize, p.DrawSize)
+                                If ConnectPoints Then
+                                    If count > 1 Then
+                                        g.DrawLine(pen, tp.X, tp.Y, px, py)
+                                    End If
+                                    px = tp.X
+                                    py = tp.Y
                                 End If
-                                px = tp.X
-                                py = tp.Y
-                            End If
+                            End Using
                         Next
                     End If
                 Next
@@ -581,7 +592,8 @@ Public Class melnedorPlotBoxNet
             For Each ta As TextAnnotation In TextAnnotations
                 Dim p As New System.Drawing.Point
                 p = T(ta.xLocation, ta.yLocation)
-                p.X = p.X + (x0 + mPicLeft)
+                p.X = p.X + pic.Left
+                p.Y = p.Y + pic.Top
                 g.DrawString(ta.Text, Me.Font, New System.Drawing.SolidBrush(ta.Color), CSng(p.X), CSng(p.Y))
             Next
 
@@ -659,14 +671,14 @@ Public Class melnedorPlotBoxNet
                     If FixAxesOnScreen Then
                         px0 = 0
                         px1 = pic.ClientRectangle.Width
-                        g.DrawLine(New Pen(System.Drawing.Brushes.Black, 1), px0 + pic.Left, CInt(pyAx), CInt(pic.Left + px1), CInt(pyAx))
+                        g.DrawLine(New Pen(System.Drawing.Brushes.Black, 1), px0 + pic.Left, CInt(pic.Top + pyAx), CInt(pic.Left + px1), CInt(pic.Top + pyAx))
                         py0 = 0
                         py1 = pic.ClientRectangle.Height
                         g.DrawLine(New Pen(System.Drawing.Brushes.Black, 1), CInt(pxAx + pic.Left), CInt(pic.Top + py0), CInt(pxAx + pic.Left), CInt(pic.Top + py1))
                     Else
                         px0 = 0
                         px1 = pic.ClientRectangle.Width
-                        g.DrawLine(New Pen(Brushes.Black, 1), px0 + pic.Left, CInt(T(xAx, yAx).Y), CInt(px1 + pic.Left), CInt(T(xAx, yAx).Y))
+                        g.DrawLine(New Pen(Brushes.Black, 1), px0 + pic.Left, CInt(pic.Top + T(xAx, yAx).Y), CInt(px1 + pic.Left), CInt(pic.Top + T(xAx, yAx).Y))
                         py0 = 0
                         py1 = pic.ClientRectangle.Height
                         g.DrawLine(New Pen(Brushes.Black, 1), CInt(pic.Left + T(xAx, yAx).X), CInt(pic.Top + py0), CInt(pic.Left + T(xAx, yAx).X), CInt(pic.Top + py1))
@@ -691,15 +703,15 @@ Public Class melnedorPlotBoxNet
                         If ShowGrid Then
                             g.DrawLine(New Pen(System.Drawing.Brushes.Gray, 1), px + pic.Left, CInt(pic.Top), CInt(px + pic.Left), CInt(pic.Top + pic.Height))
                         End If
-                        g.DrawLine(New Pen(System.Drawing.Brushes.Black, 1), px + pic.Left, CInt(pyAx - 5), CInt(px + pic.Left), CInt(pyAx + 5))
-                        g.DrawString(CStr(i * dx * xPrefix), Me.Font, System.Drawing.Brushes.Black, CSng(px + pic.Left), CSng(pyAx + 5))
+                        g.DrawLine(New Pen(System.Drawing.Brushes.Black, 1), px + pic.Left, CInt(pic.Top + pyAx - 5), CInt(px + pic.Left), CInt(pic.Top + pyAx + 5))
+                        g.DrawString(CStr(i * dx * xPrefix), Me.Font, System.Drawing.Brushes.Black, CSng(px + pic.Left), CSng(pic.Top + pyAx + 5))
                     Else
                         px = CInt(xScale * i * dx + px0)
                         If ShowGrid Then
                             g.DrawLine(New Pen(System.Drawing.Brushes.Black, 1), px + pic.Left, CInt(pic.Top), CInt(px + pic.Left), CInt(pic.Top + pic.Height))
                         End If
-                        g.DrawLine(New Pen(Brushes.Black, 1), CInt(px + pic.Left), CInt(T(xAx, yAx).Y - 5), CInt(px + pic.Left), CInt(T(xAx, yAx).Y + 5))
-                        g.DrawString(CStr(i * dx * xPrefix), Me.Font, Brushes.Black, CInt(px + pic.Left), CInt(T(xAx, yAx).Y + 5))
+                        g.DrawLine(New Pen(Brushes.Black, 1), CInt(px + pic.Left), CInt(pic.Top + T(xAx, yAx).Y - 5), CInt(px + pic.Left), CInt(pic.Top + T(xAx, yAx).Y + 5))
+                        g.DrawString(CStr(i * dx * xPrefix), Me.Font, Brushes.Black, CInt(px + pic.Left), CInt(pic.Top + T(xAx, yAx).Y + 5))
                     End If
                 Next
 
@@ -768,6 +780,8 @@ Public Class melnedorPlotBoxNet
                 g.DrawRectangle(System.Drawing.Pens.Black, px0, py0, px1, py1)
             End If
         Catch ex As Exception
+        Finally
+            g.Dispose()
         End Try
     End Sub
     ''' <summary>
@@ -823,6 +837,11 @@ Public Class melnedorPlotBoxNet
     Public Sub Clear()
         TextAnnotations.Clear()
         Curves.Clear()
+        If PlotcheckBoxes IsNot Nothing Then
+            For Each cb As PlotChecker In PlotcheckBoxes
+                If cb IsNot Nothing Then cb.Dispose()
+            Next
+        End If
         ' The one-slot array holds Nothing, and the next NewCurve overwrites slot 0 through ReDim
         ' Preserve.
         ReDim PlotcheckBoxes(0)
@@ -831,9 +850,11 @@ Public Class melnedorPlotBoxNet
         Me.Controls.Clear()
     End Sub
     Friend Sub AddCurve(ByVal c As Curve)
-        ' Drawing and auto fit look up PlotcheckBoxes at each curve's index, and this method adds
-        ' no entry there.
+        ' Drawing and auto fit look up PlotcheckBoxes at each curve's index, so this method adds
+        ' a checked entry there.
         Curves.Add(c)
+        ReDim Preserve PlotcheckBoxes(Curves.Count - 1)
+        PlotcheckBoxes(Curves.Count - 1) = New PlotChecker With {.Checked = True}
     End Sub
     Public Sub NewCurve(ByVal Name As String)
         Dim c As New Curve()
@@ -903,6 +924,7 @@ Public Class melnedorPlotBoxNet
             If x < x0 Then x0 = x
             If y > y1 Then y1 = y
             If y < y0 Then y0 = y
+            ZoomBox = New ZoomView
             ZoomBox.X0 = x0
             ZoomBox.Y0 = y0
             ZoomBox.X1 = x1
@@ -1254,24 +1276,31 @@ Public Class melnedorPlotBoxNet
     Public Sub SaveGFX2File(ByVal sFileName As String)
         Dim g As Graphics = Me.CreateGraphics
         Dim bmp As New System.Drawing.Bitmap(Me.Width, Me.Height, g)
+        g.Dispose()
         Me.PaintOnBMP(bmp)
         ' Saved as JPEG whatever extension the file name has.
         bmp.Save(sFileName, System.Drawing.Imaging.ImageFormat.Jpeg)
+        bmp.Dispose()
     End Sub
     Public Sub SaveGFX2FileSW(ByVal sFileName As String)
         Dim g As Graphics = Me.CreateGraphics
         Dim bmp As New System.Drawing.Bitmap(Me.Width, Me.Height, g)
+        g.Dispose()
         Me.PaintOnBMP(bmp, True)
         bmp.Save(sFileName, System.Drawing.Imaging.ImageFormat.Jpeg)
+        bmp.Dispose()
     End Sub
     Public Function ImageToBase64() As String
         Dim g As Graphics = Me.CreateGraphics
         Dim bmp As New System.Drawing.Bitmap(Me.Width, Me.Height, g)
+        g.Dispose()
         Me.PaintOnBMP(bmp, False)
         If Not (bmp Is Nothing) Then
             Dim ImgC As New ImageConverter
             ' InsertLineBreaks breaks the Base64 text every 76 characters.
-            Return System.Convert.ToBase64String(ImgC.ConvertTo(bmp, GetType(Byte())), Base64FormattingOptions.InsertLineBreaks)
+            Dim s As String = System.Convert.ToBase64String(ImgC.ConvertTo(bmp, GetType(Byte())), Base64FormattingOptions.InsertLineBreaks)
+            bmp.Dispose()
+            Return s
         Else
             Return String.Empty
         End If
@@ -1279,10 +1308,13 @@ Public Class melnedorPlotBoxNet
     Public Function ImageToBase64SW() As String
         Dim g As Graphics = Me.CreateGraphics
         Dim bmp As New System.Drawing.Bitmap(Me.Width, Me.Height, g)
+        g.Dispose()
         Me.PaintOnBMP(bmp, True)
         If Not (bmp Is Nothing) Then
             Dim ImgC As New ImageConverter
-            Return System.Convert.ToBase64String(ImgC.ConvertTo(bmp, GetType(Byte())), Base64FormattingOptions.InsertLineBreaks)
+            Dim s As String = System.Convert.ToBase64String(ImgC.ConvertTo(bmp, GetType(Byte())), Base64FormattingOptions.InsertLineBreaks)
+            bmp.Dispose()
+            Return s
         Else
             Return String.Empty
         End If
@@ -1291,6 +1323,7 @@ Public Class melnedorPlotBoxNet
         'ByteArray mit Bitmap nur erst "Memory" und dann Stream
         Dim g As Graphics = Me.CreateGraphics
         Dim bmp As New System.Drawing.Bitmap(Me.Width, Me.Height, g)
+        g.Dispose()
         Me.PaintOnBMP(bmp)
         Dim msTemp As New System.IO.MemoryStream
         Dim ms As New System.IO.MemoryStream
@@ -1312,6 +1345,7 @@ Public Class melnedorPlotBoxNet
         'ByteArray mit Bitmap nur erst "Memory" und dann Stream
         Dim g As Graphics = Me.CreateGraphics
         Dim bmp As New System.Drawing.Bitmap(Me.Width, Me.Height, g)
+        g.Dispose()
         Me.PaintOnBMP(bmp, True)
         Dim msTemp As New System.IO.MemoryStream
         Dim ms As New System.IO.MemoryStream

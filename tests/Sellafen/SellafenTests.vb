@@ -261,7 +261,10 @@ Public Class SellafenTests
             Click(frm.btnTrajectory)
             Dim low As Double = frm.ptbFlyDistance.Value
             Assert.True(low > 0)
-            Assert.Equal(2 * low, frm.ptbFlySaveDistance.Value, 2)
+            ' both are rounded from the furthest point of the plotted trajectory
+            Dim furthest As Double = VentRuleTests.Points(frm.plotTrajectory).Max(Function(p) p.X)
+            Assert.Equal(Math.Round(furthest, 2), low, 2)
+            Assert.Equal(Math.Round(2 * furthest, 2), frm.ptbFlySaveDistance.Value, 2)
             frm.tabSteps.SelectedTab = frm.tabFly
             Enter(frm.ptbFlyStartHeight, 10)
             Assert.True(frm.ptbFlyDistance.Value > low)
@@ -439,6 +442,16 @@ Public Class SellafenTests
             Assert.Equal(0.3, frm.ptxPstat.Value)
             Assert.Equal(0.3, DocumentOf(frm).Enclosure.Reliefs(0).Pstat)
         End Using
+    End Sub
+
+    <Fact>
+    Public Sub SmallVesselGetsItsVentArea()
+        ' 10 m³ at L/D 1: the search starts from the EN 14491 area, as the vent-area tab starts it,
+        ' and ends below it
+        Dim vessel As New dortaRa.melnedorEnclosure With {.Volume = 10, .HzuD = 1, .ReliefCount = 1, .Ae = 0.37}
+        Dim area As Double
+        Assert.Empty(ModalAnswer.Answering(Sub() area = New cmSELLAFEN().CalcVentArea(0.5, vessel), DialogResult.OK))
+        Assert.InRange(area, 0.3, 0.37)
     End Sub
 
     <Fact>
