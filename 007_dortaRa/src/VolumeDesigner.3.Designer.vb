@@ -1,4 +1,0 @@
-Partial Class VolumeDesigner
-    Inherits System.Windows.Forms.UserControl
-
-End Class
