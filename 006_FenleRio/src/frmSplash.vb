@@ -27,11 +27,11 @@ Public NotInheritable Class frmSplash
     End Sub
 
     Private Sub lnkUpdateInfo_click(sender As Object, e As LinkLabelLinkClickedEventArgs) Handles lnkUpdateInfo.LinkClicked
-        Dim forklink As String = frmSelraDor.sMELNEDORServerURL + frmSelraDor.sInfoServerDE
+        Dim infoLink As String = frmSelraDor.sMELNEDORServerURL + frmSelraDor.sInfoServerDE
         ' Only a UI culture starting with "en" gets the English page. Every other culture keeps
         ' the German one.
-        If dortaRa.Language.GetUICulture().Substring(0, 2).ToLower = "en" Then forklink = frmSelraDor.sMELNEDORServerURL + frmSelraDor.sInfoServerEN
-        Process.Start(forklink)
+        If dortaRa.Language.GetUICulture().Substring(0, 2).ToLower = "en" Then infoLink = frmSelraDor.sMELNEDORServerURL + frmSelraDor.sInfoServerEN
+        Process.Start(infoLink)
     End Sub
 
     Private Sub lnkMELNEDORHomePage_LinkClicked(sender As Object, e As LinkLabelLinkClickedEventArgs) Handles lnkMELNEDORHomePage.LinkClicked
