@@ -71,14 +71,14 @@ Public Class NFPA68_13
     ''' gives 24 m.
     ''' </summary>
     Public Function CalcFlameLength(ByVal predmax As Double, ByVal Vessel As melnedorEnclosure) As Double Implements ICalcMethod.CalcFlameLength
-        Dim asd As Double = 0
+        Dim D As Double = 0
 
         If Vessel.Dust.IsGas Then '-----------------------------------------------------------------------------------------------------------------
             'D = 3.1*(V/n)^0.402
             'Seite85 VDI3673
-            asd = 3.1 * Pow(Vessel.Volume / Vessel.ReliefCount, 0.402)
+            D = 3.1 * Pow(Vessel.Volume / Vessel.ReliefCount, 0.402)
             mRepMan.WriteValue("ReportText", "D = 3.1 · (V/n)<sup>0.402</sup> <br>%ReportText%")
-            mRepMan.WriteValue("ReportText", "D = " + System.Math.Round(asd, 2).ToString + " m<br>%ReportText%")
+            mRepMan.WriteValue("ReportText", "D = " + System.Math.Round(D, 2).ToString + " m<br>%ReportText%")
         Else '--------------------Dust------------------------------------------------------------------------------------------------------------
             'D = 8*(V/n)^(1/3)
             'VDI<- S.89 => 3.4.2.2   3.9
@@ -86,13 +86,13 @@ Public Class NFPA68_13
 
             Dim k As Integer = 8
 
-            asd = k * Pow(Vessel.Volume / Vessel.ReliefCount, (1 / 3))
+            D = k * Pow(Vessel.Volume / Vessel.ReliefCount, (1 / 3))
             mRepMan.WriteValue("ReportText", "D = k · (V/n)<sup>1/3</sup> <br>%ReportText%")
             mRepMan.WriteValue("ReportText", "k = " + System.Math.Round(k, 2).ToString + " <br>%ReportText%")
             mRepMan.WriteValue("ReportText", "n = " + System.Math.Round(Vessel.ReliefCount, 2).ToString + " <br>%ReportText%")
-            mRepMan.WriteValue("ReportText", "D = " + System.Math.Round(asd, 2).ToString + " m<br>%ReportText%")
+            mRepMan.WriteValue("ReportText", "D = " + System.Math.Round(D, 2).ToString + " m<br>%ReportText%")
         End If
-        Return asd
+        Return D
     End Function
 
     'Flame width is not given by this edition
@@ -251,12 +251,12 @@ Public Class NFPA68_13
         If vessel.Dust.IsGas Then
             mErrMan.IsRangeOK(vessel.HzuD, "<=", 5, , , My.NFPA68_13Resources.cmNFPA68_13.sCVA_GasHzuDError)
             mRepMan.WriteValue("ReportText", My.NFPA68_13Resources.cmNFPA68_13.sCVA_Gas + "<br>%ReportText%")
-            Dim asd As String = My.NFPA68_13Resources.cmNFPA68_13.sCVA_C2
-            asd = asd.Replace("%GasName%", vessel.Dust.Name)
+            Dim sMsg As String = My.NFPA68_13Resources.cmNFPA68_13.sCVA_C2
+            sMsg = sMsg.Replace("%GasName%", vessel.Dust.Name)
             ' A missing S_u, Ai or γ_b writes a warning and returns 0 through the Weiter label,
             ' since VB labels ignore case.
             If vessel.Dust.BurnVelocity <= 0 Then
-                mErrMan.IsRangeOK(vessel.Dust.BurnVelocity, ">", 0, , , asd)
+                mErrMan.IsRangeOK(vessel.Dust.BurnVelocity, ">", 0, , , sMsg)
                 mRepMan.WriteValue("ReportText", My.NFPA68_13Resources.cmNFPA68_13.sReportWarnNoSu + "<br>%ReportText%")
                 erg = 0
                 GoTo weiter
