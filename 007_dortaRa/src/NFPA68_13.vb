@@ -108,10 +108,10 @@ Public Class NFPA68_13
     Public Function CalcPextMax(ByVal predmax As Double, ByVal Vessel As melnedorEnclosure) As Double Implements ICalcMethod.CalcPextMax
         Dim erg As Double = 0
 
-        Dim ReportVal, ErrManval As Boolean
+        Dim listState, repState As Boolean
         'Errorhandling aus
-        ReportVal = mErrMan.EnableList
-        ErrManval = RepMan.Enabled
+        listState = mErrMan.EnableList
+        repState = RepMan.Enabled
         mErrMan.Pred = predmax
         mErrMan.LastCalkOk = True
         mErrMan.EnableList = False
@@ -123,8 +123,8 @@ Public Class NFPA68_13
 
         erg = 0.2 * predmax * ((Me.CalcVentArea(predmax, Vessel)) ^ 0.1) * ((Vessel.Volume) ^ 0.18)
 
-        mErrMan.EnableList = ReportVal
-        RepMan.Enabled = ErrManval
+        mErrMan.EnableList = listState
+        RepMan.Enabled = repState
         '//////////////////////////////////////////////////////////////////////////////////////////////////////   
         'Bericht schreiben
         mRepMan.WriteValue("ReportText", "p<sub>max,a</sub> = 0.2 · p<sub>red,max</sub> · A<sub>v</sub><sup>0.1</sup> · V<sup>0.18</sup><br>%ReportText%")
@@ -161,11 +161,11 @@ Public Class NFPA68_13
             Alpha = 0.25
         End If
 
-        Dim ReportVal, ErrManval As Boolean
+        Dim listState, repState As Boolean
 
         'Zustand sichern
-        ReportVal = mErrMan.EnableList
-        ErrManval = RepMan.Enabled
+        listState = mErrMan.EnableList
+        repState = RepMan.Enabled
         mErrMan.Pred = predmax
         mErrMan.LastCalkOk = True
 
@@ -181,8 +181,8 @@ Public Class NFPA68_13
         mErrMan.EnableList = False
         RepMan.Enabled = False
         erg = Me.CalcFlameLength(predmax, Vessel) * Alpha
-        mErrMan.EnableList = ReportVal
-        RepMan.Enabled = ErrManval
+        mErrMan.EnableList = listState
+        RepMan.Enabled = repState
         If Not mErrMan.LastCalkOk Then mErrMan.IsRangeOK(1, "=", 0, , , mErrMan.LastError.Description, predmax)
         'Bericht schreiben
         If Alpha = 0.2 Then
@@ -200,11 +200,11 @@ Public Class NFPA68_13
     ''' F_r = 100·DLF·predmax·Av in kN; DLF 1.2, predmax 0.5 and Av 1 m² give 60 kN.
     ''' </summary>
     Public Function CalcRecoilForce(ByVal predmax As Double, ByVal vessel As melnedorEnclosure) As Double Implements ICalcMethod.CalcRecoilForce
-        Dim ReportVal, ErrManval As Boolean
+        Dim listState, repState As Boolean
         Dim erg, alpha, DLF As Double
         'Errorhandling aus
-        ReportVal = mErrMan.EnableList
-        ErrManval = RepMan.Enabled
+        listState = mErrMan.EnableList
+        repState = RepMan.Enabled
         mErrMan.LastCalkOk = True
         alpha = 100
         DLF = vessel.Reliefs(0).DLF
@@ -215,8 +215,8 @@ Public Class NFPA68_13
 
         erg = alpha * DLF * predmax * Me.CalcVentArea(predmax, vessel)
         mErrMan.IsRangeOK(vessel.Reliefs(0).VentDuct.Length, "=", 0, , , My.NFPA68_13Resources.cmNFPA68_13.sCFR_NoVentDuct)
-        mErrMan.EnableList = ReportVal
-        RepMan.Enabled = ErrManval
+        mErrMan.EnableList = listState
+        RepMan.Enabled = repState
         '//////////////////////////////////////////////////////////////////////////////////////////////////////   
         'Bericht schreiben
         mRepMan.WriteValue("ReportText", "F<sub>r</sub> = &alpha; · DLF · A<sub>v</sub> · p<sub>red,max</sub><br>%ReportText%")
@@ -974,11 +974,11 @@ Weiter:
         Dim erg As Double
         mErrMan.IsRangeOK(Vessel.Reliefs(0).VentDuct.Length, "=", 0, , , My.NFPA68_13Resources.cmNFPA68_13.sCRD_NoVentDuct)
 
-        Dim ReportVal, ErrManval As Boolean
+        Dim listState, repState As Boolean
         Dim Av As Double
         'Errorhandling aus
-        ReportVal = mErrMan.EnableList
-        ErrManval = RepMan.Enabled
+        listState = mErrMan.EnableList
+        repState = RepMan.Enabled
         mErrMan.Pred = pred
         mErrMan.LastCalkOk = True
         mErrMan.EnableList = False
@@ -990,8 +990,8 @@ Weiter:
         If Av > 0 Then 'Division durch 0 vermeiden
             erg = 0.0043 * (Vessel.Dust.Pmax / pred) ^ 0.5 * (Vessel.Volume / Av)
         End If
-        mErrMan.EnableList = ReportVal
-        RepMan.Enabled = ErrManval
+        mErrMan.EnableList = listState
+        RepMan.Enabled = repState
 
         'Bericht schreiben
         mRepMan.WriteValue("ReportText", My.NFPA68_13Resources.cmNFPA68_13.sReportF5_4 + "<br>%ReportText%")
@@ -1005,10 +1005,10 @@ Weiter:
     ''' </summary>
     Public Function CalcRecoilImpulse(ByVal pred As Double, ByVal Vessel As melnedorEnclosure) As Double Implements ICalcMethod.CalcRecoilImpulse
         Dim erg, Fr, tf As Double
-        Dim ReportVal, ErrManval As Boolean
+        Dim listState, repState As Boolean
         'Errorhandling aus
-        ReportVal = mErrMan.EnableList
-        ErrManval = RepMan.Enabled
+        listState = mErrMan.EnableList
+        repState = RepMan.Enabled
         mErrMan.Pred = pred
         mErrMan.LastCalkOk = True
         mErrMan.EnableList = False
@@ -1020,8 +1020,8 @@ Weiter:
         mErrMan.LastCalkOk = True
         tf = Me.CalcRecoilDuration(pred, Vessel)
         If Not mErrMan.LastCalkOk Then mErrMan.IsRangeOK(1, "=", 0, , , My.NFPA68_13Resources.cmNFPA68_13.sCRI_tfNotValid)
-        mErrMan.EnableList = ReportVal
-        RepMan.Enabled = ErrManval
+        mErrMan.EnableList = listState
+        RepMan.Enabled = repState
         'Bericht schreiben
         mRepMan.WriteValue("ReportText", "I = 0,52 · F<sub>r</sub> · t<sub>f</sub><br>%ReportText%")
         erg = 0.52 * Fr * tf
