@@ -1086,39 +1086,39 @@ Weiter:
     ''' error. With no crossing, 0.09 is returned instead of the closest match.
     ''' </summary>
     Public Function CalcVentDuctPred(ByVal pbar As Double, ByVal vessel As melnedorEnclosure) As Double Implements ICalcMethod.CalcVentDuctPred
-        Dim diff As Double
-        Dim diffo As Double
-        Dim sngr As Double
+        Dim prevGap As Double
+        Dim gap As Double
+        Dim minEntry As Double
         Dim Anzahlsprung As Double
-        Dim Homer As Double
+        Dim entry As Double
 
 
         GetPPbar(vessel, x, y)
-        ' Starting diff equal to the first difference makes the first product a square, never
+        ' Starting prevGap equal to the first difference makes the first product a square, never
         ' negative. Index 0 therefore counts only on an exact hit.
-        diff = pbar - y(0)
-        diffo = 100
-        ' Starts at 100 so the first entry sets Homer. If every |pbar - y(i)| is 100 or more,
-        ' Homer keeps its default 0.
-        sngr = 100
+        prevGap = pbar - y(0)
+        gap = 100
+        ' Starts at 100 so the first table row sets entry. If every |pbar - y(i)| is 100 or more,
+        ' entry keeps its default 0.
+        minEntry = 100
 
         Anzahlsprung = 0
         For i = 0 To x.Length - 1
-            diffo = pbar - y(i)
-            ' An exact hit gives a product of 0 on both sides, so it is counted once, by the diffo
+            gap = pbar - y(i)
+            ' An exact hit gives a product of 0 on both sides, so it is counted once, by the gap
             ' = 0 test.
-            If diffo * diff < 0 Then Anzahlsprung += 1
-            If diffo = 0 Then Anzahlsprung += 1
-            If Abs(diffo) < sngr Then
-                sngr = Abs(diffo)
-                Homer = x(i)
+            If gap * prevGap < 0 Then Anzahlsprung += 1
+            If gap = 0 Then Anzahlsprung += 1
+            If Abs(gap) < minEntry Then
+                minEntry = Abs(gap)
+                entry = x(i)
             End If
-            diff = diffo
+            prevGap = gap
         Next
         If Anzahlsprung > 1 Then mErrMan.IsRangeOK(0, "=", 1, , , My.VDI02Resources.cmVDI02.sCVDP_MorePPSolutions)
         If Anzahlsprung = 0 Then mErrMan.IsRangeOK(0, "=", 1, , , My.VDI02Resources.cmVDI02.sCVDP_NoPPSolution)
-        If Anzahlsprung = 0 Then Homer = 0.09
-        Return Homer
+        If Anzahlsprung = 0 Then entry = 0.09
+        Return entry
     End Function
 
     ''' <summary>
