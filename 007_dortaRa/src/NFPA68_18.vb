@@ -344,23 +344,23 @@ Public Class NFPA68_18
                 mErrMan.IsRangeOK(Ws, "<", 3, , , My.NFPA68_18Resources.cmNFPA68_18.sCVA_SuToLarge)
                 mErrMan.IsRangeOK(pmax, "<", 10, , , My.NFPA68_18Resources.cmNFPA68_18.sCVA_PmaxToLarge)
 
-                'Wenn Benutzer die Berechnung mit maxAirVel Ignitprim <5 bar will, setzen Halfbar = -1
-                Static Halfbar As Integer = 2
+                'Wenn Benutzer die Berechnung mit maxAirVel Ignitprim <5 bar will, setzen MaxAirVelPriIgLess5Ask = -1
+                Static MaxAirVelPriIgLess5Ask As Integer = 2
                 ' Static locals in an instance method live as long as this object, so the question
                 ' is asked on the first pass of the first gas calculation only. The answer is
                 ' reused by every later call, including each step of CalcPredFromAe. The value 2
                 ' means not asked yet, -1 means Yes and 0 means No.
-                If Halfbar = 2 Then
+                If MaxAirVelPriIgLess5Ask = 2 Then
                     If MsgBoxResult.Yes = (MsgBox(My.NFPA68_18Resources.cmNFPA68_18.sCVA_MaxAirVelPriIgLess5Info, MsgBoxStyle.YesNo)) Then
-                        Halfbar = -1
+                        MaxAirVelPriIgLess5Ask = -1
                         vessel.Dust.maxAirVelPriIgLess5 = True
                     Else
-                        Halfbar = 0
+                        MaxAirVelPriIgLess5Ask = 0
                         vessel.Dust.maxAirVelPriIgLess5 = False
                     End If
                 End If
                 ' Records a range message on every pass unless the user answered Yes.
-                mErrMan.IsRangeOK(Halfbar, "=", -1, , , My.NFPA68_18Resources.cmNFPA68_18.sCVA_MaxAirVelPriIgNotLess5)
+                mErrMan.IsRangeOK(MaxAirVelPriIgLess5Ask, "=", -1, , , My.NFPA68_18Resources.cmNFPA68_18.sCVA_MaxAirVelPriIgNotLess5)
                 '------------------------------------------------------------------
                 'λ1
                 mRepMan.WriteValue("ReportText", My.NFPA68_18Resources.cmNFPA68_18.sReportLambdaInfo + "<br>%ReportText%")
@@ -468,22 +468,23 @@ Public Class NFPA68_18
                     ' Up to 0.5 bar the area is A_v0 = C·A_s/√predmax. Above 0.5 bar the δ form
                     ' below is used.
                     mRepMan.WriteValue("ReportText", My.NFPA68_18Resources.cmNFPA68_18.sReportPredLess05 + "<br>%ReportText%")
-                    ' Same pattern as Halfbar. It is asked only the first time predmax at or below
-                    ' 0.5 bar is reached, and the answer holds for this object from then on.
-                    Static Halfbar2 As Integer = 2
-                    If Halfbar2 = 2 Then
+                    ' Same pattern as MaxAirVelPriIgLess5Ask. It is asked only the first time
+                    ' predmax at or below 0.5 bar is reached, and the answer holds for this object
+                    ' from then on.
+                    Static StoiConzLow10Ask As Integer = 2
+                    If StoiConzLow10Ask = 2 Then
                         If MsgBoxResult.Yes = (MsgBox(My.NFPA68_18Resources.cmNFPA68_18.sReportStoiConzLow10, MsgBoxStyle.YesNo, sMethodName)) Then
-                            Halfbar2 = -1
+                            StoiConzLow10Ask = -1
                             vessel.Dust.StoiConzLow10 = True
                         Else
-                            Halfbar2 = 0
+                            StoiConzLow10Ask = 0
                             vessel.Dust.StoiConzLow10 = False
                         End If
                     End If
-                    ' Halfbar2 is an Integer. With True counted as -1, the bitwise And is nonzero
-                    ' only when pmax < 9 and the answer was Yes (-1). A No leaves 0 and selects
-                    ' the general formula.
-                    If vessel.Dust.Pmax < 9 And Halfbar2 Then
+                    ' StoiConzLow10Ask is an Integer. With True counted as -1, the bitwise And is
+                    ' nonzero only when pmax < 9 and the answer was Yes (-1). A No leaves 0 and
+                    ' selects the general formula.
+                    If vessel.Dust.Pmax < 9 And StoiConzLow10Ask Then
                         mRepMan.WriteValue("ReportText", My.NFPA68_18Resources.cmNFPA68_18.sReportStoiConzLow10Pmax9 + "<br>%ReportText%")
                         mRepMan.WriteValue("ReportText", "C = 0,0223 · &lambda; · S<sub>u</sub> <br>%ReportText%")
                         VentAreaPartVol = 0.0223 * lambda * Ws
