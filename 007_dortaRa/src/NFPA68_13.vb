@@ -238,7 +238,7 @@ Public Class NFPA68_13
         Dim VentAreaPartVol As Double
         Dim VentArea As Double
 
-        Dim ritoop As Double
+        Dim CF1 As Double
         Dim Fraction As Double
 
         Dim Av1 As Double
@@ -486,23 +486,23 @@ Public Class NFPA68_13
 
                 ElseIf predmax > 0.5 Then
                     mRepMan.WriteValue("ReportText", My.NFPA68_13Resources.cmNFPA68_13.sReportPredGreater05 + "<br>%ReportText%")
-                    ' ritoop is ((predmax+1)/(pmax+1))^(1/γ_b). xeri and ritoopg build δ
+                    ' CF1 is ((predmax+1)/(pmax+1))^(1/γ_b). CF2 and CF3 build δ
                     ' (Fraction) from pstat and pmax relative to P0.
-                    ritoop = ((predmax + 1) / (pmax + 1)) ^ (1 / gamma)
+                    CF1 = ((predmax + 1) / (pmax + 1)) ^ (1 / gamma)
 
-                    Dim xeri As Double
-                    xeri = ((pstat + 1) / (pin + 1)) ^ (1 / gamma)
+                    Dim CF2 As Double
+                    CF2 = ((pstat + 1) / (pin + 1)) ^ (1 / gamma)
 
-                    Dim ritoopg As Double
-                    ritoopg = ((pmax + 1) / (pin + 1)) ^ (1 / gamma)
+                    Dim CF3 As Double
+                    CF3 = ((pmax + 1) / (pin + 1)) ^ (1 / gamma)
 
-                    Fraction = (xeri - 1) / (ritoopg - 1)
+                    Fraction = (CF2 - 1) / (CF3 - 1)
                     mRepMan.WriteValue("ReportText", "A<sub>v0</sub> = A<sub>s</sub> · &lambda; · S<sub>u</sub> · &rho;<sub>u</sub> / (G<sub>u</sub> · C<sub>d</sub>) · [1 - ( (p<sub>red</sub> + 1)/(P<sub>max</sub> + 1) )<sup>(1/&gamma;<sub>b</sub>)</sup>] / [( (p<sub>red</sub> + 1)/(P<sub>max</sub> + 1) )<sup>(1/&gamma;<sub>b</sub>)</sup> - &delta;] <br>%ReportText%")
                     mRepMan.WriteValue("ReportText", "&delta; = [( (p<sub>stat</sub> + 1)/(P<sub>0</sub> + 1) )<sup>(1/&gamma;<sub>b</sub>)</sup> -1] / [( (p<sub>max</sub> + 1)/(P<sub>0</sub> + 1) )<sup>(1/&gamma;<sub>b</sub>)</sup> - 1] <br>%ReportText%")
                     Try
-                        ' If ritoop equals Fraction the divisor is 0, and Double division gives
+                        ' If CF1 equals Fraction the divisor is 0, and Double division gives
                         ' Infinity or NaN rather than an exception.
-                        VentArea = vessel.Ai * Ws * rhof * lambda / Gu / Cd * (1 - ritoop) / (ritoop - Fraction)
+                        VentArea = vessel.Ai * Ws * rhof * lambda / Gu / Cd * (1 - CF1) / (CF1 - Fraction)
                     Catch ex As Exception
 
                     End Try
