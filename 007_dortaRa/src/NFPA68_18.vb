@@ -707,27 +707,27 @@ Public Class NFPA68_18
                         Else
                             'Iteration über den Korrekturdruck, größte Entlastungsfläche wird verwendet
                             mRepMan.WriteValue("ReportText", My.NFPA68_18Resources.cmNFPA68_18.sCVA_vep_UseIterat + "<br>%ReportText%")
-                            Dim AvoO As Double = 0
-                            Dim Avomax As Double = 0
+                            Dim Av0 As Double = 0
+                            Dim Av0Max As Double = 0
                             Dim pstato As Double = vessel.P0
-                            Dim alki0 As Double = vessel.P0
-                            Dim stepi As Double = vessel.P0 / 50
+                            Dim pcorrEnd As Double = vessel.P0
+                            Dim pcorrStep As Double = vessel.P0 / 50
                             ' Scans correction pressures from 0 down to P0 in steps of P0/50; the
                             ' step is negative here, so the loop counts down. P0 −0.5 gives 0,
                             ' −0.01 … −0.5. The largest area and its pressure are kept.
-                            For pstati = 0 To alki0 Step stepi
+                            For pstati = 0 To pcorrEnd Step pcorrStep
                                 Pi0 = (1 / 3) * pstati
                                 Pmaxe = (vessel.Dust.Pmax + 1) * (pstati + 1) - 1
                                 PIeff = (predmax - Pi0) / (Pmaxe - Pi0)
 
-                                AvoO = 0.0001 * (1 + 1.54 * ((((vessel.Reliefs(0).Pstat - pstati) / (1 + Pi0))) ^ (4 / 3))) * vessel.Dust.KSt * (vessel.Volume ^ (3 / 4)) * Sqrt(1 / PIeff - 1)
-                                If AvoO > Avomax Then
-                                    Avomax = AvoO
+                                Av0 = 0.0001 * (1 + 1.54 * ((((vessel.Reliefs(0).Pstat - pstati) / (1 + Pi0))) ^ (4 / 3))) * vessel.Dust.KSt * (vessel.Volume ^ (3 / 4)) * Sqrt(1 / PIeff - 1)
+                                If Av0 > Av0Max Then
+                                    Av0Max = Av0
                                     pstato = pstati
                                 End If
 
                             Next
-                            VentArea = Avomax
+                            VentArea = Av0Max
                             Dim PieffBer, PemaxBer, PiBer, PemaxBer2 As String
                             PieffBer = "P<sub>eff</sub> = 1/3·p<sub>corr</sub>"
                             PemaxBer = "P<sup>E</sup><sub>max</sub> = (p<sub>max</sub> + 1)·(p<sub>corr</sub> + 1) -1"
