@@ -859,10 +859,10 @@ Public Class NFPA68_13
 
                 mRepMan.WriteValue("ReportText", My.NFPA68_13Resources.cmNFPA68_13.sCVA_VentDuctCorr + "<br>%ReportText%")
                 mErrMan.IsRangeOK(vessel.Reliefs(0).VentDuct.K, ">=", 1.5, , , My.NFPA68_13Resources.cmNFPA68_13.sCVA_VentDuctKsmall)
-                Dim bb As Double
+                Dim stepWidth As Double
                 ' Solves A_vf = Av4·(1 + 1.18·E1^0.8·E2^0.4)·√(K/1.5), where E1 and E2 depend on
                 ' A_vf itself. It steps A_vf up from Av4, starting with a 0.1 m² step.
-                bb = 0.1        'Startschrittweite
+                stepWidth = 0.1        'Startschrittweite
                 Dim CheckUp As Boolean = True
                 Dim K0 = 1.5    'referenz K0
                 Al = Av4
@@ -872,7 +872,7 @@ Public Class NFPA68_13
                 'Round up?
                 CheckUp = (AlCorr > Al)
                 While True
-                    Al = Al + bb
+                    Al = Al + stepWidth
                     'Anpassung Calcs
                     E1 = Al * vessel.Reliefs(0).VentDuct.Length / vessel.Volume
                     E2 = (10 ^ 4) * Al / ((1 + 1.54 * (vessel.Reliefs(0).Pstat ^ (4 / 3))) * vessel.Dust.KSt * (vessel.Volume) ^ (3 / 4))
@@ -880,20 +880,20 @@ Public Class NFPA68_13
 
                     'Schrittweite halbieren
                     If (CheckUp) And (Al > AlCorr) Then
-                        ' After an overshoot, bb is halved and Al moves back by twice the new bb,
-                        ' i.e. one full old step. The next pass retries from the last point with
-                        ' half the step.
-                        bb = bb / 2
-                        Al = Al - (2 * bb)
+                        ' After an overshoot, stepWidth is halved and Al moves back by twice the new
+                        ' stepWidth, i.e. one full old step. The next pass retries from the last point
+                        ' with half the step.
+                        stepWidth = stepWidth / 2
+                        Al = Al - (2 * stepWidth)
                     End If
                     If (Not CheckUp) And (Al < AlCorr) Then
-                        bb = bb / 2
-                        Al = Al - (2 * bb)
+                        stepWidth = stepWidth / 2
+                        Al = Al - (2 * stepWidth)
                     End If
 
                     ' Halving 0.1 reaches exactly 0 only by underflow, after roughly a thousand
                     ' halvings. This ends the loop if the rounded values never meet.
-                    If bb = 0 Then Exit While
+                    If stepWidth = 0 Then Exit While
 
                     ' Stops when Al and AlCorr agree to 4 decimals. If AlCorr grows past 50·Av4,
                     ' an error is recorded and the area is set to 0.
