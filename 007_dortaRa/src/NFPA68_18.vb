@@ -999,14 +999,14 @@ Weiter:
             If ActArea > Ae Then
                 If GuessPred > pEnd Then Exit Do
                 GuessPred = GuessPred + GuessDelta
-                ' Sign holds the previous direction, True meaning raised. CBool(0) is False and
-                ' CBool(1) is True, so the step halves only when the direction flips.
-                If CBool(Sign) = CBool(0) Then GuessDelta = GuessDelta / 2
+                ' Sign holds the previous direction, True meaning raised, so the step halves only
+                ' when the direction flips.
+                If Sign = False Then GuessDelta = GuessDelta / 2
                 Sign = True
             Else
                 If GuessPred < pStart Then Exit Do
                 GuessPred = GuessPred - GuessDelta
-                If CBool(Sign) = CBool(1) Then GuessDelta = GuessDelta / 2
+                If Sign = True Then GuessDelta = GuessDelta / 2
                 Sign = False
             End If
         Loop Until GuessPred + GuessDelta = GuessPred And GuessPred - GuessDelta = GuessPred
