@@ -387,7 +387,7 @@ Public Class NFPA68_18
                 Dim Av As Double
                 ' Equivalent circular diameter D_v = 2·√(A/π); an area of 0.785 m² gives 1 m. On
                 ' the first pass VentArea is still 0, and 1 m is used instead.
-                Av = 2 * Math.Sqrt(VentArea / (3.141592653589793115997963468544185161590576171875))
+                Av = 2 * Math.Sqrt(VentArea / Math.PI)
                 If Av = 0 Then
                     Av = 1
                 End If
