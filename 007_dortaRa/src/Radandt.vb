@@ -364,8 +364,8 @@ Public Class Radandt
         Dim l As Double
         Dim Res As Double
         Dim l_tmp As Double
-        Dim rep_enable As Boolean
-        Dim check_enable As Boolean
+        Dim list_enabled As Boolean
+        Dim report_enabled As Boolean
 
         F12 = 4.564 * Pow(predmax, -0.37)
         mRepMan.WriteValue("ReportText", My.VDI02Resources.cmVDI02.sReportF12 + " = " + Round(F12, 2).ToString + " m <br>%ReportText%")
@@ -399,10 +399,9 @@ Public Class Radandt
         l_tmp = vessel.Reliefs(0).VentDuct.Length
         vessel.Reliefs(0).VentDuct.Length = 0.0#
 
-        ' rep_enable holds the error-list flag and check_enable the report flag. Each goes back to
-        ' its own setting after the nested call.
-        rep_enable = mErrMan.EnableList
-        check_enable = RepMan.Enabled
+        ' Both flags go back to their own settings after the nested call.
+        list_enabled = mErrMan.EnableList
+        report_enabled = RepMan.Enabled
         Dim ok_checks As Boolean = mErrMan.LastCalkOk
 
         mErrMan.LastCalkOk = True
@@ -415,8 +414,8 @@ Public Class Radandt
         ' With l = 0, c1 reduces to predmax and c2 to 1.023·predmax^0.981.
         c2 = (0.0586 * l + 1.023) * Pow(predmax, (0.981 - 0.01907 * l))
 
-        mErrMan.EnableList = rep_enable
-        RepMan.Enabled = check_enable
+        mErrMan.EnableList = list_enabled
+        RepMan.Enabled = report_enabled
         mErrMan.LastCalkOk = mErrMan.LastCalkOk AndAlso ok_checks
 
 
