@@ -371,8 +371,8 @@ Public Class VDI3673_Juli1995
         ' The nested CalcVentArea call runs with error listing and report output switched off and
         ' restored afterwards. Without that it would add its own range messages and formula lines
         ' to the report.
-        Dim pIsList As Boolean = mErrMan.EnableList
-        Dim pIsWriteProt As Boolean = RepMan.Enabled
+        Dim pListEnabled As Boolean = mErrMan.EnableList
+        Dim pRepEnabled As Boolean = RepMan.Enabled
         mErrMan.Pred = predmax
         mErrMan.LastCalkOk = True
         mErrMan.EnableList = False
@@ -382,8 +382,8 @@ Public Class VDI3673_Juli1995
         pPeMax = 0.2 * predmax * CalcVentArea(predmax, Vessel) ^ 0.1 * Vessel.Volume ^ 0.18
         ' Both flags must be restored before the lines below, or this method's own report lines
         ' would be dropped as well.
-        mErrMan.EnableList = pIsList
-        RepMan.Enabled = pIsWriteProt
+        mErrMan.EnableList = pListEnabled
+        RepMan.Enabled = pRepEnabled
         mRepMan.WriteValue("ReportText", My.VDI95Resources.cmVDI95.sReportF14 & "<br>%ReportText%")
 
         mRepMan.WriteValue("ReportText", " p<sub>max,a</sub> = " & CStr(Round(pPeMax, 2)) & " bar <br>%ReportText%")
@@ -412,15 +412,15 @@ Public Class VDI3673_Juli1995
         mErrMan.IsRangeOK(predmax, "<=", 1, "", 0, My.VDI95Resources.cmVDI95.sCPE_pred)
         mErrMan.IsRangeOK(Vessel.Dust.Pmax, "<=", 9, "", 0, My.VDI95Resources.cmVDI95.sCPE_pmax)
         mErrMan.IsRangeOK(Vessel.Dust.KSt, "<=", 200, "", 0, My.VDI95Resources.cmVDI95.sCPE_KSt)
-        Dim pIsList As Boolean = mErrMan.EnableList
-        Dim pIsWriteProt As Boolean = RepMan.Enabled
+        Dim pListEnabled As Boolean = mErrMan.EnableList
+        Dim pRepEnabled As Boolean = RepMan.Enabled
         mErrMan.Pred = predmax
         mErrMan.LastCalkOk = True
         mErrMan.EnableList = False
         RepMan.Enabled = False
         Dim pPeMaxDistance As Double = 0.25 * CalcFlameLength(predmax, Vessel)
-        mErrMan.EnableList = pIsList
-        RepMan.Enabled = pIsWriteProt
+        mErrMan.EnableList = pListEnabled
+        RepMan.Enabled = pRepEnabled
         mRepMan.WriteValue("ReportText", "R<sub>S</sub> = &frac14·L<sub>F,H</sub> <br>%ReportText%")
         mRepMan.WriteValue("ReportText", " R<sub>S</sub> = " & CStr(Round(pPeMaxDistance, 2)) & " m <br>%ReportText%")
         If Not mErrMan.LastCalkOk Then
@@ -442,16 +442,16 @@ Public Class VDI3673_Juli1995
     ''' <remarks></remarks>
     Public Function CalcRecoilForce(ByVal predmax As Double, ByVal vessel As dortaRa.melnedorEnclosure) As Double Implements dortaRa.ICalcMethod.CalcRecoilForce
 
-        Dim pIsList As Boolean = mErrMan.EnableList
-        Dim pIsWriteProt As Boolean = RepMan.Enabled
+        Dim pListEnabled As Boolean = mErrMan.EnableList
+        Dim pRepEnabled As Boolean = RepMan.Enabled
         mErrMan.LastCalkOk = True
         Dim pAlpha As Double = 119
         mErrMan.EnableList = False
         RepMan.Enabled = False
         ' Example: predmax = 0.5 and A = 0.49 m² give ≈ 29.4 kN.
         Dim pFReMax As Double = pAlpha * predmax * CalcVentArea(predmax, vessel)
-        mErrMan.EnableList = pIsList
-        RepMan.Enabled = pIsWriteProt
+        mErrMan.EnableList = pListEnabled
+        RepMan.Enabled = pRepEnabled
         mRepMan.WriteValue("ReportText", My.VDI95Resources.cmVDI95.sReportF16 & "<br>%ReportText%")
         mRepMan.WriteValue("ReportText", "&alpha; = 119<br>%ReportText%")
         mRepMan.WriteValue("ReportText", " F<sub>R,max</sub> = " & CStr(Round(pFReMax, 2)) & " kN <br>%ReportText%")
@@ -473,16 +473,16 @@ Public Class VDI3673_Juli1995
     ''' <returns>Recoil duration in s. Error-Value: = 0 in case of any failure.</returns>
     ''' <remarks></remarks>
     Public Function CalcRecoilDuration(ByVal predmax As Double, ByVal Vessel As dortaRa.melnedorEnclosure) As Double Implements dortaRa.ICalcMethod.CalcRecoilDuration
-        Dim pIsList As Boolean = mErrMan.EnableList
-        Dim pIsWriteProt As Boolean = RepMan.Enabled
+        Dim pListEnabled As Boolean = mErrMan.EnableList
+        Dim pRepEnabled As Boolean = RepMan.Enabled
         mErrMan.LastCalkOk = True
         mErrMan.EnableList = False
         RepMan.Enabled = False
         ' A zero vent area makes this division return infinity. Example: KSt = 200, V = 10,
         ' predmax = 0.5 and A = 0.49 give ≈ 0.81 s.
         Dim ptD As Double = 0.0001 * Vessel.Dust.KSt * Vessel.Volume / predmax / CalcVentArea(predmax, Vessel)
-        mErrMan.EnableList = pIsList
-        RepMan.Enabled = pIsWriteProt
+        mErrMan.EnableList = pListEnabled
+        RepMan.Enabled = pRepEnabled
         mRepMan.WriteValue("ReportText", My.VDI95Resources.cmVDI95.sReportF17 & "<br>%ReportText%")
         mRepMan.WriteValue("ReportText", " t<sub>D</sub> = " & CStr(Round(ptD, 2)) & " s <br>%ReportText%")
 
@@ -505,8 +505,8 @@ Public Class VDI3673_Juli1995
     ''' <remarks></remarks>
     Public Function CalcRecoilImpulse(ByVal predmax As Double, ByVal Vessel As dortaRa.melnedorEnclosure) As Double Implements dortaRa.ICalcMethod.CalcRecoilImpulse
 
-        Dim pIsList As Boolean = mErrMan.EnableList
-        Dim pIsWriteProt As Boolean = RepMan.Enabled
+        Dim pListEnabled As Boolean = mErrMan.EnableList
+        Dim pRepEnabled As Boolean = RepMan.Enabled
         mErrMan.LastCalkOk = True
         mErrMan.EnableList = False
         RepMan.Enabled = False
@@ -516,8 +516,8 @@ Public Class VDI3673_Juli1995
         Dim pFReMax As Double = CalcRecoilForce(predmax, Vessel)
         ' Example: 29.4 kN and 0.81 s give ≈ 12.4 kN·s.
         Dim pIReMax As Double = 0.52 * pFReMax * ptD
-        mErrMan.EnableList = pIsList
-        RepMan.Enabled = pIsWriteProt
+        mErrMan.EnableList = pListEnabled
+        RepMan.Enabled = pRepEnabled
 
         mRepMan.WriteValue("ReportText", My.VDI95Resources.cmVDI95.sReportF18 & "<br>%ReportText%")
         mRepMan.WriteValue("ReportText", " I = " & CStr(Round(pIReMax, 2)) & " kN·s <br>%ReportText%")
@@ -686,8 +686,8 @@ Public Class VDI3673_Juli1995
         Dim pInc As Double = 0.2
         Dim pAe As Double
         Dim pIncUp As Boolean = True
-        Dim pIsList As Boolean = mErrMan.EnableList
-        Dim pIsWriteProt As Boolean = RepMan.Enabled
+        Dim pListEnabled As Boolean = mErrMan.EnableList
+        Dim pRepEnabled As Boolean = RepMan.Enabled
         ' The iterations write no range errors or report lines; only the result is checked below.
         mErrMan.EnableList = False
         RepMan.Enabled = False
@@ -711,8 +711,8 @@ Public Class VDI3673_Juli1995
                 pIncUp = False
             End If
         Loop
-        mErrMan.EnableList = pIsList
-        RepMan.Enabled = pIsWriteProt
+        mErrMan.EnableList = pListEnabled
+        RepMan.Enabled = pRepEnabled
         mErrMan.IsRangeOK(0.1, "<=", pPredMax, "<=", 2, "", 0, Nothing)
         Return pPredMax
     End Function
