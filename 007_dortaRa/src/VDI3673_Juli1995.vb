@@ -548,7 +548,6 @@ Public Class VDI3673_Juli1995
         ' itself is never negative, so that point only counts when it is an exact zero.
         Dim pValuel As Double = pbar - y(0)
         Dim pValuer As Double = 100
-        Dim pDiff As Double = 100
         Dim pVentP As Double
         Dim pVentPDiff As Double = 100
         Dim pCounter As Double = 0
