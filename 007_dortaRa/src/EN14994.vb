@@ -66,7 +66,7 @@ Public Class EN14994
     Public Function CalcVentArea(ByVal predmax As Double, ByVal Vessel As melnedorEnclosure) As Double Implements ICalcMethod.CalcVentArea
 
         Dim PredOrg As Double
-        Dim xPredMax As Double
+        Dim VentArea As Double
         Dim DP As Double
         Dim Av As Double
         Dim VentIntensitaet As Double
@@ -168,16 +168,16 @@ Public Class EN14994
 
             ' Example: KSt 100, predmax 0.5, pstat 0.1, V 10 gives (0.1265·2 - 0.0567)·0.5^-0.5817
             ' = 0.294, times 10^(2/3) = 4.64, so A ≈ 1.36 m². The pstat term vanishes at 0.1.
-            xPredMax = ((0.1265 * Math.Log10(Vessel.Dust.KSt) - 0.0567) * predmax ^ (-0.5817) + 0.1754 * predmax ^ (-0.5722) * (Vessel.Reliefs(0).Pstat - 0.1)) * (Vessel.Volume) ^ (2 / 3)
+            VentArea = ((0.1265 * Math.Log10(Vessel.Dust.KSt) - 0.0567) * predmax ^ (-0.5817) + 0.1754 * predmax ^ (-0.5722) * (Vessel.Reliefs(0).Pstat - 0.1)) * (Vessel.Volume) ^ (2 / 3)
 
             'Ausgabe des berechneten Flächenelemtes
-            mRepMan.WriteValue("ReportText", "A = " & Math.Round(xPredMax, 2).ToString & " m²<br>%ReportText%")
+            mRepMan.WriteValue("ReportText", "A = " & Math.Round(VentArea, 2).ToString & " m²<br>%ReportText%")
 
 
             'Einrechnung eines vorhandenen Trägheitselmentes in die Entlastungsfläche
             If Vessel.Reliefs(0).Ef <> 1 And Vessel.Reliefs(0).Ef <> 0 Then
-                Av = xPredMax / Vessel.Reliefs(0).Ef
-                xPredMax = Av
+                Av = VentArea / Vessel.Reliefs(0).Ef
+                VentArea = Av
                 'Ausgabe von Ef und Av
                 mRepMan.WriteValue("ReportText", "E<sub>f</sub> = " & Math.Round(Vessel.Reliefs(0).Ef, 2).ToString & "<br>%ReportText%")
                 mRepMan.WriteValue("ReportText", "A<sub>v</sub> = A/E<sub>f</sub> = " & Math.Round(Av, 2).ToString & " m²<br>%ReportText%")
@@ -209,7 +209,7 @@ Public Class EN14994
                 Try
                     ' Preset to 0.01 m² so that an exception still leaves a finite, nonzero area
                     ' for the K ratio below.
-                    xPredMax = 0.01
+                    VentArea = 0.01
                     ' predmax equal to pstat makes this term infinite, and a lower value makes it
                     ' negative.
                     VentIntensitaet = 0.023 * (Vessel.Dust.BurnVelocity / 100) ^ 2 * Vessel.Acs * Vessel.Reliefs(0).Inertia * Vessel.HzuD ^ (1 / 3) / (predmax - Vessel.Reliefs(0).Pstat) / (Vessel.Volume) ^ (1 / 3)
@@ -220,34 +220,34 @@ Public Class EN14994
                         Av = 0.015 * Vessel.x / Vessel.D * Vessel.Acs / (predmax - 0.15)
                     End If
                     ' The larger of the two required areas governs.
-                    xPredMax = Math.Max(VentIntensitaet, Av)
+                    VentArea = Math.Max(VentIntensitaet, Av)
                 Catch
                 End Try
 
-                mRepMan.WriteValue("ReportText", "A = " & Math.Round(xPredMax, 2).ToString & " m²<br>%ReportText%")
-                mRepMan.WriteValue("ReportText", "K = A<sub>cs</sub>/A = %K%".Replace("%K%", Math.Round(Vessel.Acs / xPredMax, 2)) & "<br>%ReportText%")
+                mRepMan.WriteValue("ReportText", "A = " & Math.Round(VentArea, 2).ToString & " m²<br>%ReportText%")
+                mRepMan.WriteValue("ReportText", "K = A<sub>cs</sub>/A = %K%".Replace("%K%", Math.Round(Vessel.Acs / VentArea, 2)) & "<br>%ReportText%")
 
 
                 ' Solves the intensity equation back for pressure. When the intensity term
                 ' governs, p_red,1 equals predmax. Otherwise it is lower.
-                DP = Vessel.Reliefs(0).Pstat + 0.023 * (Vessel.Dust.BurnVelocity / 100) ^ 2 * Vessel.Acs / xPredMax * Vessel.Reliefs(0).Inertia * Vessel.HzuD ^ (1 / 3) / (Vessel.Volume) ^ (1 / 3)
+                DP = Vessel.Reliefs(0).Pstat + 0.023 * (Vessel.Dust.BurnVelocity / 100) ^ 2 * Vessel.Acs / VentArea * Vessel.Reliefs(0).Inertia * Vessel.HzuD ^ (1 / 3) / (Vessel.Volume) ^ (1 / 3)
                 mRepMan.WriteValue("ReportText", "p<sub>red,1</sub> = p<sub>stat</sub>+(0,023·S<sub>u</sub><sup>2</sup>·K·M·(L/D)<sup>1/3</sup>)·V<sup>-1/3</sup> = %pred1% bar".Replace("%pred1%", Math.Round(DP, 2).ToString) & "<br>%ReportText%")
 
 
                 ' Same back-substitution for the second term. p_red,2 equals predmax exactly when
                 ' this term set the area.
                 If Vessel.Reliefs(0).Pstat <= 0.06 Then
-                    Av = 0.015 * Vessel.x / Vessel.D * Vessel.Acs / xPredMax
+                    Av = 0.015 * Vessel.x / Vessel.D * Vessel.Acs / VentArea
                     mRepMan.WriteValue("ReportText", "p<sub>red,2</sub> = 0,015·K·x/D = %pred2% bar".Replace("%pred2%", Math.Round(Av, 2)) & "<br>%ReportText%")
 
                 Else
-                    Av = 0.015 * Vessel.x / Vessel.D * Vessel.Acs / xPredMax + 0.15
+                    Av = 0.015 * Vessel.x / Vessel.D * Vessel.Acs / VentArea + 0.15
                     mRepMan.WriteValue("ReportText", "p<sub>red,2</sub> = 0,15 + 0,015·K·x/D = %pred2% bar".Replace("%pred2%", Math.Round(Av, 2)) & "<br>%ReportText%")
 
                 End If
 
                 'Ausgabe der Fläche
-                mRepMan.WriteValue("ReportText", "A = " & Math.Round(xPredMax, 2).ToString & " m²<br>%ReportText%")
+                mRepMan.WriteValue("ReportText", "A = " & Math.Round(VentArea, 2).ToString & " m²<br>%ReportText%")
 
 
             ElseIf Vessel.VentingMethod = enVentingMethod.AlongVenting Then
@@ -264,32 +264,32 @@ Public Class EN14994
                 mErrMan.IsRangeOK(0.5, "<=", Vessel.Reliefs(0).Inertia, "<", 5, My.EN14994Resources.cmEN14994.sCVA_W)
 
                 Try
-                    xPredMax = 0.01
+                    VentArea = 0.01
                     VentIntensitaet = 0.023 * (Vessel.Dust.BurnVelocity / 100) ^ 2 * Vessel.Acs * Vessel.Reliefs(0).Inertia * Vessel.HzuD ^ (1 / 3) / (predmax - Vessel.Reliefs(0).Pstat) / (Vessel.Volume) ^ (1 / 3)
                     Av = 0.07 * Vessel.x / Vessel.D * Vessel.Acs / (predmax - Vessel.Reliefs(0).Pstat)
                     Dim AvError = 0.085 * Vessel.x / Vessel.D * Vessel.Acs / (predmax - Vessel.Reliefs(0).Pstat)
                     ' The largest of the three required areas governs. All three terms need
                     ' predmax above pstat.
-                    xPredMax = Math.Max(Math.Max(VentIntensitaet, Av), AvError)
+                    VentArea = Math.Max(Math.Max(VentIntensitaet, Av), AvError)
                 Catch
                 End Try
 
-                mRepMan.WriteValue("ReportText", "A = " & Math.Round(xPredMax, 2).ToString & " m²<br>%ReportText%")
-                mRepMan.WriteValue("ReportText", "K = A<sub>cs</sub>/A = %K%".Replace("%K%", Math.Round(Vessel.Acs / xPredMax, 2)) & "<br>%ReportText%")
+                mRepMan.WriteValue("ReportText", "A = " & Math.Round(VentArea, 2).ToString & " m²<br>%ReportText%")
+                mRepMan.WriteValue("ReportText", "K = A<sub>cs</sub>/A = %K%".Replace("%K%", Math.Round(Vessel.Acs / VentArea, 2)) & "<br>%ReportText%")
 
 
                 ' Back-substitution as in end venting. The term that set the area reproduces
                 ' predmax.
-                DP = Vessel.Reliefs(0).Pstat + 0.023 * (Vessel.Dust.BurnVelocity / 100) ^ 2 * Vessel.Acs / (xPredMax) * Vessel.Reliefs(0).Inertia * Vessel.HzuD ^ (1 / 3) / (Vessel.Volume) ^ (1 / 3)
-                Av = Vessel.Reliefs(0).Pstat + 0.07 * Vessel.x / Vessel.D * Vessel.Acs / xPredMax
-                Dim AvError1 = Vessel.Reliefs(0).Pstat + 0.085 * Vessel.x / Vessel.D * Vessel.Acs / xPredMax
+                DP = Vessel.Reliefs(0).Pstat + 0.023 * (Vessel.Dust.BurnVelocity / 100) ^ 2 * Vessel.Acs / (VentArea) * Vessel.Reliefs(0).Inertia * Vessel.HzuD ^ (1 / 3) / (Vessel.Volume) ^ (1 / 3)
+                Av = Vessel.Reliefs(0).Pstat + 0.07 * Vessel.x / Vessel.D * Vessel.Acs / VentArea
+                Dim AvError1 = Vessel.Reliefs(0).Pstat + 0.085 * Vessel.x / Vessel.D * Vessel.Acs / VentArea
 
                 mRepMan.WriteValue("ReportText", "p<sub>red,1</sub> = p<sub>stat</sub>+(0,023·S<sub>u</sub><sup>2</sup>·K·M·(L/D)<sup>1/3</sup>)·V<sup>-1/3</sup> = %pred1% bar".Replace("%pred1%", Math.Round(DP, 2).ToString) & "<br>%ReportText%")
                 mRepMan.WriteValue("ReportText", "p<sub>red,2</sub> = p<sub>stat</sub> + 0,070·K·x/D = %pred2% bar".Replace("%pred2%", Math.Round(Av, 2)) & "<br>%ReportText%")
                 mRepMan.WriteValue("ReportText", "p<sub>red,3</sub> = p<sub>stat</sub> + 0,085·K·x/D = %pred2% bar".Replace("%pred2%", Math.Round(AvError1, 2)) & "<br>%ReportText%")
 
                 'Ausgabe der Fläche
-                mRepMan.WriteValue("ReportText", "A = " & Math.Round(xPredMax, 2).ToString & " m²<br>%ReportText%")
+                mRepMan.WriteValue("ReportText", "A = " & Math.Round(VentArea, 2).ToString & " m²<br>%ReportText%")
 
             End If
 
@@ -298,10 +298,10 @@ Public Class EN14994
         End If
 
         ' Non-finite results, for example from KSt or predmax of 0, are returned as 0.
-        If Double.IsNaN(xPredMax) Then xPredMax = 0
-        If Double.IsInfinity(xPredMax) Then xPredMax = 0
+        If Double.IsNaN(VentArea) Then VentArea = 0
+        If Double.IsInfinity(VentArea) Then VentArea = 0
 
-        Return xPredMax
+        Return VentArea
 
     End Function
 
