@@ -643,21 +643,21 @@ Public Class VDI3673_Nov2002
         Dim predmax As Double
         Dim res As Double
         Dim count As Integer
-        Dim ist As Double
+        Dim stepSize As Double
         count = 0
-        ist = 0.001
+        stepSize = 0.001
         If x Is Nothing Then
             ' 1.9/0.001 rounds to 1900, giving indexes 0..1900. That is 1901 points for predmax
             ' 0.1 to 2.0 in steps of 0.001.
-            ReDim x(CInt(1.9 / ist))
-            ReDim y(CInt(1.9 / ist))
+            ReDim x(CInt(1.9 / stepSize))
+            ReDim y(CInt(1.9 / stepSize))
             Do
-                predmax = 0.1 + count * ist
+                predmax = 0.1 + count * stepSize
                 res = CalcVentDuctPbar(predmax, vessel)
                 x(count) = predmax
                 y(count) = res
                 count = count + 1
-            Loop Until count = CInt(1.9 / ist) + 1
+            Loop Until count = CInt(1.9 / stepSize) + 1
         End If
 
         p = x
@@ -674,7 +674,7 @@ Public Class VDI3673_Nov2002
     Public Function CalcPredFromAe(ByVal Ae As Double, ByVal Vessel As melnedorEnclosure, Optional ByVal pStart As Double = 0.1, Optional ByVal pEnd As Double = 2) As Double Implements ICalcMethod.CalcPredFromAe
 
         Dim predStart As Double = Math.Min(Math.Max(1.25616, pStart), pEnd)
-        Dim ist As Double = 0.2
+        Dim stepSize As Double = 0.2
         Dim aeAct As Double
         Dim ascending As Boolean = True
         Dim added As Boolean = True
@@ -691,21 +691,21 @@ Public Class VDI3673_Nov2002
                 Exit Do
             ElseIf aeAct > Ae Then
                 ' Too much area means the pressure is too low, so move up.
-                predStart = predStart + ist
+                predStart = predStart + stepSize
                 If Not added Then
-                    ist = ist / 2
+                    stepSize = stepSize / 2
                 End If
                 added = True
             Else
                 ' Too little area means the pressure is too high, so move down.
-                predStart = predStart - ist
+                predStart = predStart - stepSize
                 If added Then
-                    ist = ist / 2
+                    stepSize = stepSize / 2
                 End If
                 added = False
             End If
 
-        Loop Until predStart < pStart - 2 * ist Or predStart > pEnd + 2 * ist Or predStart + ist = predStart
+        Loop Until predStart < pStart - 2 * stepSize Or predStart > pEnd + 2 * stepSize Or predStart + stepSize = predStart
 
         mErrMan.EnableList = bStoreErrorList
         RepMan.Enabled = bStoreReportEnable
