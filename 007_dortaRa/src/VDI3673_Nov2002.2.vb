@@ -393,7 +393,6 @@ Public Class VDI3673_Nov2002
     Public Function CalcPextR(ByVal predmax As Double, ByVal Vessel As melnedorEnclosure, ByRef r() As Double, ByRef pextr() As Double) As Double Implements ICalcMethod.CalcPextR
 
         Dim Rs, Pmaxa, RF As Double
-        Dim dist, inc As Double
         Dim nr As Integer
         Dim I As Double
 
@@ -516,7 +515,7 @@ Public Class VDI3673_Nov2002
     Public Function CalcVentDuctPred(ByVal pbar As Double, ByVal vessel As melnedorEnclosure) As Double Implements ICalcMethod.CalcVentDuctPred
 
         Dim I As Integer
-        Dim delta1, delta2 As Double
+        Dim delta1 As Double
         Dim lastPP As Double
         Dim count As Double
         Dim result As Double
@@ -526,7 +525,6 @@ Public Class VDI3673_Nov2002
         ' never counts as a sign change.
         lastPP = pbar - y(0)
         delta1 = 100
-        delta2 = 100
         count = 0
         For I = 0 To x.Length - 1
             delta1 = pbar - y(I)
@@ -676,7 +674,6 @@ Public Class VDI3673_Nov2002
         Dim predStart As Double = Math.Min(Math.Max(1.25616, pStart), pEnd)
         Dim stepSize As Double = 0.2
         Dim aeAct As Double
-        Dim ascending As Boolean = True
         Dim added As Boolean = True
         Dim bStoreErrorList As Boolean = mErrMan.EnableList
         Dim bStoreReportEnable As Boolean = RepMan.Enabled
