@@ -355,7 +355,7 @@ Public Class VDI3673_Nov2002
 
     Public Function CalcPextMaxDistance(ByVal predmax As Double, ByVal Vessel As melnedorEnclosure) As Double Implements ICalcMethod.CalcPextMaxDistance
 
-        Dim pmaxa As Double
+        Dim Rs As Double
 
         Dim bStoreErrorList As Boolean
         Dim bStoreReportEnable As Boolean
@@ -369,7 +369,7 @@ Public Class VDI3673_Nov2002
 
         ' Distance of the maximum external pressure is a quarter of the flame length. Example: a
         ' 40 m flame gives 10 m.
-        pmaxa = 0.25 * CalcFlameLength(predmax, Vessel)
+        Rs = 0.25 * CalcFlameLength(predmax, Vessel)
 
         mErrMan.EnableList = bStoreErrorList
         RepMan.Enabled = bStoreReportEnable
@@ -385,9 +385,9 @@ Public Class VDI3673_Nov2002
         mErrMan.IsRangeOK(Vessel.HzuD, "<", 2, "", 0, My.VDI02Resources.cmVDI02.sCPE_LDe, 0, Nothing)
 
         mRepMan.WriteValue("ReportText", "R<sub>S</sub> = &frac14·L<sub>F,H</sub> <br>%ReportText%")
-        mRepMan.WriteValue("ReportText", " R<sub>S</sub> = " & System.Math.Round(pmaxa, 2) & " m <br>%ReportText%")
+        mRepMan.WriteValue("ReportText", " R<sub>S</sub> = " & System.Math.Round(Rs, 2) & " m <br>%ReportText%")
 
-        CalcPextMaxDistance = pmaxa
+        CalcPextMaxDistance = Rs
     End Function
 
     Public Function CalcPextR(ByVal predmax As Double, ByVal Vessel As melnedorEnclosure, ByRef r() As Double, ByRef pextr() As Double) As Double Implements ICalcMethod.CalcPextR
