@@ -379,7 +379,7 @@ Public Class frmUpdater
     '-------------------------------------------------------------------
     Private Sub btnStartUpdate_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnStartUpdate.Click
         Dim updateFileLink = txtUpdateServer.Text
-        Dim bUpdateStatus As String
+        Dim sUpdateStatus As String
 
         lblUpdateInfo.Text = My.Resources.sUpdateRuningInfo
         bUpdateStarted = True
@@ -391,14 +391,14 @@ Public Class frmUpdater
                     If Not UpdateableApp.UpdateVersion = My.Resources.sAppNeedNoUpdate Then
                         If UpdateableApp.UpdateType = enUpdateType.Application Or UpdateableApp.UpdateType = enUpdateType.MainApplication Then
                             Cursor = Cursors.WaitCursor
-                            bUpdateStatus = GetUpdateFileInStartupPath(updateFileLink, UpdateableApp.UpdateLink)
-                            UpdateableApp.UpdateVersion = bUpdateStatus
+                            sUpdateStatus = GetUpdateFileInStartupPath(updateFileLink, UpdateableApp.UpdateLink)
+                            UpdateableApp.UpdateVersion = sUpdateStatus
                             Cursor = Cursors.Default
 
                         ElseIf UpdateableApp.UpdateType = enUpdateType.File Then
                             Cursor = Cursors.WaitCursor
-                            bUpdateStatus = GetUpdateFileInStartupPath(updateFileLink, UpdateableApp.UpdateLink)
-                            UpdateableApp.UpdateVersion = bUpdateStatus
+                            sUpdateStatus = GetUpdateFileInStartupPath(updateFileLink, UpdateableApp.UpdateLink)
+                            UpdateableApp.UpdateVersion = sUpdateStatus
                             Cursor = Cursors.Default
 
                         ElseIf UpdateableApp.UpdateType = enUpdateType.InfoFile Then
@@ -464,7 +464,7 @@ Public Class frmUpdater
     'SUB:GetUpdateFile
     '-------------------------------------------------------------------
     Private Function GetUpdateFile(ByVal updLink As String, ByVal updFile As String) As String
-        Dim bRetStatus As String
+        Dim sRetStatus As String
         Dim fnl As FileStream = Nothing
         Dim WebRequestObject As System.Net.WebResponse = Nothing
 
@@ -506,13 +506,13 @@ Public Class frmUpdater
                 pos += 1
             End While
             fnl.Flush()
-            bRetStatus = My.Resources.sUpdateDownloadedOkInfo
+            sRetStatus = My.Resources.sUpdateDownloadedOkInfo
         Catch Ex As System.Net.WebException
             lblUpdateInfo.Text = "Error"
-            bRetStatus = (CType(Ex, System.Net.WebException)).Message.ToString & vbNewLine
+            sRetStatus = (CType(Ex, System.Net.WebException)).Message.ToString & vbNewLine
             bError = True
         Catch ex As Exception
-            bRetStatus = ex.Message.ToString & vbNewLine
+            sRetStatus = ex.Message.ToString & vbNewLine
             bError = True
         Finally
             If fnl IsNot Nothing Then
@@ -522,8 +522,8 @@ Public Class frmUpdater
                 WebRequestObject.Close()
             End If
         End Try
-        txtLogging.Text = bRetStatus & " : " & updFile.Replace(".dnl", "").Replace("/", "\").Replace("\\", "\") & " " & vbNewLine & txtLogging.Text
-        Return bRetStatus
+        txtLogging.Text = sRetStatus & " : " & updFile.Replace(".dnl", "").Replace("/", "\").Replace("\\", "\") & " " & vbNewLine & txtLogging.Text
+        Return sRetStatus
     End Function
 
     '-------------------------------------------------------------------
