@@ -416,8 +416,6 @@ Public Class frmUpdater
 
             Next
 
-            Dim Apps As New Collection
-
             'Neue Updateinfo in die LocalAppsList schreiben
             For Each UpdatableApp As clsApp In UpdatableApps.Apps
                 For Each LocalApp As clsApp In LinkedApps.Apps
