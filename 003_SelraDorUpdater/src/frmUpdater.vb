@@ -507,10 +507,10 @@ Public Class frmUpdater
             sRetStatus = My.Resources.sUpdateDownloadedOkInfo
         Catch Ex As System.Net.WebException
             lblUpdateInfo.Text = "Error"
-            sRetStatus = (CType(Ex, System.Net.WebException)).Message.ToString & vbNewLine
+            sRetStatus = Ex.Message & vbNewLine
             bError = True
         Catch ex As Exception
-            sRetStatus = ex.Message.ToString & vbNewLine
+            sRetStatus = ex.Message & vbNewLine
             bError = True
         Finally
             If fnl IsNot Nothing Then
