@@ -559,21 +559,21 @@ Public Class frmBEVent
         ' Stays 1 until a check fails, then becomes 0. The multiplication below also makes it 0
         ' when any required input is zero. In both cases the condition before the calculation is
         ' false, so no result, plot or report is produced.
-        Dim bDataError As Decimal = 1
+        Dim DataOk As Decimal = 1
         ' Bucket spacing must be below 0.28 m.
         If System.Convert.ToDouble(aBS) >= 0.28 Then
             MsgBox(My.Resources.s_BS_RangErr)
-            bDataError = 0
+            DataOk = 0
         End If
         Ae = aLA * aLB
 
         If aBA > aLA Then
             MsgBox(My.Resources.s_BALA_RangeErr)
-            bDataError = 0
+            DataOk = 0
         End If
         If aBB > aLB Then
             MsgBox(My.Resources.s_BBLB_RangeErr)
-            bDataError = 0
+            DataOk = 0
         End If
 
         If Ae > 0 And (aBA * aBB) > 0 Then
@@ -583,7 +583,7 @@ Public Class frmBEVent
             FreeArea = System.Convert.ToDouble((Ae - aBA * aBB) / Ae)
             If FreeArea >= 0.6 Then
                 MsgBox(My.Resources.s_FreeArea_RangeErr)
-                bDataError = 0
+                DataOk = 0
             End If
         End If
 
@@ -594,18 +594,18 @@ Public Class frmBEVent
             If chkSideDBL.Checked = True Then
                 If aAH * aAB * 2 < Ae Then
                     MsgBox(My.Resources.s_AeCSA_RangeErr)
-                    bDataError = 0
+                    DataOk = 0
                 End If
             Else
                 If aAB * aAH < Ae Then
                     MsgBox(My.Resources.s_AeCSA_RangeErr)
-                    bDataError = 0
+                    DataOk = 0
                 End If
             End If
 
             If System.Convert.ToDouble(aAH) < 1.5 * System.Convert.ToDouble(aBS) Then
                 MsgBox(My.Resources.s_AHBS_RangeErr)
-                bDataError = 0
+                DataOk = 0
             End If
 
             If chkFront.Checked = True Then
@@ -614,12 +614,12 @@ Public Class frmBEVent
                 ' Example: a 0.25 m vent with a 5 cm border needs at least 0.35 m.
                 If aAB + 2 * CDec(ptbAeBorder.Value) / 100 > aLA Then
                     MsgBox(My.Resources.s_ABLA_RangeErr)
-                    bDataError = 0
+                    DataOk = 0
                 End If
             Else
                 If aAB + 2 * CDec(ptbAeBorder.Value) / 100 > aLB Then
                     MsgBox(My.Resources.s_ABLA_RangeErr)
-                    bDataError = 0
+                    DataOk = 0
                 End If
             End If
 
@@ -631,21 +631,21 @@ Public Class frmBEVent
         AeH = CDec(lblAe.Text)
         ' KSt above 200 and Pmax of 10 bar or more are outside the range of the formula.
         If aKSt > 200 Then
-            bDataError = 0
+            DataOk = 0
             MsgBox(My.Resources.s_KSt_RangeErr)
 
         End If
 
         '--
         If ptbPmax.Value >= 10 Then
-            bDataError = 0
+            DataOk = 0
             MsgBox(My.Resources.s_Pmax_RangeErr)
 
         End If
 
 
         '==========================================================================================
-        bDataError = bDataError * aBS * aKSt * aLA * aLB * aLH * aPm
+        DataOk = DataOk * aBS * aKSt * aLA * aLB * aLH * aPm
         If Ae > 0 Then
             Try
                 ' No vent size was entered, so derive one. The height is 1.5 times the bucket
@@ -666,7 +666,7 @@ Public Class frmBEVent
                             aAH = Ae / aAB
                             If System.Convert.ToDouble(aAH) < 1.5 * System.Convert.ToDouble(aBS) Then
                                 MsgBox(My.Resources.s_AHBS_RangeErr)
-                                bDataError = 0
+                                DataOk = 0
                             End If
                         End If
                     Else
@@ -677,7 +677,7 @@ Public Class frmBEVent
                             If chkSideDBL.Checked Then aAH = aAH / 2
                             If System.Convert.ToDouble(aAH) < 1.5 * System.Convert.ToDouble(aBS) Then
                                 MsgBox(My.Resources.s_AHBS_RangeErr)
-                                bDataError = 0
+                                DataOk = 0
                             End If
                         End If
                     End If
@@ -688,7 +688,7 @@ Public Class frmBEVent
                         If chkSideDBL.Checked Then aAH = aAH / 2
                         If System.Convert.ToDouble(aAH) < 1.5 * System.Convert.ToDouble(aBS) Then
                             MsgBox(My.Resources.s_AHBS_RangeErr)
-                            bDataError = 0
+                            DataOk = 0
                         End If
 
                     Else
@@ -701,12 +701,12 @@ Public Class frmBEVent
                         If chkFront.Checked Then
                             If aAB + 2 * CDec(ptbAeBorder.Value) / 100 > aLA Then
                                 MsgBox(My.Resources.s_ABLA_RangeErr)
-                                bDataError = 0
+                                DataOk = 0
                             End If
                         Else
                             If aAB + 2 * CDec(ptbAeBorder.Value) / 100 > aLB Then
                                 MsgBox(My.Resources.s_ABLA_RangeErr)
-                                bDataError = 0
+                                DataOk = 0
                             End If
                         End If
 
@@ -735,7 +735,7 @@ Public Class frmBEVent
         '
         '   Berechnung und Zeichnung
         '
-        If bDataError * aBS * aKSt * aLA * aLB * aLH * aPm <> 0 Then
+        If DataOk * aBS * aKSt * aLA * aLB * aLH * aPm <> 0 Then
             Dim Spr As Decimal = 1
             ' Plastic buckets scale Pred by 1.2 below KSt 100, 1.35 up to 150 and 1.5 up to 200.
             ' KSt above 200 has already failed validation. Metal buckets keep the factor 1.
