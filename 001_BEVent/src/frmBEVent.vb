@@ -233,7 +233,7 @@ Public Class frmBEVent
             ptbLH.Value = .LH
 
             ' A stored value of 0 selects the head-boot-leg layout.
-            If .VentingType = 0 Then
+            If .VentingType = BEVent.enVentingType.HeadBootLeg Then
                 rbHeadBootLeg.Checked = True
             ElseIf .VentingType = BEVent.enVentingType.HeadLeg Then
                 rbHeadLeg.Checked = True
@@ -245,12 +245,12 @@ Public Class frmBEVent
             chkSideDBL.Checked = .DoubleSided
 
             ' A stored value of 0 selects metal buckets.
-            If 0 = .Material Then rbMetal.Checked = True
+            If .Material = BEVent.enBucketMat.Metall Then rbMetal.Checked = True
             If .Material = BEVent.enBucketMat.Plastic Then rbPlastik.Checked = True
 
             If .VentDistance = BEVent.enVentDistance.VD12 Then rbDist12.Checked = True
             ' A stored distance of 0 selects 3 m spacing.
-            If 0 = .VentDistance Then rbDist3.Checked = True
+            If .VentDistance = BEVent.enVentDistance.VD3 Then rbDist3.Checked = True
             If .VentDistance = BEVent.enVentDistance.VD6 Then rbDist6.Checked = True
             If .VentDistance = BEVent.enVentDistance.VDNo Then rbNo.Checked = True
         End With
