@@ -820,7 +820,7 @@ Public Class frmBEVent
             Report.WriteValue("AppName", "BeVent")
             Report.WriteValue("AppVersion", My.Application.Info.Version.ToString())
             ' Line breaks become <br> so a multi-line address keeps its lines in HTML.
-            Report.WriteValue("Address", txtUserAddress.Text.Replace(Chr(13), "").Replace(Chr(10), "<br>"))
+            Report.WriteValue("Address", txtUserAddress.Text.Replace(vbCr, "").Replace(vbLf, "<br>"))
 
             Report.WriteValue("Date", Now.ToString())
             Report.WriteValue("LA", aLA.ToString)
