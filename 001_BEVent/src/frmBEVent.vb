@@ -262,7 +262,7 @@ Public Class frmBEVent
     ''' Guards VentingChanged against re-entry. The handler checks radio buttons and boxes itself,
     ''' and their change events call it again.
     ''' </summary>
-    Dim doing As Boolean
+    Dim bInVentingChanged As Boolean
     ''' <summary>
     ''' behandelt alle Ereignishandler für Änderungen am Layout
     ''' </summary>
@@ -293,8 +293,8 @@ Public Class frmBEVent
              chkSideDBL.CheckedChanged
         ' Nested calls return here, so radio button changes made below do not run this handler
         ' again.
-        If doing Then Return
-        doing = True
+        If bInVentingChanged Then Return
+        bInVentingChanged = True
         DocDirty = True
         '
         ' Abhängigkeit wird automatisch geändert
@@ -426,7 +426,7 @@ Public Class frmBEVent
         Dim MinimumCalc = aBS * aKSt * aPmax * aLA * aLB * aLH * aPm * aBA * aBB
         ' Any zero among the required inputs disables the calculation.
         If MinimumCalc <> 0 Then btnCalc.Enabled = True Else btnCalc.Enabled = False
-        doing = False
+        bInVentingChanged = False
     End Sub
 
 
