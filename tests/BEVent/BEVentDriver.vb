@@ -14,7 +14,10 @@ Public Module BEVentDriver
         GetType(Control).GetMethod("OnValidated", Hidden).Invoke(inner, {EventArgs.Empty})
     End Sub
 
-    ''' <summary>Types the small elevator of the issue (KSt and Pmax stay as the demo locks them).</summary>
+    ''' <summary>
+    ''' Types a small elevator: leg 0.2 x 0.15 m and 10 m high, buckets 0.15 x 0.1 m spaced 0.15 m,
+    ''' burst pressure pm (KSt and Pmax stay as the demo locks them).
+    ''' </summary>
     Public Sub TypeSmallElevator(f As BEVent.frmBEVent, Optional pm As Double = 0.3)
         TypeValue(f.ptbLA, 0.2) : TypeValue(f.ptbLB, 0.15) : TypeValue(f.ptbLH, 10)
         TypeValue(f.ptbBA, 0.15) : TypeValue(f.ptbBB, 0.1) : TypeValue(f.ptbBS, 0.15)

@@ -2,8 +2,8 @@ Imports System.IO
 Imports Xunit
 
 ''' <summary>
-''' The rules the calculation, the layout options and the report rest on, on the small elevator of
-''' the issue (LA 0.2, LB 0.15, LH 10, BA 0.15, BB 0.1, BS 0.15 m, Pm 0.3 bar; demo KSt 123, Pmax 7).
+''' The rules the calculation, the layout options and the report rest on, on a small elevator
+''' (LA 0.2, LB 0.15, LH 10, BA 0.15, BB 0.1, BS 0.15 m, Pm 0.3 bar; demo KSt 123, Pmax 7).
 ''' </summary>
 <Collection("BEVent")>
 Public Class BEVentRuleTests
