@@ -413,7 +413,7 @@ Partial Public Class frmSellafen
                     Exit While
                 End If
                 Schritte = Schritte + 100
-                If Schritte > CType(32766, Long) Then
+                If Schritte > 32766 Then
                     Schritte = 32766
                 End If
                 ReDim Preserve weg(CType(Schritte, Integer))
@@ -446,7 +446,7 @@ Partial Public Class frmSellafen
         My.Application.DoEvents()
 
         MaxLoad = Druckmax
-        ptbRopeLoad.Value = Math.Round(CType(MaxLoad / 1000, Double), 2)
+        ptbRopeLoad.Value = Math.Round(MaxLoad / 1000, 2)
         ' RopesRmPerRope is Rope.Rm × 1000, so dividing by 1000 shows Rope.Rm again.
         lblHingeInfo.Text = Math.Round(MaxLoad / 1000, 2).ToString & " kN / --- kN".Replace("---", Math.Round(RopesRmPerRope / 1000, 2).ToString)
 
@@ -455,16 +455,16 @@ EndOpen:
         ' put load values in color
         If RopesRmPerRope > 2 * TotWeg Then
             lblHingeInfo.BackColor = Color.Green
-            CType(ptbRopesRm, Control).BackColor = Color.Green
-            CType(ptbRopeFBreak, Control).BackColor = Color.Green
+            ptbRopesRm.BackColor = Color.Green
+            ptbRopeFBreak.BackColor = Color.Green
         ElseIf RopesRmPerRope <= TotWeg Then
             lblHingeInfo.BackColor = Color.Red
-            CType(ptbRopesRm, Control).BackColor = Color.Red
-            CType(ptbRopeFBreak, Control).BackColor = Color.Red
+            ptbRopesRm.BackColor = Color.Red
+            ptbRopeFBreak.BackColor = Color.Red
         Else
             lblHingeInfo.BackColor = Color.Yellow
-            CType(ptbRopesRm, Control).BackColor = Color.Yellow
-            CType(ptbRopeFBreak, Control).BackColor = Color.Yellow
+            ptbRopesRm.BackColor = Color.Yellow
+            ptbRopeFBreak.BackColor = Color.Yellow
         End If
 
         If Not tabSteps.Contains(tabProtokoll) Then tabSteps.TabPages.Add(tabProtokoll)
@@ -502,7 +502,7 @@ EndOpen:
         ptxTauZulFactor.Value = CType(My.Settings.TauZulFactor, Double)
         ptxPzulFactor.Value = CType(My.Settings.PzulFactor, Double)
         ptxDFactor.Value = CType(My.Settings.HingeFactorD, Double)
-        txtUserAddress.Text = CType(My.Settings.UserAddress, String)
+        txtUserAddress.Text = My.Settings.UserAddress
         ptbEModulSTD.Value = CType(My.Settings.ElastModul, Double)
         ' Default E-module; ShowDocument replaces it with the rope's own value when that is not 0.
         ptbEMod.Value = ptbEModulSTD.Value
@@ -585,14 +585,14 @@ EndOpen:
             .AddExtension = True
             .CheckFileExists = True
 
-            .DefaultExt = CType(".html", String)
+            .DefaultExt = ".html"
             .Filter = "html|*.html"
             .InitialDirectory = My.Computer.FileSystem.SpecialDirectories.MyDocuments & "\SelraDor\Data"
 
             If .ShowDialog = Windows.Forms.DialogResult.OK Then
                 ' Only the text box changes here; the path reaches the report after the settings
                 ' are saved.
-                txtTemplateReportFile.Text = CType(.FileName, String)
+                txtTemplateReportFile.Text = .FileName
 
             End If
             .CheckFileExists = False
@@ -606,7 +606,7 @@ EndOpen:
             .AddExtension = True
             .OverwritePrompt = True
 
-            .DefaultExt = CType(".html", String)
+            .DefaultExt = ".html"
             .FileName = "SELLAFEN_Report_Temp.html"
             .InitialDirectory = My.Computer.FileSystem.SpecialDirectories.MyDocuments & "\SelraDor\Data"
             .Filter = "*.html|*.html"
