@@ -741,7 +741,7 @@ EndOpen:
                             rbBoltFixInYoke.Checked = True
                         End If
                         ' Build type 0 selects the loose-bolt option.
-                        If .HingeBuildType = 0 Then
+                        If .HingeBuildType = enHingeBuildType.BoltLoose Then
                             rbBoltLoose.Checked = True
                         End If
                         txtHingeCount.Text = .HingeCount.ToString
