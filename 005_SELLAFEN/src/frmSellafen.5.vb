@@ -16,23 +16,21 @@ Partial Public Class frmSellafen
     Public Sub rungkutDeckel(ByVal vessel As melnedorEnclosure)
         Dim Kraefte() As Double
         Dim i As Integer
-        Dim Schrittstart As Double
         Dim Speicher As Long
         Dim Schritte As Long
         Dim StartWeg As Double
-        Dim Abweichung, FallTiefe, Kraftmax As Double
-        Dim TotAbdP, TotWeg, Geschwindigkeit1, Geschwindigkeit2 As Double
+        Dim FallTiefe As Double
+        Dim TotWeg, Geschwindigkeit1, Geschwindigkeit2 As Double
         Dim Druckmax, PAmbient, MassReliefTot As Double
         Dim DRope, LRope, RopesRmPerRope, EModRope, RopeSideA, _
             RopeSideB, RopeLip, KSt, Volume, Pmax, RStat, AreaEncl, NumReliefs, StutzenFl As Double
         Dim RopeCount As Double
         Dim q1, DmDeckel, RopeBreakingLoad As Double
-        Dim mR, rD, cWD, AD, rR, mRD, Rz, ErRope, sigfk1, k, p, A As Double
+        Dim mR, cWD, AD, rR, mRD, Rz, ErRope, A As Double
         Dim C1, C2, C3, C4, C5, C6, C7, C8, C9, C10, C11, C12, C13, C15, C16, C17, C18, C19, C20 As Double
         Dim hp, hp1, hp2, HFD, HFD1, HFD2, mp, mp1, mp2, mpSum, rop, rop1, rop2 As Double
         Dim VD, VD1, VD2, vD1It2, Pkr, Pkr1, Pkr2, FFD, FFD1, FFD2, FFD3 As Double
         Dim mD, mD1, mD1It2, mD2, mDSum As Double
-        Dim Fortschritt As Double
         Dim kr As Boolean
         Dim br As Boolean
         Dim Umkehr As Double
@@ -88,7 +86,6 @@ Partial Public Class frmSellafen
 
         If vessel.Reliefs(0).ReliefType = enReliefType.roundLid Then
             mR = MassReliefTot
-            rD = DmDeckel / 2
             cWD = 1.17
             AD = Math.PI * (DmDeckel / 2) ^ 2
             rR = DRope / 2
@@ -99,12 +96,9 @@ Partial Public Class frmSellafen
             Rz = RopeCount
             ' E Modul
             ErRope = EModRope
-            sigfk1 = vessel.Reliefs(0).Mass / vessel.Reliefs(0).Ae
-            k = (DmDeckel / 2) ^ 2
         End If
         If vessel.Reliefs(0).ReliefType = enReliefType.rectLid Then
             mR = MassReliefTot
-            p = RopeSideA / 2
             If RopeSideA >= RopeSideB Then
                 ' q1 is always long side over short side, so q1 ≥ 1. A square lid gives cWD ≈
                 ' 1.100, a 2:1 lid ≈ 1.148.
@@ -121,8 +115,6 @@ Partial Public Class frmSellafen
             Rz = RopeCount
             ' E Modul
             ErRope = EModRope
-            sigfk1 = vessel.Reliefs(0).Mass / vessel.Reliefs(0).Ae
-            k = (RopeSideA + RopeSideB) / 2
         End If
 
         Speicher = 0
@@ -137,8 +129,6 @@ Partial Public Class frmSellafen
             Speicher += 1
             If cii > 20 Then Exit Sub
         Loop
-
-        Schrittstart = CType((Speicher * Cdst - 5 * 10 ^ -3) * 100, Long) * 10
 
         c = 0
         StartWeg = 0
@@ -356,7 +346,6 @@ Partial Public Class frmSellafen
                         ' rope force below is no longer updated.
                         Umkehr = 1
                         FallTiefe = CType(CType(weg(CType(c - 1, Integer)) * 10 + 0.5, Long) / 10, Double)
-                        Abweichung = (weg(CType(c - 1, Integer)) - LRope) / LRope
                     End If
                 End If
             End If
@@ -375,7 +364,6 @@ Partial Public Class frmSellafen
                 Kraefte(CType(c, Integer)) = ErRope * A / LRope * (StartWeg - LRope)
                 If Umkehr <> 1 Then
                     If Kraefte(CType(c, Integer)) >= Kraefte(CType(c - 1, Integer)) Then
-                        Kraftmax = CType(Kraefte(CType(c, Integer)) / 10 ^ 5 + 0.5, Long) * 100
                         ' TotWeg holds the per-rope force rounded to a whole number: the last
                         ' rising value before the turnaround. The colouring uses it.
                         TotWeg = CType(Kraefte(CType(c, Integer)), Long)
@@ -387,8 +375,6 @@ Partial Public Class frmSellafen
                 ' vStep counts the steps in which the lid moves back, not necessarily consecutive;
                 ' the 301st ends the integration.
                 If weg(CType(c, Integer)) < weg(CType(c - 1, Integer)) Then
-                    cii = c
-                    TotAbdP = CType(((Speicher + cii) * Cdst + 5 * 10 ^ -3) * 100, Long) * 10
                     If vStep >= 300 Then
                         Exit While
                     End If
@@ -396,7 +382,6 @@ Partial Public Class frmSellafen
                 End If
             End If
 
-            Fortschritt = (c + vStep) / (c + 300)
             ' DoEvents lets the form handle input during the long loop, so event handlers can run
             ' in the middle of this method.
             My.Application.DoEvents()
@@ -408,8 +393,6 @@ Partial Public Class frmSellafen
             If c > Schritte Then
                 If Schritte >= 32766 Then
                     MsgBox(My.Resources.sRungKutDeckel_NotEnoughMemory, MsgBoxStyle.Critical, My.Resources.sRungKutDeckel_NEM_Title)
-                    cii = c
-                    TotAbdP = CType(((Speicher + cii) * Cdst + 5 * 10 ^ -3) * 100, Long) * 10
                     Exit While
                 End If
                 Schritte = Schritte + 100
@@ -719,7 +702,6 @@ EndOpen:
             If Not (.Hinge Is Nothing) Then
                 If .Hinge.BoltRm > 0 Then
                     With .Hinge
-                        Dim dMScrewFactor As Double = 1 / .BoltDiameter
                         ptxBoltDiameter.Value = .BoltDiameter
                         For Each item As Object In cmbBoltMaterial.Items
                             If item.ToString = .Material.Name Then
