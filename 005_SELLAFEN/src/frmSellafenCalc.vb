@@ -4,7 +4,7 @@ Partial Public Class frmSellafen
     Inherits System.Windows.Forms.Form
 
     Private Sub Druckverlauf(ByVal Vessel As melnedorEnclosure)
-        Dim Gi, Diameter As Double
+        Dim Gi As Double
         Dim EFaktor As Double
 
         lblPredError.Text = ""
@@ -14,22 +14,14 @@ Partial Public Class frmSellafen
         tabSteps.TabPages.Remove(tabProtokoll)
         tabSteps.TabPages.Remove(tabFly)
 
-        Dim masse As Double = Vessel.Reliefs(0).Mass                'Masse der Klappe inkl. Mehrfache 
-        Dim SideA As Double = Vessel.Reliefs(0).SideA
-        Dim SideB As Double = Vessel.Reliefs(0).SideB
-        Diameter = Vessel.Reliefs(0).Diameter
-        Dim length = Vessel.Reliefs(0).Length
-
         Dim pStat As Double = Vessel.Reliefs(0).Pstat
         If pStat < 0.1 Then pStat = 0.1
 
-        Dim momLklDeckel As Double = Vessel.Reliefs(0).Inertia
         Dim pmax As Double = Vessel.Dust.Pmax
         Dim KSt As Double = Vessel.Dust.KSt
         Dim v As Double = Vessel.Volume
         Dim Hval As Double = Vessel.HzuD
         Dim Ae As Double = Vessel.Ae
-        Dim NAnz As Double = Document.Enclosure.ReliefCount 'Anzahl Klappenflächen
         Dim Ved As Double
         ' The volume in the exponent is capped at 60. For example, v = 100 gives Ved = 60, and v =
         ' 30 gives Ved = 30.
@@ -198,8 +190,6 @@ Partial Public Class frmSellafen
         Dim k1, k2, k3, k4, massenstrom1, massenstrom2, massenstrom4, spaltBreite, radius As Double
         Dim abbruch, geoeffnet As Boolean
         Dim kraftMax As Double
-        Dim ergebnis(0) As Double
-        Dim zeiten(14000) As Double
         Dim winkelGrad(14000) As Double
         Dim winkelBeschl(14000) As Double
         Dim dichte, staubKonz, maxKraft, kraftZentrifugal, kraftGesamt, kraftTangential, zeit, momDeckelMitKlappe, seitenA, seitenB, dpdtFlap, pdruck, pStat, erdbeschl As Double
@@ -252,7 +242,6 @@ Partial Public Class frmSellafen
                     Exit Sub
                 End If
             Loop Until pdruck >= pStat
-            Dim oeffnungsZeit As Double = CLng((i * dt - 0.005) * 100) * 10
             schritt = 0
             punkt = 0
             winkelGeschw = 0
@@ -266,7 +255,6 @@ Partial Public Class frmSellafen
                 abstandKante = length - Diameter
                 laengeDruck = length
                 radius = Diameter / 2
-                Dim radiusQuadrat As Double = (Diameter / 2) ^ 2
                 ' Diameter of the circle with area Ae. For example, Ae = 0.785 m² gives dEq ≈ 1.0
                 ' m.
                 dEq = 2 * Math.Sqrt(Ae / Math.PI)
@@ -286,7 +274,6 @@ Partial Public Class frmSellafen
                 hebelDruck = length - seitenA / 2
                 abstandKante = length - seitenA
                 laengeDruck = length
-                Dim mittlereSeite As Double = (seitenA + seitenB) / 2
             End If
             ' These factors are divided by the hinge inertia, so each moment term below is an
             ' angular acceleration in rad/s².
@@ -300,7 +287,6 @@ Partial Public Class frmSellafen
             Do  'Runge-Kutta-Verfahren
                 If abbruch Then Exit Try
                 zeit = (i + schritt) * dt
-                zeiten(schritt) = zeit
                 pdruck1 = pRed * Math.Exp(-0.5 * ((Math.Abs(zeit - 1.75 * tmax) / wTrim) ^ 2)) * 100000
                 ' Once opened, the flap stays open, so integration continues even after the
                 ' pressure drops below pStat.
@@ -470,7 +456,6 @@ Partial Public Class frmSellafen
                         lagerKraft = kraftTangential + masse * schwerpunktLaenge * omega(CInt(indexBeschlMax))
                     End If
                     lagerKraft = CLng(lagerKraft)
-                    Dim maxKraftKN As Double = maxKraft / 1000
                 End If
                 massenstromMittel = 1 / 3 * (massenstrom1 + massenstrom2 + massenstrom4)
                 dichte -= massenstromMittel * dt / volumen
@@ -482,7 +467,6 @@ Partial Public Class frmSellafen
                 Application.DoEvents()
                 schritt += 1
             Loop Until win * 57.29578 >= 89.5
-            Dim schliessZeit As Double = CLng(((schritt + i) * dt + 0.005) * 100) * 10
         Catch ex As Exception
         End Try
 
