@@ -393,7 +393,7 @@ Partial Public Class frmSellafen
             Dim LastA, Stab, a, sigmaFSaeulen, sigmaFStange, sigmaFGabel, sigma, p, tau, d, dOuter As Double
             Dim sigmaNStange, sigmaNGabel As Double
             Dim A1, F1, av As Double
-            Dim Rm, g, n As Double
+            Dim g, n As Double
 
             SigmaZulStange = CDec(lblSigmaBAzul.Text)
             TauZulBiege = CDec(lblTauMaxZul.Text)
@@ -404,7 +404,6 @@ Partial Public Class frmSellafen
             Stab = Me.ptxHingeB.Value
             d = Me.ptxBoltDiameter.Value
             dOuter = Me.ptxHingeD.Value
-            Rm = Me.ptxChuckFactor.Value
             g = CDec(txtOperationModeFactor.Text)
             n = CDec(txtHingeCount.Text)
 
