@@ -1,5 +1,3 @@
-Imports dortaRa.Units
-Imports dortaRa.Studio
 Imports System.Math
 
 Partial Public Class frmSellafen
