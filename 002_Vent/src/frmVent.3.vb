@@ -1,6 +1,5 @@
 Imports System.Drawing.Imaging
 Imports System.Convert
-Imports VB = Microsoft.VisualBasic
 Imports dortaRa
 Partial Public Class frmVent
     Inherits System.Windows.Forms.Form

@@ -1,7 +1,5 @@
 Option Strict On
 Imports System.Windows.Forms
-Imports melnedor = dortaRa
-Imports SCg = System.Collections.Generic
 Imports dortaRa
 
 Partial Public Class frmSellafen
