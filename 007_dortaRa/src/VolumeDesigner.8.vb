@@ -1,5 +1,4 @@
 Imports System.Resources
-Imports dortaRa.melnedorCalculations
 
 ' This file contains parts of the class VolumeDesigner
 Partial Public Class VolumeDesigner

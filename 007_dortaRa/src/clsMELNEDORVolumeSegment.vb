@@ -1,4 +1,3 @@
-Imports dortaRa.melnedorEnums
 ''' <summary>
 ''' One vessel, filter or cyclone section. Only Cube and Zylinder produce a volume or surface;
 ''' every other SegmentType gives 0 for both.
