@@ -280,15 +280,15 @@ Partial Public Class VolumeDesigner
             End If
         End If
 
-        Dim tcl1 As Decimal
+        Dim envelopeVolume As Decimal
         ' A visible hull radius means a round bag envelope; otherwise it is the rectangular field
         ' over the bag length.
         If Me.ptbRH.Visible Then
-            tcl1 = CDec(Math.PI * fRHull ^ 2 * fL)
+            envelopeVolume = CDec(Math.PI * fRHull ^ 2 * fL)
         Else
-            tcl1 = fl1 * fl2 * fL
+            envelopeVolume = fl1 * fl2 * fL
         End If
-        Me.ptbEnvelopVolume.Value = CDbl(Math.Round(tcl1, 2))
+        Me.ptbEnvelopVolume.Value = CDbl(Math.Round(envelopeVolume, 2))
         Me.ptbFilterVolume.Value = CDbl(Math.Round(fBag, 2))
 
         If Me.rbFilterCube.Checked Then
@@ -331,7 +331,7 @@ Partial Public Class VolumeDesigner
         ' A gap no wider than the bag radius makes the whole envelope count as occupied; wider
         ' gaps count only the bags themselves.
         If fG <= fr Then
-            Vmin = CDbl(tcl1)
+            Vmin = CDbl(envelopeVolume)
         Else
             Vmin = CDbl(fBag)
         End If
@@ -340,7 +340,7 @@ Partial Public Class VolumeDesigner
         If fh * fL > 0 Then
             ' The envelope counts as full when its section matches the housing section to two
             ' decimals.
-            If Math.Round(tcl1 / fL - Vu1 / fh, 2) = 0 Then
+            If Math.Round(envelopeVolume / fL - Vu1 / fh, 2) = 0 Then
                 Me.lblFullEnvelop.Text = (My.Resources.sFullInfo)
                 Me.lblFullEnvelop.ForeColor = Color.Green
             Else
@@ -362,9 +362,9 @@ Partial Public Class VolumeDesigner
 
         If fG <= fr Then
             ' Full filled volume
-            Vu5 = Vu1 + Vu2 - tcl1
+            Vu5 = Vu1 + Vu2 - envelopeVolume
             If fh * fL > 0 Then
-                If Math.Round((tcl1 / fL - Vu1 / fh), 2) = 0 Then
+                If Math.Round((envelopeVolume / fL - Vu1 / fh), 2) = 0 Then
                     ' When the envelope fills the whole section, the bag length is taken off the
                     ' path and the volume is the section times the remaining length. Otherwise the
                     ' full length is used and the envelope volume is subtracted.
@@ -372,7 +372,7 @@ Partial Public Class VolumeDesigner
                     fa_eff = fL_eff * Vu1 / fh
                 Else
                     fL_eff = fsfb + fvs
-                    fa_eff = Vu1 / fh * fL_eff - tcl1
+                    fa_eff = Vu1 / fh * fL_eff - envelopeVolume
                 End If
             End If
         Else
@@ -515,7 +515,7 @@ Partial Public Class VolumeDesigner
                     End If
                 Else
                     If fl2 > 0 Then
-                        fa_eff = CDec(fa_eff - ((fL_eff - (fFb - fl2) / 2) * tcl1) / fl2)
+                        fa_eff = CDec(fa_eff - ((fL_eff - (fFb - fl2) / 2) * envelopeVolume) / fl2)
                     End If
                 End If
             Else
