@@ -324,7 +324,7 @@ Partial Public Class VolumeDesigner
             End If
             ' Clean side is the section over the clean height plus the bag volume. Dirty side is
             ' the gross volume minus the bags.
-            Vu3 = CDec(hr * Vu1 / fh + fBag)
+            Vu3 = hr * Vu1 / fh + fBag
             Vu4 = Vu1 + Vu2 - fBag
         End If
 
@@ -503,19 +503,19 @@ Partial Public Class VolumeDesigner
                 If fG > fr Then
                     If fl2 = 0 Then
                         If fFb > 0 Then
-                            fa_eff = CDec(fa_eff - fBag / fFb * fL_eff)
+                            fa_eff = fa_eff - fBag / fFb * fL_eff
                         End If
                     Else
                         If fl2 > 0 Then
                             ' Subtracts only the part of the bag field inside this path length,
                             ' with the field centred on side B. Example: B=2, field 1.2, path 1
                             ' gives (1 − 0.4)/1.2, half of the field volume.
-                            fa_eff = CDec(fa_eff - ((fL_eff - (fFb - fl2) / 2) * fBag) / fl2)
+                            fa_eff = fa_eff - ((fL_eff - (fFb - fl2) / 2) * fBag) / fl2
                         End If
                     End If
                 Else
                     If fl2 > 0 Then
-                        fa_eff = CDec(fa_eff - ((fL_eff - (fFb - fl2) / 2) * envelopeVolume) / fl2)
+                        fa_eff = fa_eff - ((fL_eff - (fFb - fl2) / 2) * envelopeVolume) / fl2
                     End If
                 End If
             Else
@@ -639,9 +639,9 @@ Partial Public Class VolumeDesigner
         Dim Vca As Double
 
         Try
-            V_cyl = CDec(GetZylFrustumVolume(r, r, h))
-            V_cone = CDec(GetZylFrustumVolume(rr, r, hr))
-            V_Setl = CDec(GetZylFrustumVolume(rd, rs, hs))
+            V_cyl = GetZylFrustumVolume(r, r, h)
+            V_cone = GetZylFrustumVolume(rr, r, hr)
+            V_Setl = GetZylFrustumVolume(rd, rs, hs)
 
             Vca = V_cyl + V_cone + V_Setl
 
@@ -674,10 +674,10 @@ Partial Public Class VolumeDesigner
                 fLD = 1
             End If
 
-            Me.ptbCycloneD.Value = CDbl(Math.Round(de, 2))
-            Me.ptbCycloneV.Value = CDbl(Math.Round(Vca, 2))
-            Me.ptbCycloneL.Value = CDbl(Math.Round(Vfca, 2))
-            Me.ptbCycloneHzuD.Value = CDbl(Math.Round(fLD, 1))
+            Me.ptbCycloneD.Value = Math.Round(de, 2)
+            Me.ptbCycloneV.Value = Math.Round(Vca, 2)
+            Me.ptbCycloneL.Value = Math.Round(Vfca, 2)
+            Me.ptbCycloneHzuD.Value = Math.Round(fLD, 1)
 
             ' Tube venting uses the smaller of the two outlet tube sections, rounded to three
             ' decimals, with the outlet height as duct length.
@@ -689,15 +689,15 @@ Partial Public Class VolumeDesigner
                 Me.ptbCycloneVentDuctLength.Value = 0
             End If
 
-            Me.ptbVolume.Value = CDbl(Math.Round(Vca, 2))
-            Me.ptbHzuD.Value = CDbl(Math.Round(fLD, 1))
-            Me.ptbL.Value = CDbl(Math.Round(Vfca, 2))
-            Me.ptbDe.Value = CDbl(Math.Round(de, 2))
+            Me.ptbVolume.Value = Math.Round(Vca, 2)
+            Me.ptbHzuD.Value = Math.Round(fLD, 1)
+            Me.ptbL.Value = Math.Round(Vfca, 2)
+            Me.ptbDe.Value = Math.Round(de, 2)
 
-            Me.ptbLeff.Value = CDbl(Math.Round(Vfca, 2))
-            Me.ptbAeff.Value = CDbl(Math.Round(fLhca, 2))
-            Me.ptbDeff.Value = CDbl(Math.Round(de, 2))
-            Me.ptbVeff.Value = CDbl(Math.Round(Vfcf, 2))
+            Me.ptbLeff.Value = Math.Round(Vfca, 2)
+            Me.ptbAeff.Value = Math.Round(fLhca, 2)
+            Me.ptbDeff.Value = Math.Round(de, 2)
+            Me.ptbVeff.Value = Math.Round(Vfcf, 2)
 
             RaiseEvent ValuesChanged()
         Catch ex As Exception
