@@ -626,11 +626,9 @@ Partial Public Class VolumeDesigner
         Dim rd As Double = Me.ptbCycloneSettlingDiameterBottom.Value
         Dim hs As Double = Me.ptbCycloneSettlingHeight.Value
         Dim Ha As Double = Me.ptbCycloneAirOutHeight.Value
-        Dim Hat As Double = Me.ptbCycloneAirOutTopHeight.Value
         Dim ra As Double = Me.ptbCycloneAirOutDiameterTop.Value
         Dim rad As Double = Me.ptbCycloneAirOutDiameterBottom.Value
         Dim vfs As Double = Me.ptbCycloneVentToTop.Value
-        Dim vh As Double = Me.ptbCycloneVentHeight.Value
 
 
         Dim V_Setl As Double
