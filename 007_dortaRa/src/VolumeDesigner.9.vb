@@ -407,25 +407,25 @@ Partial Public Class VolumeDesigner
                                             ByVal A2 As Double, ByVal B2 As Double, ByVal H2 As Double,
                                             ByVal H As Double) As Double
         CalcPartialFillVolumeVesselQube = 0
-        Dim kar1, kar2, ros As Double
-        Dim Dy As Double
+        Dim frustumVolume, volumeBeyondH, sideWedgeVolume As Double
+        Dim depthPastWedge As Double
 
-        Dy = H - (A1 - A2) / 2
+        depthPastWedge = H - (A1 - A2) / 2
 
-        ros = H2 / 12 * (2 * A1 * B1 + A1 * B2 - 2 * B1 * A2 - A2 * B2)
+        sideWedgeVolume = H2 / 12 * (2 * A1 * B1 + A1 * B2 - 2 * B1 * A2 - A2 * B2)
 
         Dim widthOffset As Double = (B1 - B2) * (A1 - H) / (A1 - A2)
         Dim innerWidth As Double = B1 - 2 * widthOffset
         Dim cutHeight As Double = 2 * H2 * (A1 - H) / (A1 - A2)
-        kar2 = innerWidth * (A1 - H) * cutHeight / 2 + 2 / 3 * widthOffset * (A1 - H) * cutHeight
+        volumeBeyondH = innerWidth * (A1 - H) * cutHeight / 2 + 2 / 3 * widthOffset * (A1 - H) * cutHeight
 
-        kar1 = H2 / 3 * (A1 * B1 + A2 * B2 + A1 * B2 / 2 + A2 * B1 / 2)
+        frustumVolume = H2 / 3 * (A1 * B1 + A2 * B2 + A1 * B2 / 2 + A2 * B1 / 2)
 
         ' The fill regimes split at the mean of A1 and A2. Both add the straight part H·B1·H1.
         If H > (A1 + A2) / 2 Then
-            CalcPartialFillVolumeVesselQube = H * B1 * H1 + kar1 - kar2
+            CalcPartialFillVolumeVesselQube = H * B1 * H1 + frustumVolume - volumeBeyondH
         Else
-            CalcPartialFillVolumeVesselQube = H * B1 * H1 + ros + (B1 + B2) / 2 * Dy
+            CalcPartialFillVolumeVesselQube = H * B1 * H1 + sideWedgeVolume + (B1 + B2) / 2 * depthPastWedge
         End If
 
         Return CalcPartialFillVolumeVesselQube
