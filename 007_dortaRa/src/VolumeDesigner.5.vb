@@ -371,10 +371,10 @@ Partial Class VolumeDesigner
     Private Sub btnAddSegment_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSubSegment.Click, btnAddSegment.Click, btnDelSegment.Click
         'If a special volume is set, segments should not be induced
         'Delete all segments and create the premade
-        For Each kvp As VolumeSegment In mVolumeSegments
+        For Each segment As VolumeSegment In mVolumeSegments
             ' The list is cleared as soon as a special volume segment is found. Exit For leaves
             ' the loop right after changing the collection being enumerated.
-            If kvp.SegmentType <> enVolSegType.Cube And kvp.SegmentType <> enVolSegType.Zylinder Then
+            If segment.SegmentType <> enVolSegType.Cube And segment.SegmentType <> enVolSegType.Zylinder Then
                 mVolumeSegments.Clear()
                 Exit For
             End If
@@ -393,11 +393,11 @@ Partial Class VolumeDesigner
         VSeg.Name = cmbSegment.Text
         If sender Is btnDelSegment Then
             'Delete calculated segment
-            For Each kvp As VolumeSegment In mVolumeSegments
-                If kvp.Name = cmbSegment.Text Then
+            For Each segment As VolumeSegment In mVolumeSegments
+                If segment.Name = cmbSegment.Text Then
                     ' Only the first segment with this name is removed, and Exit For leaves right
                     ' after the change to the enumerated list.
-                    mVolumeSegments.Remove(kvp)
+                    mVolumeSegments.Remove(segment)
                     Exit For
                 End If
             Next
@@ -439,38 +439,38 @@ Partial Class VolumeDesigner
         ShowAll(Nothing)
     End Sub
     Private Sub cmbSegment_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmbSegment.SelectedIndexChanged
-        For Each kvp As VolumeSegment In mVolumeSegments
-            If cmbSegment.Text = kvp.Name Then
+        For Each segment As VolumeSegment In mVolumeSegments
+            If cmbSegment.Text = segment.Name Then
                 'cube taken from list
-                If kvp.SegmentType = enVolSegType.Cube Then
+                If segment.SegmentType = enVolSegType.Cube Then
                     tabSegment.SelectedTab = tabCube
-                    ptbCubeA0.Value = kvp.A0
-                    ptbCubeA1.Value = kvp.A1
-                    ptbCubeB0.Value = kvp.B0
-                    ptbCubeB1.Value = kvp.B1
-                    ptbCubeH.Value = kvp.H
-                    ptbFracDen.Value = kvp.FracDen
-                    ptbFracNom.Value = kvp.FracNom
+                    ptbCubeA0.Value = segment.A0
+                    ptbCubeA1.Value = segment.A1
+                    ptbCubeB0.Value = segment.B0
+                    ptbCubeB1.Value = segment.B1
+                    ptbCubeH.Value = segment.H
+                    ptbFracDen.Value = segment.FracDen
+                    ptbFracNom.Value = segment.FracNom
                     ' Called directly so the values are recomputed even when none of the assigned
                     ' values differ from what was shown.
                     Cube_ValueChanged(sender, Nothing)
                 End If
 
                 'zylinder taken from list
-                If kvp.SegmentType = enVolSegType.Zylinder Then
+                If segment.SegmentType = enVolSegType.Zylinder Then
                     tabSegment.SelectedTab = tabZylinder
-                    ptbZylD0.Value = kvp.A0
-                    ptbZylD1.Value = kvp.A1
-                    ptbZylH.Value = kvp.H
-                    ptbFracDen.Value = kvp.FracDen
-                    ptbFracNom.Value = kvp.FracNom
+                    ptbZylD0.Value = segment.A0
+                    ptbZylD1.Value = segment.A1
+                    ptbZylH.Value = segment.H
+                    ptbFracDen.Value = segment.FracDen
+                    ptbFracNom.Value = segment.FracNom
                     Cylinder_ValueChanged(Nothing, Nothing)
                 End If
 
-                If kvp.AddType = enVolumeAddType.Add Then
+                If segment.AddType = enVolumeAddType.Add Then
                     picAddType.Image = My.Resources.imgAddTypePlus
                 End If
-                If kvp.AddType = enVolumeAddType.Subtract Then
+                If segment.AddType = enVolumeAddType.Subtract Then
                     picAddType.Image = My.Resources.imgAddTypeMinus
                 End If
                 ' A segment picked from the list can only be deleted until its inputs change
@@ -493,13 +493,13 @@ Partial Class VolumeDesigner
         Dim dblAeff As Double
         Dim dblDeff As Double
         Try
-            For Each kvp As VolumeSegment In mVolumeSegments
-                If kvp.AddType = enVolumeAddType.Add Then
-                    dblVolume += kvp.Volume
-                    dblLeff += kvp.H * kvp.FracNom / kvp.FracDen
-                    dblVeff += kvp.Volume * kvp.FracNom / kvp.FracDen
-                ElseIf kvp.AddType = enVolumeAddType.Subtract Then
-                    dblVolume -= kvp.Volume
+            For Each segment As VolumeSegment In mVolumeSegments
+                If segment.AddType = enVolumeAddType.Add Then
+                    dblVolume += segment.Volume
+                    dblLeff += segment.H * segment.FracNom / segment.FracDen
+                    dblVeff += segment.Volume * segment.FracNom / segment.FracDen
+                ElseIf segment.AddType = enVolumeAddType.Subtract Then
+                    dblVolume -= segment.Volume
                 End If
             Next
             ' Totals are shown to 2 decimals, while ptbL and ptbDe below keep 3.
