@@ -23,7 +23,7 @@ Partial Public Class VolumeDesigner
                 Dim NG As String
                 Dim NV As String
                 Dim e2 As Exception
-                Dim FiHA1, FiHA2, FiHF1, FiNV, FiAA, FiAF, FiNH, FiFLL, FiAL As Decimal
+                Dim FiHA1, FiHA2, FiHF1, FiAA, FiAF, FiFLL, FiAL As Decimal
                 With volseg
                     ' The Pn slots are positional and mean different things for each segment type,
                     ' so this mapping must match how the filter segment was filled.
@@ -43,8 +43,6 @@ Partial Public Class VolumeDesigner
                     NF1 = volseg.P14
                     FBl = volseg.P15
                     FiFLL = volseg.P16
-                    FiNV = volseg.P17
-                    FiNH = volseg.P18
                     FiAA = volseg.P19
                     FiAF = volseg.P20
                     FiAL = volseg.P21
@@ -156,20 +154,12 @@ Partial Public Class VolumeDesigner
                 picFilter.Image.Save(My.Computer.FileSystem.SpecialDirectories.Temp & "\VolDes.jpg", System.Drawing.Imaging.ImageFormat.Jpeg)
                 'Cyclone
             ElseIf volseg.SegmentType = enVolSegType.Cyclone Then
-                Dim CD, CB, Cp, CP1, C5, C6, C7, C8, C9, C10, C11 As Double
+                Dim CD, Cp, CP1 As Double
                 Dim A1, A2 As Double
                 With volseg
                     CD = volseg.P1
-                    CB = volseg.P2
                     Cp = volseg.P3
                     CP1 = volseg.P4 'Wirkung
-                    C5 = volseg.P5
-                    C6 = volseg.P6
-                    C7 = volseg.P7
-                    C8 = volseg.P8
-                    C9 = volseg.P9
-                    C10 = volseg.P10
-                    C11 = volseg.P11
                 End With
 
                 ' Circle areas from the two diameters, rounded to 3 places. The smaller one is
@@ -197,7 +187,7 @@ Partial Public Class VolumeDesigner
                 'Wenn Bottom größer top swap, händisch geändert, Message zeigen
                 Dim h As Double
                 Dim a, b, l As Double
-                Dim Vb, V1, V11, Vf, Vfi, Vn, effe, W As Double
+                Dim V1, V11, Vf, W As Double
                 With volseg
                     a = volseg.P1
                     h = volseg.P2
@@ -205,11 +195,6 @@ Partial Public Class VolumeDesigner
                     V1 = volseg.P4
                     V11 = volseg.P5
                     Vf = volseg.P6
-                    effe = volseg.P7
-                    'vfi = Total V not filled
-                    Vfi = volseg.P8
-                    Vb = volseg.P9
-                    Vn = volseg.P10
                     W = volseg.P11
                     l = volseg.P12
                 End With
@@ -242,8 +227,6 @@ Partial Public Class VolumeDesigner
                         If W < h / 2 Then AddWarning(My.Resources.sSFLtoSmall, MsgBoxStyle.Question, My.Resources.sMsgTitleVolDesVessel)
                     ElseIf volseg.SegmentType = enVolSegType.VesseZylinderSideVenting Then
                         If V1 + Vf > V11 Then AddWarning(My.Resources.sVesselTopWrong, MsgBoxStyle.Critical, My.Resources.sMsgTitleVolDesVessel)
-                        Dim vz As Double = l
-                        Dim Vs As Double = h / 2
                     End If
                 End If
 
