@@ -148,7 +148,6 @@ Partial Public Class VolumeDesigner
                 End If
                 If FHeight + ZBT > FAL Then AddWarning(My.Resources.sFilterTopWrong, MsgBoxStyle.Critical, My.Resources.sMsgTitleVolDesFilter)
                 ' Save Volume designer picture
-                Dim Screen As New ScreenCapture
                 ' Every shape branch writes the same temp file, so it always holds the picture of
                 ' the last validated layout.
                 picFilter.Image.Save(My.Computer.FileSystem.SpecialDirectories.Temp & "\VolDes.jpg", System.Drawing.Imaging.ImageFormat.Jpeg)
@@ -232,7 +231,6 @@ Partial Public Class VolumeDesigner
 
 
                 'Save Volume designer picture
-                Dim Screen As New ScreenCapture
                 picVessel.Image.Save(My.Computer.FileSystem.SpecialDirectories.Temp & "\VolDes.jpg", System.Drawing.Imaging.ImageFormat.Jpeg)
             ElseIf volseg.SegmentType = enVolSegType.Room Then
                 'Do the math
@@ -289,7 +287,6 @@ Partial Public Class VolumeDesigner
                         If Rlv > Rz Then AddWarning(My.Resources.sRoomFLVtoLong, MsgBoxStyle.Critical, My.Resources.sMsgTitleVoldesRoom)
                 End Select
                 'Save Volume designer picture
-                Dim Screen As New ScreenCapture
                 picRoom.Image.Save(My.Computer.FileSystem.SpecialDirectories.Temp & "\VolDes.jpg", System.Drawing.Imaging.ImageFormat.Jpeg)
             End If
         End If
