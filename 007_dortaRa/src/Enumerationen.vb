@@ -77,7 +77,3 @@ Friend Enum enPrefix
     Piko
     Femto
 End Enum
-
-Public Enum enAddType
-    [Default]
-End Enum

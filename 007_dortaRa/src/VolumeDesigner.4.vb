@@ -57,7 +57,7 @@ Partial Public Class VolumeDesigner
                         ' zero, NA1 and NA2 stay 0, so the bag-count comparison below runs against
                         ' a capacity of 0.
                         If F1 * Fd > 0 Then
-                            If volseg.AddType = enAddType.Default Then
+                            If volseg.AddType = enVolumeAddType.Add Then
                                 ' A row of n bags needs n*2*F1 + (n-1)*Fd, which gives n =
                                 ' (A1+Fd)/(2*F1+Fd). Example: A1=1000, F1=100, Fd=50 gives
                                 ' 1050/250 = 4.2, and Fix truncates that to 4.
@@ -117,10 +117,10 @@ Partial Public Class VolumeDesigner
                         End If
                         'Calculatioin
                         Dim Ag As Double = Math.PI * (FiAL ^ 2)
-                        ' Default treats F1 as a radius and sums circle areas. The other add type
+                        ' Add (round bags) treats F1 as a radius and sums circle areas. Subtract
                         ' sums squares of F1. Example: NF1=10, F1=0.1 gives 0.314 against 0.1.
                         Dim Afi As Double
-                        If volseg.AddType = enAddType.Default Then
+                        If volseg.AddType = enVolumeAddType.Add Then
                             Afi = NF1 * Math.PI * (F1 ^ 2)
                         Else
                             Afi = NF1 * (F1 ^ 2)
