@@ -70,7 +70,6 @@ Public Class VolumeSegment
             Dim Ao2 As Decimal
             Dim Ao3 As Decimal
             Dim Ao4 As Decimal
-            Dim Ao5 As Decimal
 
             If SegmentType = enVolSegType.Cube Then
                 Ao1 = A1 * B1
