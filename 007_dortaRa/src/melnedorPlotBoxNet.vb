@@ -373,29 +373,29 @@ Public Class melnedorPlotBoxNet
                 bZoomView = False
             End If
             Dim x0, x1, y0, y1 As Double
-            Dim px0, py0, px1, py1 As Integer
+            Dim px0, py0, pWidth, pHeight As Integer
             px0 = ZoomRect.X
-            px1 = ZoomRect.Width
+            pWidth = ZoomRect.Width
             py0 = ZoomRect.Y
-            py1 = ZoomRect.Height
+            pHeight = ZoomRect.Height
             ' Dragging left or up leaves a negative width or height, so corner and size are
             ' normalised before converting.
-            If px1 < 0 Then
+            If pWidth < 0 Then
                 px0 = ZoomRect.X + ZoomRect.Width
-                px1 = 0 - px1
+                pWidth = 0 - pWidth
             End If
-            If py1 < 0 Then
+            If pHeight < 0 Then
                 py0 = ZoomRect.Y + ZoomRect.Height
-                py1 = 0 - py1
+                pHeight = 0 - pHeight
             End If
-            If px1 = 0 OrElse py1 = 0 Then
+            If pWidth = 0 OrElse pHeight = 0 Then
                 Me.Invalidate()
                 Exit Sub
             End If
             ZoomRect.X = px0
             ZoomRect.Y = py0
-            ZoomRect.Width = px1
-            ZoomRect.Height = py1
+            ZoomRect.Width = pWidth
+            ZoomRect.Height = pHeight
 
             ' ZoomRect is in control coordinates, so the plot offset is removed before iT. The top
             ' edge gives the larger y value, so the local y0 (top) becomes Me.y1 and the local y1
@@ -762,22 +762,22 @@ Public Class melnedorPlotBoxNet
 
             ' den zoomrahmen noch einzeichnen
             If bZoomView Then
-                Dim px0, py0, px1, py1 As Integer
+                Dim px0, py0, pWidth, pHeight As Integer
                 px0 = ZoomRect.X
-                px1 = ZoomRect.Width
+                pWidth = ZoomRect.Width
                 py0 = ZoomRect.Y
-                py1 = ZoomRect.Height
+                pHeight = ZoomRect.Height
                 ' The frame is normalised the same way as on release, since the drag can leave a
                 ' negative size.
-                If px1 < 0 Then
+                If pWidth < 0 Then
                     px0 = ZoomRect.X + ZoomRect.Width
-                    px1 = 0 - px1
+                    pWidth = 0 - pWidth
                 End If
-                If py1 < 0 Then
+                If pHeight < 0 Then
                     py0 = ZoomRect.Y + ZoomRect.Height
-                    py1 = 0 - py1
+                    pHeight = 0 - pHeight
                 End If
-                g.DrawRectangle(System.Drawing.Pens.Black, px0, py0, px1, py1)
+                g.DrawRectangle(System.Drawing.Pens.Black, px0, py0, pWidth, pHeight)
             End If
         Catch ex As Exception
         Finally
