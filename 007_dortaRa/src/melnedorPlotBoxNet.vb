@@ -1178,14 +1178,14 @@ Public Class melnedorPlotBoxNet
                 Next
             End If
         Next
-        Dim Daten_Max, Daten_min, xDif, yDif As Double
+        Dim xSpan, ySpan, xDif, yDif As Double
         ' A 5 % margin is added on every side unless ZoomFitExact is set. Example: x from 0 to 100
         ' becomes -5 to 105.
         If Not ZoomFitExact AndAlso ZoomMax IsNot Nothing Then
-            Daten_Max = ZoomMax.X1 - ZoomMax.X0
-            Daten_min = ZoomMax.Y1 - ZoomMax.Y0
-            xDif = Daten_Max * 0.05
-            yDif = Daten_min * 0.05
+            xSpan = ZoomMax.X1 - ZoomMax.X0
+            ySpan = ZoomMax.Y1 - ZoomMax.Y0
+            xDif = xSpan * 0.05
+            yDif = ySpan * 0.05
             ZoomMax.X0 -= xDif
             ZoomMax.Y0 -= yDif
             ZoomMax.X1 += xDif
