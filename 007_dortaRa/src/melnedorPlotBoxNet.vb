@@ -793,7 +793,7 @@ Public Class melnedorPlotBoxNet
         Const n As Integer = 11
         Dim mDX(n) As Double
         Dim mExp(n) As Integer
-        Dim ddx, dum As Double, i As Integer
+        Dim ddx As Double, i As Integer
         mDX(0) = 1
         mExp(0) = 1
         mDX(1) = 2
@@ -827,9 +827,8 @@ Public Class melnedorPlotBoxNet
             If ddx < Math.Abs(D - mDX(i)) Then Exit For
             ddx = Math.Abs(D - mDX(i))
         Next
-        dum = mDX(i - 1)
+        getNearestDx = mDX(i - 1)
         Exp = mExp(i - 1)
-        getNearestDx = dum
     End Function
     Public Sub AddText(ByVal ta As TextAnnotation)
         TextAnnotations.Add(ta)
