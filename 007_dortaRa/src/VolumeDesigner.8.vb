@@ -616,18 +616,17 @@ Partial Public Class VolumeDesigner
 
         Warnings.Clear()
 
-        ' r, rr, rs and rd hold diameters despite the names. The side-venting branch uses π·r²/4
-        ' for the cylinder section.
-        Dim r As Double = Me.ptbCycloneCylinderDiameter.Value
+        ' The side-venting branch uses π·dCylinder²/4 for the cylinder section.
+        Dim dCylinder As Double = Me.ptbCycloneCylinderDiameter.Value
         Dim h As Double = Me.ptbCycloneCylinderHeight.Value
-        Dim rr As Double = Me.ptbCycloneConicDiameter.Value
+        Dim dCone As Double = Me.ptbCycloneConicDiameter.Value
         Dim hr As Double = Me.ptbCycloneConicHeight.Value
-        Dim rs As Double = Me.ptbCycloneSettlingDiameterTop.Value
-        Dim rd As Double = Me.ptbCycloneSettlingDiameterBottom.Value
+        Dim dSettlingTop As Double = Me.ptbCycloneSettlingDiameterTop.Value
+        Dim dSettlingBottom As Double = Me.ptbCycloneSettlingDiameterBottom.Value
         Dim hs As Double = Me.ptbCycloneSettlingHeight.Value
         Dim Ha As Double = Me.ptbCycloneAirOutHeight.Value
-        Dim ra As Double = Me.ptbCycloneAirOutDiameterTop.Value
-        Dim rad As Double = Me.ptbCycloneAirOutDiameterBottom.Value
+        Dim dAirOutTop As Double = Me.ptbCycloneAirOutDiameterTop.Value
+        Dim dAirOutBottom As Double = Me.ptbCycloneAirOutDiameterBottom.Value
         Dim vfs As Double = Me.ptbCycloneVentToTop.Value
 
 
@@ -637,9 +636,9 @@ Partial Public Class VolumeDesigner
         Dim Vca As Double
 
         Try
-            V_cyl = GetZylFrustumVolume(r, r, h)
-            V_cone = GetZylFrustumVolume(rr, r, hr)
-            V_Setl = GetZylFrustumVolume(rd, rs, hs)
+            V_cyl = GetZylFrustumVolume(dCylinder, dCylinder, h)
+            V_cone = GetZylFrustumVolume(dCone, dCylinder, hr)
+            V_Setl = GetZylFrustumVolume(dSettlingBottom, dSettlingTop, hs)
 
             Vca = V_cyl + V_cone + V_Setl
 
@@ -658,7 +657,7 @@ Partial Public Class VolumeDesigner
                 Vfcf = V_Setl * conicFaktor + V_cone * conicFaktor + V_cyl
             Else
                 Vfca = conicFaktor * hs + conicFaktor * hr + h - vfs
-                Vfcf = V_Setl * conicFaktor + V_cone * conicFaktor + V_cyl - Math.PI * r ^ 2 / 4 * vfs
+                Vfcf = V_Setl * conicFaktor + V_cone * conicFaktor + V_cyl - Math.PI * dCylinder ^ 2 / 4 * vfs
             End If
 
             Dim fLD As Double
@@ -680,7 +679,7 @@ Partial Public Class VolumeDesigner
             ' Tube venting uses the smaller of the two outlet tube sections, rounded to three
             ' decimals, with the outlet height as duct length.
             If Me.rbCycloneTubeVenting.Checked = True Then
-                Me.ptbCycloneAe.Value = Math.Min(Math.Round(Math.PI * ra ^ 2 / 4, 3), Math.Round(Math.PI * rad ^ 2 / 4, 3))
+                Me.ptbCycloneAe.Value = Math.Min(Math.Round(Math.PI * dAirOutTop ^ 2 / 4, 3), Math.Round(Math.PI * dAirOutBottom ^ 2 / 4, 3))
                 Me.ptbCycloneVentDuctLength.Value = Ha
             Else
                 Me.ptbCycloneAe.Value = 0
