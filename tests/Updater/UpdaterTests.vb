@@ -25,7 +25,7 @@ Public Class UpdaterTests
     Public Sub New()
         Directory.CreateDirectory(Path.GetDirectoryName(DataApps))
         If File.Exists(DataApps) Then savedApps = File.ReadAllText(DataApps)
-        File.Copy(Path.Combine(Root, "006_FenleRio", "src", "Apps.xml"), DataApps, True)
+        File.Copy(Path.Combine(Root, "FenleRio", "src", "Apps.xml"), DataApps, True)
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
