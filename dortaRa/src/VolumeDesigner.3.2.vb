@@ -678,7 +678,7 @@ Partial Public Class VolumeDesigner
         ' This one should be correct with this shape :-( .
 
         'Rev##: 28.3.2011
-        'Bug#2919 - Eff. Flammweg kann größer als L_zyl sein
+        ' Eff. Flammweg kann größer als L_zyl sein
         '-----------------------------------------------------------------------------------------
 
         Dim CalcVol As Double = 0
