@@ -343,6 +343,9 @@ Public Class frmBEVent
                 picLegs.Image = My.Resources.TwinLegSideD
                 picCloseUp.Image = My.Resources.ElevSideBack
             End If
+            ' Head-boot-leg allows only 3 m or 6 m spacing, so any other choice is forced to 3 m
+            ' here, before the coefficients are set: the nested change does not run this handler.
+            If Not rbDist6.Checked Then rbDist3.Checked = True
             If rbDist3.Checked = True Then
                 PlotName += " (3m)"
                 ' a, b and c are the coefficients of the Pred formula for this layout and spacing.

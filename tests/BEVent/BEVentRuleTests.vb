@@ -193,6 +193,21 @@ Public Class BEVentRuleTests
     End Sub
 
     <Fact>
+    Public Sub ALegTooHighForHeadOnlyIsCalculatedAsHeadBootLegAt3m()
+        Dim preds As New List(Of Double)
+        For Each headFirst In {False, True}
+            Using f = Opened()
+                If headFirst Then f.rbHead.Checked = True
+                TypeValue(f.ptbLH, 20)
+                Assert.True(f.rbHeadBootLeg.Checked And f.rbDist3.Checked)
+                Calculate(f)
+                preds.Add(f.ptbPred.Value)
+            End Using
+        Next
+        Assert.Equal(preds(0), preds(1))
+    End Sub
+
+    <Fact>
     Public Sub LayoutOptionsFollowTheVentingType()
         Using f = Opened()
             Assert.False(f.rbDist12.Enabled)
