@@ -539,7 +539,8 @@ Public Class NFPA68_07
             Dim E2 As Double
 
 
-            If vessel.Reliefs(0).VentDuct.Length = 0 Then
+            ' An Av4 of 0 needs no vent, so the duct leaves it as it is.
+            If vessel.Reliefs(0).VentDuct.Length = 0 Or Av4 <= 0 Then
                 mRepMan.WriteValue("ReportText", NFPA68_07Resources.cmNFPA68_07.sCVA_VentDuctNoCorr & "<br> A<sub>vf</sub> = A<sub>v4</sub> <br>%ReportText%")
                 Avf = Av4
             Else

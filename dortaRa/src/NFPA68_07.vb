@@ -504,7 +504,8 @@ Public Class NFPA68_07
             mRepMan.WriteValue("ReportText", " A<sub>v4</sub> = " & Math.Round(Av4, 2) & " m² <br>%ReportText%")
 
             '6.5.6 Vent duct
-            If vessel.Reliefs(0).VentDuct.Length = 0 Then
+            ' An Av4 of 0 needs no vent, so the duct leaves it as it is.
+            If vessel.Reliefs(0).VentDuct.Length = 0 Or Av4 <= 0 Then
                 mRepMan.WriteValue("ReportText", My.NFPA68_07Resources.cmNFPA68_07.sCVA_VentDuctNoCorr & "<br> A<sub>vf</sub> = A<sub>v4</sub> <br>%ReportText%")
                 AvfTemp = Av4
             Else

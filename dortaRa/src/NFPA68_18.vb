@@ -541,8 +541,9 @@ Public Class NFPA68_18
 
                 If Converged Then Exit While
                 ' π·D_v²/4 is the area from the start of this pass, or 0.785 m² on the first pass,
-                ' so this compares successive areas.
-                If Math.Abs(VentArea - (Math.PI * (Av ^ 2) / 4)) < 0.001 Then
+                ' so this compares successive areas. An area of 0, below 0 or NaN gives no diameter
+                ' to go on with, so it ends the loop as well.
+                If Math.Abs(VentArea - (Math.PI * (Av ^ 2) / 4)) < 0.001 Or Not VentArea > 0 Then
                     Converged = True
                 End If
 
@@ -610,18 +611,25 @@ Public Class NFPA68_18
             'VentDuct
 
             If vessel.Reliefs(0).VentDuct.Length > 0 Then
-                ' predmax is ByVal, so replacing it affects only the rest of this call. Av2 is
-                ' already computed, so the duct pressure found here feeds only the report and the
-                ' 0.1 to 2 bar range check.
+                ' predmax is ByVal, so replacing it affects only the rest of this call.
                 Dim PredOrg As Double = predmax
                 mErrMan.Pred = PredOrg
                 Dim ErrListVal As Boolean = mErrMan.EnableList
                 Dim RepVal As Boolean = RepMan.Enabled
-                ' Report and error list are switched off during the table lookup and restored
-                ' right after it.
+                ' Report and error list are switched off during the table lookup and the area
+                ' below, and restored right after them.
                 mRepMan.Enabled = False
                 mErrMan.EnableList = False
                 predmax = Me.CalcVentDuctPred(PredOrg, vessel)
+                ' The area is the one for predmax, the pressure without the duct that gives P'red
+                ' with it: the steps above run again for it on the vessel without its duct.
+                Dim DuctLength As Double = vessel.Reliefs(0).VentDuct.Length
+                Dim CalcOk As Boolean = mErrMan.LastCalkOk
+                vessel.Reliefs(0).VentDuct.Length = 0
+                Av2 = Me.CalcVentArea(predmax, vessel)
+                vessel.Reliefs(0).VentDuct.Length = DuctLength
+                mErrMan.LastCalkOk = CalcOk And mErrMan.LastCalkOk
+                mErrMan.Pred = PredOrg
                 mErrMan.EnableList = ErrListVal
                 RepMan.Enabled = RepVal
                 mRepMan.WriteValue("ReportText", My.NFPA68_18Resources.cmNFPA68_18.sReportVentDuct + "<br>%ReportText%")

@@ -557,8 +557,9 @@ Public Class NFPA68_23
                 If iter Then Exit Do
 
                 ' Dv is derived from Av4, so π·Dv²/4 is the Av4 of the previous pass, and this
-                ' compares two successive areas; they must agree within 0.001 m².
-                If Math.Abs(Av4 - Math.PI * Dv ^ 2 / 4) < 0.001 Then
+                ' compares two successive areas; they must agree within 0.001 m². An area of 0,
+                ' below 0 or NaN gives no diameter to go on with, so it ends the loop as well.
+                If Math.Abs(Av4 - Math.PI * Dv ^ 2 / 4) < 0.001 Or Not Av4 > 0 Then
                     iter = True
                 End If
 
@@ -636,14 +637,22 @@ Public Class NFPA68_23
                 savList = Me.mErrMan.EnableList
                 repsav = Me.RepMan.Enabled
 
-                ' The duct lookup runs silently, and both flags are restored before the duct lines
-                ' are written.
+                ' The duct lookup and the area below run silently, and both flags are restored
+                ' before the duct lines are written.
                 mRepMan.Enabled = False
                 Me.mErrMan.EnableList = False
-                ' predmax is ByVal, so putting the duct result into it changes neither the
-                ' caller's value nor Av2, which is already fixed. It only feeds the check and the
-                ' report lines below.
+                ' predmax is ByVal, so putting the duct result into it does not change the
+                ' caller's value.
                 predmax = CalcVentDuctPred(pbar, vessel)
+                ' The area is the one for predmax, the pressure without the duct that gives P'red
+                ' with it: the steps above run again for it on the vessel without its duct.
+                Dim DuctLength As Double = vessel.Reliefs(0).VentDuct.Length
+                Dim CalcOk As Boolean = Me.mErrMan.LastCalkOk
+                vessel.Reliefs(0).VentDuct.Length = 0.0
+                Av2 = Me.CalcVentArea(predmax, vessel)
+                vessel.Reliefs(0).VentDuct.Length = DuctLength
+                Me.mErrMan.LastCalkOk = CalcOk And Me.mErrMan.LastCalkOk
+                Me.mErrMan.Pred = pbar
                 Me.mErrMan.EnableList = savList
                 Me.RepMan.Enabled = repsav
                 Me.mRepMan.WriteValue("ReportText", My.NFPA68_23Resources.cmNFPA68_23.sReportVentDuct + "<br>%ReportText%")

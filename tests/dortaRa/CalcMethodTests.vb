@@ -301,6 +301,42 @@ Public Class CalcMethodTests
         Assert.Equal(light, heavy, 4)
     End Sub
 
+    ' A fill fraction below Π = 0.5/9 needs no vent (Av4 = 0), and a duct leaves it so.
+    <Fact>
+    Public Sub NFPA68_2007_DuctOnAVesselThatNeedsNoVent()
+        Dim calc As New NFPA68_07
+        Dim v = NewVessel()
+        v.FillFraction = 0.05
+        v.Reliefs(0).VentDuct = New melnedorVentDuct With {.Length = 3, .Diameter = 0.5, .K = 1.5}
+        Assert.Equal(0, RunAsVent(calc, v))
+    End Sub
+
+    ' Gas with a 2 m duct: the area is the one without the duct at the pressure that gives P'red
+    ' 0.5 bar with it. An unburnt density of 0 gives area 0 and ends the λ iteration.
+    <Fact>
+    Public Sub NFPA68_2013_2018_GasVentArea()
+        For Each calc As ICalcMethod In {New NFPA68_13(), New NFPA68_18()}
+            Dim v = NewVessel()
+            v.Dust.IsGas = True
+            v.Dust.BurnVelocity = 46
+            v.Dust.gammab = 7.5
+            v.Ai = 30
+            v.Reliefs(0).VentDuct = New melnedorVentDuct With {.Length = 2, .Diameter = 1, .K = 1.5}
+            Dim pred, ducted, plain, noDensity As Double
+            ModalAnswer.Answering(Sub()
+                                      pred = calc.CalcVentDuctPred(0.5, v)
+                                      ducted = RunAsVent(calc, v)
+                                      v.Reliefs(0).VentDuct.Length = 0
+                                      plain = RunAsVent(calc, v, pred)
+                                      v.Dust.RhoU = 0
+                                      noDensity = RunAsVent(calc, v, 0.6)
+                                  End Sub, DialogResult.Yes)
+            Assert.InRange(pred, 0.1, 0.49)
+            Assert.Equal(plain, ducted, 4)
+            Assert.Equal(0, noDensity)
+        Next
+    End Sub
+
     ' The HF formula holds up to pmax 9 bar.
     <Fact>
     Public Sub Radandt_HFFormulaChecksPmax()
