@@ -239,7 +239,8 @@ Partial Public Class frmSellafen
 
     Private Sub SaveHingeMaterial()
 
-        ' StreamWriter does not create folders, so the Data folder under Documents has to exist.
+        ' StreamWriter does not create folders, so the Data folder under Documents is made first.
+        My.Computer.FileSystem.CreateDirectory(My.Computer.FileSystem.SpecialDirectories.MyDocuments & "\SelraDor\Data")
         Dim xWriter As New IO.StreamWriter(My.Computer.FileSystem.SpecialDirectories.MyDocuments & "\SelraDor\Data\SELLAFEN_Data.xml")
         Dim mySerializer As New System.Xml.Serialization.XmlSerializer(HingeMats.GetType)
         mySerializer.Serialize(xWriter, HingeMats)
@@ -786,15 +787,15 @@ Partial Public Class frmSellafen
                 lseil = Document.Rope.Lenght
             End If
 
-            ' Steps through the samples until the travelled distance reaches the rope length; vab0
-            ' is the speed at that sample. Without a rope, lseil is 0 and the first sample is
-            ' used.
+            ' Steps through the samples until the travelled distance reaches the rope length, or to
+            ' the last sample when it never does; vab0 is the speed at that sample. Without a rope,
+            ' lseil is 0 and the first sample is used.
             iZaehler = 0
             ' Non-round reliefs always report a rotation speed of 10, shown as 10/2π ≈ 1.59 below.
             vabII = 10
             Do
                 vab0 = geschwindigkeit(iZaehler)
-                If weg(iZaehler) >= lseil Then
+                If weg(iZaehler) >= lseil Or iZaehler = UBound(weg) Then
                     Exit Do
                 End If
                 iZaehler = iZaehler + 1

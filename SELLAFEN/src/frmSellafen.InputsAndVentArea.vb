@@ -27,10 +27,10 @@ Partial Public Class frmSellafen
         ' Doors use hinges, not ropes. Lids use ropes, not hinges. Switching type drops the other
         ' part's data and its tab.
         If sender Is rbDoor And rbDoor.Checked Then
-            Document.Hinge = Nothing
-            If tabSteps.TabPages.Contains(tabHinge) Then
-                tabSteps.TabPages.Remove(tabHinge)
-                ptxHingeLoad.Value = 0
+            Document.Rope = Nothing
+            If tabSteps.TabPages.Contains(tabRope) Then
+                tabSteps.TabPages.Remove(tabRope)
+                ptbRopeFBreak.Value = 0
             End If
             btnStandardDoor.Text = My.Resources.sStdDoorText
 
@@ -38,10 +38,10 @@ Partial Public Class frmSellafen
             btnRopes.Visible = False
 
         ElseIf sender Is rbLid And rbLid.Checked = True Then
-            Document.Rope = Nothing
-            If tabSteps.TabPages.Contains(tabRope) Then
-                tabSteps.TabPages.Remove(tabRope)
-                ptbRopeFBreak.Value = 0
+            Document.Hinge = Nothing
+            If tabSteps.TabPages.Contains(tabHinge) Then
+                tabSteps.TabPages.Remove(tabHinge)
+                ptxHingeLoad.Value = 0
             End If
             btnStandardDoor.Text = My.Resources.sStdLidText
 

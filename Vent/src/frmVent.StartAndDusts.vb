@@ -332,8 +332,9 @@ Partial Public Class frmVent
         Dim file As System.IO.StreamWriter
         Dim sfile As String = My.Computer.FileSystem.SpecialDirectories.MyDocuments & "\SelraDor\Data\DustData.xml"
 
-        ' This replaces the whole file with the current list. The SelraDor\Data folder must
-        ' already exist.
+        ' This replaces the whole file with the current list. The SelraDor\Data folder is made
+        ' first, as StreamWriter does not create folders.
+        My.Computer.FileSystem.CreateDirectory(My.Computer.FileSystem.SpecialDirectories.MyDocuments & "\SelraDor\Data")
         file = New System.IO.StreamWriter(sfile)
         Dim x As New System.Xml.Serialization.XmlSerializer(Dusts.[GetType]())
         x.Serialize(file, Dusts)

@@ -238,6 +238,9 @@ Public Class SellafenTests
             Assert.Contains("S355", boxes.Single())
             Assert.DoesNotContain("S355", File.ReadAllText(DataFile))
             Assert.DoesNotContain("S355", frm.cmbBoltMaterial.Items.Cast(Of String))
+            ' a first run has no data folder yet: saving makes it
+            frm.cmbBoltMaterial.Text = "S235"
+            Assert.Equal({"SELLAFEN_Data.xml"}, WrittenWithoutDataFolder(Sub() Click(frm.btnSaveHingeMaterial)))
         End Using
     End Sub
 
@@ -378,6 +381,30 @@ Public Class SellafenTests
             frm.tabSteps.SelectedTab = frm.tabRectLid
             Enter(frm.ptbRopeFBreak, 85)
             Assert.True(frm.ptbRopeLoad.Value > 1)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub FlyOffWithARopeLongerThanTheLiftIsCalculated()
+        Using frm As frmSellafen = LidWithRopes()
+            frm.tabSteps.SelectedTab = frm.tabRope
+            ' the lid is still rising when the simulation ends, and says so
+            ModalAnswer.Answering(Sub()
+                                      Enter(frm.ptbRopeLenght, 50)
+                                      Click(frm.btnCalcRopeLoad)
+                                  End Sub, DialogResult.OK)
+            frm.tabSteps.SelectedTab = frm.tabGraphs
+            Click(frm.btnTrajectory)
+            Assert.True(frm.ptbFlyDistance.Value > 0)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub LidTurnedIntoADoorDropsItsRopes()
+        Using frm As frmSellafen = LidWithRopes()
+            frm.rbDoor.Checked = True
+            frm.tabSteps.SelectedTab = frm.tabProtokoll
+            Assert.DoesNotContain("<RopeRegion>", File.ReadAllText(TempReport))
         End Using
     End Sub
 

@@ -157,11 +157,15 @@ Public Class VentJobTests
                    Assert.DoesNotContain("Test dust", File.ReadAllText(VentDustFile.UserFile))
 
                    ' deleting the last gas leaves an empty list, also when Gas is ticked again
+                   ' (on a first run, with no data folder yet: saving makes it)
                    frm.chkGas.Checked = True
-                   For Each gas As String In frm.cmbDust.Items.Cast(Of String).ToList()
-                       frm.cmbDust.SelectedItem = gas
-                       ModalAnswer.Answering(Sub() frm.btnDelDust.PerformClick(), DialogResult.Yes)
-                   Next
+                   Assert.Equal({"DustData.xml"}, WrittenWithoutDataFolder(
+                       Sub()
+                           For Each gas As String In frm.cmbDust.Items.Cast(Of String).ToList()
+                               frm.cmbDust.SelectedItem = gas
+                               ModalAnswer.Answering(Sub() frm.btnDelDust.PerformClick(), DialogResult.Yes)
+                           Next
+                       End Sub))
                    frm.chkGas.Checked = False
                    frm.chkGas.Checked = True
                    Assert.Empty(frm.cmbDust.Items)
