@@ -359,10 +359,6 @@ Public Class frmBEVent
                 b = -5.761
                 c = 0.5
 
-            Else
-                ' Head-boot-leg allows only 3 m or 6 m spacing, so any other choice is forced to 3
-                ' m.
-                rbDist3.Checked = True
             End If
 
         ElseIf rbHeadLeg.Checked = True Then
